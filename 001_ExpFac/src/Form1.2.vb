@@ -189,6 +189,9 @@ Partial Public Class Form1
             Try : decTc = davCdx(grdCdx.CurrentRowIndex)("aTca")
             Catch ex As Exception : decTc = 1
             End Try
+            Try : strFp = davCdx(grdCdx.CurrentRowIndex)("aFp").Trim
+            Catch ex As Exception : strFp = ""
+            End Try
             Try : strCon = davCdx(grdCdx.CurrentRowIndex)("aCon").Trim
             Catch ex As Exception : strCon = ""
             End Try
@@ -303,8 +306,16 @@ Partial Public Class Form1
             PrintLine(1)
         Next
         cnnBDCre.Close() : cnnBDCre.Dispose()
-        ' Ajustar_Poliza runs after all per-document totals are accumulated and before any summary
-        ' line is written.
+        ' The summary lines take their debit or credit side from the type of document the grid
+        ' shows (cmbTip), not from the last row.
+        If cmbTip.SelectedIndex = 1 Then strTipComp = "E" Else strTipComp = "I"
+        ' VAT absorbs any rounding gap so that subtotal plus VAT equals the grand total. For
+        ' example, subtotal 100.00 and total 116.01 turn a VAT of 16.00 into 16.01.
+        If decGSub + decGIva <> decGTot Then
+            decGIva = decGTot - decGSub
+        End If
+        ' Ajustar_Poliza runs after all per-document totals are accumulated and the VAT is
+        ' corrected, and before any summary line is written.
         Call Ajustar_Poliza()
         For intI = 1 To 12
             ' Concepts 1 to 6 post to strCtaCnt(4) to strCtaCnt(9), and concepts 7 to 12 post to
@@ -344,8 +355,6 @@ Partial Public Class Form1
                     ' Consolidar en el Haber:
                     strLinea = "M "
                     strLinea += strCtaContab & " "
-                    ' strTipComp still holds the type of the last document read in the loop, so
-                    ' every summary line takes its debit or credit side from that document.
                     Select Case strTipComp
                         Case "ingreso", "I"
                             strLinea += (StrDup(15, " ")) & " "
@@ -371,11 +380,6 @@ Partial Public Class Form1
                 End Try
             End If
         Next
-        ' VAT absorbs any rounding gap so that subtotal plus VAT equals the grand total. For
-        ' example, subtotal 100.00 and total 116.01 turn a VAT of 16.00 into 16.01.
-        If decGSub + decGIva <> decGTot Then
-            decGIva = decGTot - decGSub
-        End If
         ' Consolidamos el Haber:
         Try : strCtaContab = strCtaCnt(2).Trim & StrDup(19 - Len(strCtaCnt(2).Trim), " ")
         Catch ex As Exception : strCtaContab = StrDup(19, " ")

@@ -5,6 +5,28 @@ Partial Public Class Form1
 
 #Region " Código generado por el Diseñador de Windows Forms "
 
+    Public Sub New()
+        MyBase.New()
+        'Los eventos ValueChanged que InitializeComponent dispara no procesan el grid
+        bload = True
+        davCdx = New DataView
+        'El Diseñador de Windows Forms requiere esta llamada.
+        InitializeComponent()
+    End Sub
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
     Friend WithEvents ToolBar1 As System.Windows.Forms.ToolBar
     Friend WithEvents Serie As ExpFac.DataGridTextBoxColumnNoActiveCell
     Friend WithEvents lblExt As System.Windows.Forms.Label
@@ -15,33 +37,119 @@ Partial Public Class Form1
     Friend WithEvents chkT As System.Windows.Forms.CheckBox
     Friend WithEvents cmbTip As System.Windows.Forms.ComboBox
     Friend WithEvents txtTip As System.Windows.Forms.TextBox
+    Friend WithEvents imlToolBar As System.Windows.Forms.ImageList
+    Friend WithEvents ToolBarButton1 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ExhibeTodo As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton4 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ValidarXml As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton5 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Insertar As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Exhibir As System.Windows.Forms.ToolBarButton
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblXml As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblIeps As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents lblIsrRet As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents lblIvaRet As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents lblTotal As System.Windows.Forms.Label
+    Friend WithEvents lblIva As System.Windows.Forms.Label
+    Friend WithEvents lblSubTotal As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents lblUuid As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents lblNombre As System.Windows.Forms.Label
+    Friend WithEvents lblRfc As System.Windows.Forms.Label
+    Friend WithEvents lblFecha As System.Windows.Forms.Label
+    Friend WithEvents lblFolio As System.Windows.Forms.Label
+    Friend WithEvents lblSerie As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnXml As System.Windows.Forms.Button
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents lblReg As System.Windows.Forms.Label
+    Friend WithEvents grdCdx As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents Folio As ExpFac.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Fecha As ExpFac.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Uuid As ExpFac.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents SubTotal As ExpFac.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Iva As ExpFac.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Total As ExpFac.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Rfc As ExpFac.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Nombre As ExpFac.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents DataGridTextBoxColumn1 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn2 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
+    Friend WithEvents btnCom As System.Windows.Forms.Button
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtNom As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents txtRfc As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents txtFol As System.Windows.Forms.TextBox
+    Friend WithEvents txtSer As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents PicLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents PBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents CreditosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SeriesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CuentasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CuentasToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ParametrosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents fraFec As System.Windows.Forms.GroupBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents ErrorProv As System.Windows.Forms.ErrorProvider
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents lblFp As System.Windows.Forms.Label
 #End Region
 
-    Dim cnnBDXml As SqlClient.SqlConnection 'Base local configuraciones xml electrónico
-    Dim cnnBDCre As SqlClient.SqlConnection 'Base local de créditos contpaqs
-    Dim cnnBDSer As SqlClient.SqlConnection 'Base local de series xml
+    Dim cnnBDXml As New SqlClient.SqlConnection 'Base local configuraciones xml electrónico
+    Dim cnnBDCre As New SqlClient.SqlConnection 'Base local de créditos contpaqs
+    Dim cnnBDSer As New SqlClient.SqlConnection 'Base local de series xml
     Dim davCdx As DataView 'Vista de documentos xml
-    Dim dapSer As SqlClient.SqlDataAdapter 'Adaptador de series xml
+    Dim dapSer As New SqlClient.SqlDataAdapter 'Adaptador de series xml
     Dim cmdSer As SqlClient.SqlCommand 'Encargado de mandar el open a sql server de la fuente de datos
     Dim darSer As SqlClient.SqlDataReader 'Proporciona un medio de leer un flujo de filas de SQL Server. Se crea llamando la ExecuteReader del objeto SqlCommand.
     Dim strSer As String 'Setencia de la tabla de series xml
 
-    Dim dapCta As SqlClient.SqlDataAdapter 'Adaptador de cuentas contables xml
+    Dim dapCta As New SqlClient.SqlDataAdapter 'Adaptador de cuentas contables xml
     Dim cmdCta As SqlClient.SqlCommand 'Encargado de mandar el open a sql server de la fuente de datos
     Dim darCta As SqlClient.SqlDataReader 'Proporciona un medio de leer un flujo de filas de SQL Server. Se crea llamando la ExecuteReader del objeto SqlCommand.
     Dim strCta As String 'Setencia de la tabla de cuentas contables xml
 
-    Dim dapVersion As SqlClient.SqlDataAdapter 'Adaptador de Versión de la base de datos
+    Dim dapVersion As New SqlClient.SqlDataAdapter 'Adaptador de Versión de la base de datos
     Dim cmdVersion As SqlClient.SqlCommand 'Encargado de mandar el open a sql server de la fuente de datos
     Dim darVersion As SqlClient.SqlDataReader 'Proporciona un medio de leer un flujo de filas de SQL Server. Se crea llamando la ExecuteReader del objeto SqlCommand.
     Dim strVersion As String 'Setencia de la tabla de versión
 
-    Dim dapCre As SqlClient.SqlDataAdapter 'Adaptador de créditos
+    Dim dapCre As New SqlClient.SqlDataAdapter 'Adaptador de créditos
     Dim cmdCre As SqlClient.SqlCommand 'Encargado de mandar el open a sql server de la fuente de datos
     Dim darCre As SqlClient.SqlDataReader 'Proporciona un medio de leer un flujo de filas de SQL Server. Se crea llamando la ExecuteReader del objeto SqlCommand.
     Dim strCre As String 'Setencia de la tabla de créditos
 
-    Dim dapPrm As SqlClient.SqlDataAdapter 'Adaptador de parámetros
+    Dim dapPrm As New SqlClient.SqlDataAdapter 'Adaptador de parámetros
     Dim cmdPrm As SqlClient.SqlCommand 'Encargado de mandar el open a sql server de la fuente de datos
     Dim darPrm As SqlClient.SqlDataReader 'Proporciona un medio de leer un flujo de filas de SQL Server. Se crea llamando la ExecuteReader del objeto SqlCommand.
     Dim strPrm As String 'Setencia de la tabla de parámetros
@@ -68,10 +176,10 @@ Partial Public Class Form1
     Dim proLoc As Process 'Procesar en local el reporte
 
     'Ajuste de la póliza
-    Dim strCtaCnt() As String 'Cuenta de contabilidad 
-    Dim strCtaFil() As String 'Cuenta de la filial
-    Dim decFacIeps() As Decimal 'Facturas ieps importe 4-16
-    Dim intMaxCtaCnt As Integer 'Maximo nivel en el catalogo de cuentas contables
+    Dim strCtaCnt(9) As String 'Cuenta de contabilidad 
+    Dim strCtaFil(9) As String 'Cuenta de la filial
+    Dim decFacIeps(9) As Decimal 'Facturas ieps importe 4-16
+    Dim intMaxCtaCnt As Integer = 9 'Maximo nivel en el catalogo de cuentas contables
     Dim intCta As Integer 'Contador
     Dim intJ As Integer 'Contador
     Dim intVer As Integer 'Contador 
@@ -83,7 +191,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Slots 1 to 12 are read by Ajustar_Poliza; slot 0 is not used.
     ''' </summary>
-    Dim decTotNieps() As Decimal 'Vector de ingresos significativos por tasa de ieps
+    Dim decTotNieps(12) As Decimal 'Vector de ingresos significativos por tasa de ieps
     Dim decDeb As Decimal 'Valor calculado de 7012
     Dim decHab As Decimal 'Valor calculado de 2010 - 2012
     Dim bolError As Boolean 'Bnadera para indicar error al leer la tabla de versión.
@@ -99,8 +207,8 @@ Partial Public Class Form1
     ''' <summary>
     ''' Untyped arrays filled from index 1 by Cargar_Mp.
     ''' </summary>
-    Dim strNumMp() 'Vector con el número de medio de pago
-    Dim strDesMp() 'Vector con la descripición del medio de pago
+    Dim strNumMp(10) 'Vector con el número de medio de pago
+    Dim strDesMp(10) 'Vector con la descripición del medio de pago
 
     ''' <summary>
     ''' Compares the debit line (decDeb - decHab) with the credit lines: the 12 income-by-IEPS-rate
@@ -256,9 +364,12 @@ Partial Public Class Form1
         ' A missing or malformed file is ignored; the lookups below then find no element and fall
         ' back to empty strings.
         Try : xmlDocumento.Load(strTxt) : Catch Ex As Exception : End Try
-        ' The tag is matched by qualified name, so the root must use the prefix "cfdi"; a missing
-        ' Serie attribute gives "".
+        ' The tag is matched by qualified name, so the root must use the prefix "cfdi"; version 3.3
+        ' names the attribute "Serie" and 3.2 "serie"; a missing one gives "".
         Try : strSerie = xmlDocumento.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("Serie").Value : Catch Ex As Exception : strSerie = "" : End Try
+        If strSerie = "" Then
+            Try : strSerie = xmlDocumento.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("serie").Value : Catch Ex As Exception : strSerie = "" : End Try
+        End If
         Try : strFp = xmlDocumento.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("FormaPago").Value : Catch Ex As Exception : strFp = "" : End Try
         'Leer serie
         Leer_Serie()
@@ -373,7 +484,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub ParametrosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ParametrosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ParametrosToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor 'Cursor en espera 
         Dim frmBpro_ManPrm_Obj As New frmXml_ManPrm
         frmBpro_ManPrm_Obj.ShowDialog()

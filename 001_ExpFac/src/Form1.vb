@@ -23,6 +23,12 @@ Partial Public Class Form1
         ' setting selects concepts 7 to 12.
         Dim bolCtaExsFil As Boolean = True
         Dim Doc1 As New XmlDocument
+        ' Nothing of the previous document is kept: an unknown version or a refused series leaves
+        ' the fields empty.
+        strSerie = "" : strFol = "" : strFec = "" : strTipComp = "" : strRfc = "" : strNomRec = "" : strUuid = "" : strFp = ""
+        strSub = "0.00" : strIeps = "0.00" : strIva = "0.00" : strTot = "0.00" : strIvaRet = "0.00" : strIsrRet = "0.00"
+        strDesc = "" : strDescOri = "" : strCon = "" : decIvaC = 0
+        ReDim decSubNieps(12) : ReDim decSubIeps(12) : ReDim decSubIva(12) : ReDim decIepsX(2)
         ' With no resolver, Load fetches no external DTDs or entities.
         Doc1.XmlResolver = Nothing
 
@@ -79,9 +85,9 @@ Partial Public Class Form1
                 strRfc5 = strRfc
                 Leer_Cre2()
                 Try
-                    strNom = Doc1.GetElementsByTagName("cfdi:Receptor").Item(0).Attributes("nombre").Value
+                    strNomRec = Doc1.GetElementsByTagName("cfdi:Receptor").Item(0).Attributes("nombre").Value
                 Catch ex As Exception
-                    strNom = ""
+                    strNomRec = ""
                 End Try
                 Try
                     strUuid = Doc1.GetElementsByTagName("tfd:TimbreFiscalDigital").Item(0).Attributes("UUID").Value
@@ -102,7 +108,7 @@ Partial Public Class Form1
                     strSerie = ""
                 End Try
                 ' This check applies only to 3.3. When the series is rejected, the method exits
-                ' here, and the remaining fields keep the values they held before.
+                ' here, and the remaining fields stay empty.
                 Leer_Serie()
                 If bolExisteSer = False Then
                     Beep()
@@ -137,9 +143,9 @@ Partial Public Class Form1
                 strRfc5 = strRfc
                 Leer_Cre2()
                 Try
-                    strNom = Doc1.GetElementsByTagName("cfdi:Receptor").Item(0).Attributes("Nombre").Value
+                    strNomRec = Doc1.GetElementsByTagName("cfdi:Receptor").Item(0).Attributes("Nombre").Value
                 Catch ex As Exception
-                    strNom = ""
+                    strNomRec = ""
                 End Try
                 Try
                     strUuid = Doc1.GetElementsByTagName("tfd:TimbreFiscalDigital").Item(0).Attributes("UUID").Value
@@ -188,9 +194,8 @@ Partial Public Class Form1
                     Try
                         ' Keeps only the first word. For "LECHE ENTERA 1L", InStr gives 6 and
                         ' Remove(6, 9) leaves "LECHE ", which trims to "LECHE". A description with
-                        ' no space becomes "", which is why the case for concepts 1 to 6 checks
-                        ' strDescOri before treating "" as the end.
-                        strDesc = strDesc.Remove(InStr(1, strDesc, " "), Len(strDesc) - InStr(1, strDesc, " ")).Trim
+                        ' no space is already one word and stays as it is.
+                        If intPc > 0 Then strDesc = strDesc.Remove(InStr(1, strDesc, " "), Len(strDesc) - InStr(1, strDesc, " ")).Trim
                     Catch ex As Exception
 
                     End Try
@@ -269,9 +274,14 @@ Partial Public Class Form1
                             strCon = "11"
                             intC = 11
                         Case ""
-                            intC = 0
-                            decCanC = 0
-                            bolSta = False
+                            If strDescOri = "" Then
+                                intC = 0
+                                decCanC = 0
+                                bolSta = False
+                            Else
+                                strCon = "12"
+                                intC = 12
+                            End If
                         Case Else
                             strCon = "12"
                             intC = 12
@@ -466,7 +476,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Copies the values set by Asignar_campos into the labels. strFp is assigned only for 3.3, so
-    ''' for 3.2 the label shows whatever strFp held before.
+    ''' for 3.2 the label is empty.
     ''' </summary>
     Private Sub Exhibe_campos()
 #Region " Exhibir Campos "
@@ -475,7 +485,7 @@ Partial Public Class Form1
         lblFecha.Text = strFec
         lblUuid.Text = strUuid
         lblRfc.Text = strRfc
-        lblNombre.Text = strNom
+        lblNombre.Text = strNomRec
         lblSubTotal.Text = strSub
         lblIeps.Text = strIeps
         lblIva.Text = strIva

@@ -139,6 +139,7 @@ Public Class Form1
             strLinea = strVector
             objEncriptado = FuncCls.EncryptPassword(strLinea)
             objStreamWriter.WriteLine(objEncriptado.ToString)
+            strLinea2 = objEncriptado.ToString
             ' Cerrar el documento 
             objStreamWriter.Close()
         Catch ex As System.Exception
@@ -183,7 +184,7 @@ Public Class Form1
         ' Steps run in this order: rewrite vvSft.dat, upload the key, record the version in
         ' AutSis, then write this product's vSft.dat.
         Call Crear_VVsft()
-        ' Uploads strLinea2, the encrypted line captured by the Leer_VVsft call above.
+        ' Uploads strLinea2, the encrypted line Crear_VVsft has just written.
         Call Actualizar_VvSft()
         Call Actualiza_Version()
         Try
@@ -914,8 +915,8 @@ Public Class Form1
         strClave = "vvsft00000000"
         Try
             lstParametros = New List(Of SqlParameter)
-            ' strLinea2 is set only by Leer_VVsft, so that must have run earlier in the same
-            ' action.
+            ' strLinea2 is set by Leer_VVsft and Crear_VVsft, so one of them must have run
+            ' earlier in the same action.
             lstParametros.Add(New SqlParameter("@Key", PreparaStr(strLinea2)))
             lstParametros.Add(New SqlParameter("@Cve", PreparaStr(strClave)))
             strDatos = "UPDATE AutLic2 SET AutLic2_Key = @Key WHERE AutLic2_Cve = @Cve"

@@ -74,7 +74,7 @@ Partial Public Class frmMan_ConsultarNota
 
         intReg = davPlu.Count.ToString
         ' Reading starts at row 0. Each pass reads the current row before moving to the next
-        ' index.
+        ' index, up to the last row.
         grdPlu.CurrentRowIndex = 0
 
         For intI = 1 To intReg
@@ -84,8 +84,10 @@ Partial Public Class frmMan_ConsultarNota
             If strVoid = "V" Then
                 decVoid = decVoid + CDec(davPlu.Item(grdPlu.CurrentRowIndex)("aImp").ToString.Trim)
             End If
-            grdPlu.CurrentRowIndex = intI
-            grdPlu.UnSelect(grdPlu.CurrentRowIndex)
+            If intI < intReg Then
+                grdPlu.CurrentRowIndex = intI
+                grdPlu.UnSelect(grdPlu.CurrentRowIndex)
+            End If
         Next
     End Sub
 
@@ -320,9 +322,10 @@ Partial Public Class frmMan_ConsultarNota
 
                     Select Case modRep
 
-                        ' Case 9 names each check by its waiter key (aMea), and case 11 by its
-                        ' cashier key (aCaj). strCve is overwritten here after holding aPtr.
-                        Case 9
+                        ' Case 9 (and the notes grid, 25) names each check by its waiter key
+                        ' (aMea), and case 11 by its cashier key (aCaj). strCve is overwritten here
+                        ' after holding aPtr.
+                        Case 9, 25
 
                             Try
                                 strCve = dr1.Item("aMea")

@@ -271,7 +271,7 @@ Partial Public Class frmMan_ConsultarNota
     Dim strFilLoc As String
     Dim strMsgDa As String, strRcd As String, strFue As String, strDes As String, strBKmmddaaaa As String
     Dim Dg As DataGridTableStyle
-    Dim bLoad As Boolean
+    Dim bLoad As Boolean = True
     ''' <summary>
     ''' Declared without New, so this field is Nothing until something assigns it. Any use before
     ''' that throws NullReferenceException.

@@ -34,9 +34,9 @@ Partial Public Class frmMan_ConsultarVtasEmp
         Catch ex As Exception
             decTot = 0
         End Try
-        ' The tax total is read from AvtCta only when modDecIvaLoc is not "1". Otherwise decTotIva
-        ' keeps its earlier value, which Inicializar_filtros sets to 0.
-        If modDecIvaLoc <> "1" Then
+        ' The tax total is read from AvtCta only when prices exclude IVA (modIva not "1").
+        ' Otherwise decTotIva keeps its earlier value, which Inicializar_filtros sets to 0.
+        If modIva <> "1" Then
             strIva = "SELECT SUM(AvtCta_Iva) " & _
                    "FROM AvtCta "
             cnnBDIva.ConnectionString = modstrcnnBDAvt

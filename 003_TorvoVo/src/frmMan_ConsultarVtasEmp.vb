@@ -206,11 +206,8 @@ Partial Public Class frmMan_ConsultarVtasEmp
     Private intCli As Integer
     Private Dg As DataGridTableStyle
     Private bolInter As Boolean
-    ''' <summary>
-    ''' Declared Boolean, so it starts as False and holds only True or False.
-    ''' </summary>
-    Private strMensaje As Boolean
-    Private strEmail As Boolean
+    Private strMensaje As String
+    Private strEmail As String
     Private strEmailX As String
 
 #End Region

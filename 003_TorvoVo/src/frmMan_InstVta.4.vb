@@ -47,11 +47,9 @@ Partial Public Class frmMan_InstVta
             If Mid$(strLinea, 30, 1) <> "V" Then
                 Grabar_Plu1()
                 If strStaTrf = "A" Then
-                    ' Here strCta takes column 103 and strCt2 column 21. Crear_AvtOrd reads the
-                    ' same two fields from the opposite columns, so check both places before
-                    ' moving either one.
-                    strCta = Mid$(strLinea, 103, 6)
-                    strCt2 = Mid$(strLinea, 21, 6)
+                    ' strCta takes column 21 and strCt2 column 103, as Crear_AvtOrd reads them.
+                    strCta = Mid$(strLinea, 21, 6)
+                    strCt2 = Mid$(strLinea, 103, 6)
                     Grabar_PluT()
                 End If
             Else

@@ -77,6 +77,11 @@ Partial Public Class frmMan_InstVta
 
     End Function
 
+    ' Amounts go into the SQL with a decimal point whatever the culture of the machine.
+    Private Function PreparaStr(ByVal decValor As Decimal) As String
+        Return PreparaStr(decValor.ToString(Globalization.CultureInfo.InvariantCulture))
+    End Function
+
     Private Sub Msg_Error()
 
         ' MsgErr is declared without a size, so it must hold at least eight elements before this

@@ -214,7 +214,7 @@ Partial Public Class frmMan_InstVta
     End Sub
 
     Private Sub Leer_NolPLu()
-        bolExisteEys = False
+        bolExistePlu = False
         strNolPlu = ""
         strNocPlu = ""
         Try
@@ -239,7 +239,7 @@ Partial Public Class frmMan_InstVta
                     Catch eErr As Exception
                         strDepto = ""
                     End Try
-                    bolExisteEys = True
+                    bolExistePlu = True
                 End If
             End If
         Catch eErr As Exception

@@ -147,7 +147,7 @@ Public Class frmSku_MenuPrincipal
         dtSKUDec.Columns.Add("PLU", GetType(String))
         dtSKUDec.Columns.Add("UPC Alterno", GetType(String))
         dtSKUDec.Columns.Add("TablaIVA", GetType(String))
-        dtSKUDec.Columns.Add("Q", GetType(String))
+        dtSKUDec.Columns.Add("Q", GetType(Integer))
 
         Dim item As Data.DataRow
 
@@ -404,6 +404,8 @@ Public Class frmSku_MenuPrincipal
         ' The comparison only runs when both the POS file and the SQL catalogue loaded.
         If GetData() = True Then
             CompareSKUvPLU()
+        Else
+            MsgBox(If(bolReadPOSB, "Error #1 Leyendo Base de Datos SKU" & vbCr & strError, "Error #1 Leyendo " & strPathPOSB))
         End If
 
     End Sub

@@ -38,7 +38,7 @@ Partial Class Service1
         '
         'Timer1
         '
-        Me.Timer1.Enabled = True
+        Me.Timer1.Enabled = False
         '
         'Service1
         '

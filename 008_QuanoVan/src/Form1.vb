@@ -92,6 +92,7 @@ Public Class Form1
                 Beep()
                 MessageBox.Show("Este sistema ya está en ejecución...", "Correo Electrónico NORVALIA", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Me.Close()
+                Exit Sub
             End If
         End If
         '----------------Instalar servicio --------------------------------
@@ -117,6 +118,7 @@ Public Class Form1
             MessageBox.Show("No localizó el archivo ss.dat" + Chr(13) + "Comuniquese a Norvalia...", "No autorizado", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.Close()
+            Exit Sub
         End If
         ' An empty mPswUsr means Leer_SsDat could not read or decrypt ss.dat, so this gets the
         ' same message as a missing file.
@@ -125,6 +127,7 @@ Public Class Form1
             MessageBox.Show("No localizó el archivo ss.dat" + Chr(13) + "Comuniquese a Norvalia...", "No autorizado", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.Close()
+            Exit Sub
         End If
         Dim datFecVal As Date
         Try
@@ -193,6 +196,7 @@ Public Class Form1
                     modMoratorio = decPor
                     modDocs = cmbNum.SelectedItem
                     modFirma = txtFir.Text.Trim
+                    modForPag = txtForFac.Text.Trim
                     modNom = txtCli.Text.Trim
                     modDom = txtDom.Text.Trim
                     modCol = txtCol.Text.Trim
@@ -209,6 +213,10 @@ Public Class Form1
                     ' Each dialog covers up to three notes. For example, 7 notes give dialogs for
                     ' 1-3, 4-6 and 7.
                     While intI <= intMax
+                        modDoc2 = ""
+                        modDoc3 = ""
+                        modFecVen2 = Nothing
+                        modFecVen3 = Nothing
                         If intI <= intMax Then
                             If rad1.Checked Then
                                 ' AddMonths keeps the day of month and clamps to month end. For
@@ -493,8 +501,8 @@ Public Class Form1
             Else
                 txtForFac.Text = "000"
             End If
+            txtLug.Focus()
         End If
-        txtLug.Focus()
     End Sub
     Private Sub txtForFac_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtForFac.KeyPress
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
@@ -545,7 +553,7 @@ Public Class Form1
                 txtEmp.Text = ""
             End Try
             Try
-                decPor = CInt(strInteres)
+                decPor = CDec(strInteres)
             Catch myerror As Exception
                 decPor = 0.0
             End Try
@@ -615,7 +623,7 @@ Public Class Form1
             txtForFac.Text = strForPag
             objStreamReader.Close()
         Catch myerror As Exception
-            objStreamReader.Close()
+            If objStreamReader IsNot Nothing Then objStreamReader.Close()
         End Try
     End Sub
     Private Sub Grabar_Prm()
@@ -623,7 +631,7 @@ Public Class Form1
         ChDir(strPath)
         Try
             Dim objEncriptado As Object
-            Dim objStreamWriter As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(strPrm, False)
+            objStreamWriter = My.Computer.FileSystem.OpenTextFileWriter(strPrm, False)
             If rad1.Checked Then
                 strMet = "0"
             Else
@@ -649,7 +657,7 @@ Public Class Form1
             strMetodo = strMet + StrDup(1 - Len(strMet), Chr(32))
             strPagares = cmbNum.SelectedItem.ToString.Trim + StrDup(2 - Len(cmbNum.SelectedItem.ToString.Trim), Chr(32))
             strImp = strStaImp + StrDup(1 - Len(strStaImp), Chr(32))
-            strForPag += StrDup(3 - Len(strForPag), Chr(32))
+            strForPag = txtForFac.Text.Trim + StrDup(3 - Len(txtForFac.Text.Trim), Chr(32))
             Dim strMens1 As String = ""
             strMens1 += strEmpresa
             strMens1 += strDlls
@@ -666,7 +674,7 @@ Public Class Form1
             objStreamWriter.WriteLine(objEncriptado.ToString())
             objStreamWriter.Close()
         Catch myerror As Exception
-            objStreamWriter.Close()
+            If objStreamWriter IsNot Nothing Then objStreamWriter.Close()
         End Try
     End Sub
     ''' <summary>
@@ -677,7 +685,7 @@ Public Class Form1
         ChDir(strPath)
         Try
             Dim objEncriptado As Object
-            Dim objStreamWriter As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(strPrm, False)
+            objStreamWriter = My.Computer.FileSystem.OpenTextFileWriter(strPrm, False)
             strEmpresa = "SISTEMAS NORVALIA SA DE CV"
             strDlls = "1"
             strMoneda = "USD"
@@ -711,7 +719,7 @@ Public Class Form1
             objStreamWriter.WriteLine(objEncriptado.ToString())
             objStreamWriter.Close()
         Catch myerror As Exception
-            objStreamWriter.Close()
+            If objStreamWriter IsNot Nothing Then objStreamWriter.Close()
         End Try
     End Sub
     ''' <summary>
@@ -795,7 +803,7 @@ Public Class Form1
             mstrUrl = "http://" + mPswUsr + ":" + mPswDoc + "@" + mSvr
             objStreamReader.Close()
         Catch myerror As Exception
-            objStreamReader.Close()
+            If objStreamReader IsNot Nothing Then objStreamReader.Close()
         End Try
     End Sub
 

@@ -23,6 +23,7 @@ Module Module1
     Public modCol As String
     Public modCiu As String
     Public modFirma As String
+    Public modForPag As String
     Public modAv1 As String
     Public modDom1 As String
     Public modCol1 As String
@@ -40,7 +41,7 @@ Module Module1
     Public modFecVen3 As Date
     Public modImporte As Decimal
     Public modDocs As Integer
-    Public modMoratorio As Integer
+    Public modMoratorio As Decimal
     Public modRep As Integer
     Public modNumPag As Integer
 

@@ -22,7 +22,7 @@ Partial Public Class frmPag_ImpReportes
     Dim strPagare As String
     Dim strPF As String
     Dim strDirSie As String = "\Grupo Ejemplo"
-    Dim strDirUti As String = "\Utilerias Ejemplo\Utilerias de Base de Datos SQL\"
+    Dim strDirUti As String = "\Utilerias NORVALIA\Utilerias de Base de Datos SQL\"
 
     Private Sub frmCnt_ImpReportes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Detecta si tiene o no el carpetas Archivos de programa (x86)
@@ -58,11 +58,11 @@ Partial Public Class frmPag_ImpReportes
                 Try
                     If modNumPag = 1 Then
                         ' strDirUti begins and ends with a backslash, so this gives e.g.
-                        ' "<ProgramFiles>\Utilerias Ejemplo\...\Reps\1Pagare000.rpt". modNumPag =
+                        ' "<ProgramFiles>\Utilerias NORVALIA\...\Reps\1Pagare000.rpt" for format 000. modNumPag =
                         ' 1 picks the "1" variant.
-                        strPagare = strPF & strDirUti & "Reps\1Pagare000.rpt"
+                        strPagare = strPF & strDirUti & "Reps\1Pagare" & modForPag & ".rpt"
                     Else
-                        strPagare = strPF & strDirUti & "Reps\Pagare000.rpt"
+                        strPagare = strPF & strDirUti & "Reps\Pagare" & modForPag & ".rpt"
                     End If
                     cyrReporte2.Load(strPagare)
                     ' Each name must match a parameter defined in the .rpt; an unknown name throws

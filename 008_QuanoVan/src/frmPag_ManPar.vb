@@ -13,7 +13,7 @@ Public Class frmPag_ManPar
     Dim strPathCalc As String
     Dim strPf As String 'Program files
     Dim strDirSie As String = "\Contoso"
-    Dim strDirUti As String = "\Utilerias Contoso"
+    Dim strDirUti As String = "\Utilerias NORVALIA"
     Dim strDoc1 As String
     Dim strDoc2 As String
     Dim strDoc3 As String
@@ -83,7 +83,7 @@ Public Class frmPag_ManPar
 
     Private Sub txtPor_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPor.KeyPress
         ' Enter, Tab and Esc are swallowed as characters. Enter is acted on in KeyDown.
-        If ((e.KeyChar = ControlChars.Cr) Or (e.KeyChar = ControlChars.Tab) Or (e.KeyChar = ControlChars.Esc)) Then
+        If ((e.KeyChar = ControlChars.Cr) Or (e.KeyChar = ControlChars.Tab) Or (e.KeyChar = Chr(27))) Then
             e.Handled = True
         Else
             ' Digits, '.' and '-' are let through in any order, so malformed text is resolved by
@@ -121,7 +121,7 @@ Public Class frmPag_ManPar
     End Sub
 
     Private Sub txtForFac_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtForFac.KeyPress
-        If ((e.KeyChar = ControlChars.Cr) Or (e.KeyChar = ControlChars.Tab) Or (e.KeyChar = ControlChars.Esc)) Then
+        If ((e.KeyChar = ControlChars.Cr) Or (e.KeyChar = ControlChars.Tab) Or (e.KeyChar = Chr(27))) Then
             e.Handled = True
         Else
             If (Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar)) Then

@@ -102,6 +102,8 @@ Public Class Form1
                 Line = m_Process.StandardOutput.ReadLine()
             End While
         Catch
+            ' wget writes its progress to the error stream: it is all shown before the form closes.
+            m_ErrorThread.Join()
             AddText(String.Format("""{0}""               ", m_Process.StartInfo.FileName))
         End Try
         ' Only the output thread closes the form, once wget's standard output ends.
@@ -113,10 +115,10 @@ Public Class Form1
 
         Try
             While Line.Length >= 0
-                Line = m_Process.StandardError.ReadLine
                 If Line.Length > 0 Then
                     AddText(Line)
                 End If
+                Line = m_Process.StandardError.ReadLine
             End While
         Catch
             AddText(String.Format("""{0}""               ", m_Process.StartInfo.FileName))

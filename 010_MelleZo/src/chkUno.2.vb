@@ -67,7 +67,7 @@ Partial Public Class chkUno
 
         mPathUrl = "http://" & mSvr
 
-        Instalar_SsDat()
+        ActualizaSsDat.Instalar_SsDat()
 
         Leer_SsDat()
 
@@ -269,6 +269,7 @@ Partial Public Class chkUno
     Private Sub tsbIni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbIni.Click
         ' Resetting the message also clears the recipient and attachment totals.
         Carga_FormatoCdx()
+        Carga_FormatoCdx2()
         lblTotCor.Text = ""
         lblTotAdj.Text = ""
         txtAsunto.Focus()

@@ -134,6 +134,7 @@ Partial Public Class chkUno
                 For intJ = 0 To davCdx3.Count - 1
                     dr4 = dasCdx3.Tables("tblCdx3").Rows(intJ)
                     strGpoX = dr4("aGpo")
+                    strTipX = dr4("aTip").ToString
                     strCveX = dr4("aCve")
                     strNomX = dr4("aNom")
                     strEmaX = dr4("aEma")
@@ -215,11 +216,47 @@ Partial Public Class chkUno
     End Sub
 
     Private Sub EmpleadosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmpleadosToolStripMenuItem.Click
-
+        modClaveEmp = ""
+        Dim frmMail_ConEmp As New frmMail_ConEmp
+        frmMail_ConEmp.ShowDialog()
+        If modClaveEmp = "" Then
+            txtAsunto.Focus()
+        Else
+            intSel = 3
+            Leer_Cve()
+            If bolExisteCve Then
+                If Len(strEmaX) > 0 Then
+                    If Valida_ExisteEnGrid() Then
+                    Else
+                        Registra_EnGrid()
+                    End If
+                End If
+            End If
+            btnAgr.Focus()
+        End If
+        Habilita_btnEnviar()
     End Sub
 
     Private Sub SociosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SociosToolStripMenuItem.Click
-
+        modClaveSoc = ""
+        Dim frmMail_ConSoc As New frmMail_ConSoc
+        frmMail_ConSoc.ShowDialog()
+        If modClaveSoc = "" Then
+            txtAsunto.Focus()
+        Else
+            intSel = 4
+            Leer_Cve()
+            If bolExisteCve Then
+                If Len(strEmaX) > 0 Then
+                    If Valida_ExisteEnGrid() Then
+                    Else
+                        Registra_EnGrid()
+                    End If
+                End If
+            End If
+            btnAgr.Focus()
+        End If
+        Habilita_btnEnviar()
     End Sub
 
     Private Sub cmsInsOtr_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmsInsOtr.Click
@@ -330,6 +367,7 @@ Partial Public Class chkUno
                     Catch ex As Exception
                         strGpoX = ""
                     End Try
+                    strTipX = dr4("aTip").ToString
                     Try
                         strCveX = dr4("aCve").Trim
                     Catch ex As Exception
@@ -381,7 +419,7 @@ Partial Public Class chkUno
         intMax = davCdx.Count
         Parametros_ProgressBar()
 
-        strArch = "C:\SybeDex\Varios\ResultadoCorreo.csv"
+        strArch = Mid(CurDir(), 1, 2) & "\SierraDocs\Varios\ResultadoCorreo.csv"
         ' Removes the previous report. The error raised when the file does not exist is ignored.
         Try : Kill(strArch) : Catch ex As Exception : End Try
 

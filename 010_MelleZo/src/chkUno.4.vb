@@ -141,10 +141,14 @@ Partial Public Class chkUno
             'Inicializamos
             strGpoX = "" : strTipX = "" : strCveX = "" : strNomX = "" : strEmaX = ""
             strCveGpo = ""
+            strCCX = ""
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
+            ' Employees are in the payroll database and partners in the partners database.
+            If intSel = 3 Then cnnBDOpe.ConnectionString = modstrcnnBDNom
+            If intSel = 4 Then cnnBDOpe.ConnectionString = modstrcnnBDCsd
             cnnBDOpe.Open()
-            ' intSel picks the table: 0 clients, 1 suppliers, 2 others. The same number is stored
-            ' as text in strTipX.
+            ' intSel picks the table: 0 clients, 1 suppliers, 2 others, 3 employees, 4 partners.
+            ' The same number is stored as text in strTipX.
             Select Case intSel
                 Case 0 'Cliente
                     'Buscamos registro
@@ -155,8 +159,14 @@ Partial Public Class chkUno
                 Case 2 'Otros
                     'Buscamos registro
                     strCve = "SELECT * FROM OpeOtr WHERE OpeOtr_Cve = " & PreparaStr(modClaveOtr)
+                Case 3 'Empleados
+                    strCve = "SELECT NomEmp_Gpo, NomEmp_Nom, NomEmp_ApePat, NomEmp_ApeMat, NomEmp_Ema FROM NomEmp WHERE NomEmp_Cve = @Cve"
+                Case 4 'Socios
+                    strCve = "SELECT CsdSoc_Gpo, CsdSoc_Nom, CsdSoc_Ema FROM CsdSoc WHERE CsdSoc_Cve = @Cve"
             End Select
             cmdCve = New SqlCommand(strCve, cnnBDOpe)
+            If intSel = 3 Then cmdCve.Parameters.AddWithValue("@Cve", modClaveEmp)
+            If intSel = 4 Then cmdCve.Parameters.AddWithValue("@Cve", modClaveSoc)
 
             dapCve.SelectCommand = New SqlCommand(strCve, cnnBDOpe)
             darCve = cmdCve.ExecuteReader()
@@ -261,6 +271,18 @@ Partial Public Class chkUno
                             Catch ed As Exception
                                 strCCX = ""
                             End Try
+                            bolExisteCve = True
+
+                        Case 3, 4 'Empleados, Socios
+                            'Grupo, tipo y clave
+                            If Not darCve.IsDBNull(0) Then strGpoX = darCve.GetString(0).Trim
+                            strTipX = intSel.ToString
+                            strCveX = IIf(intSel = 3, modClaveEmp, modClaveSoc)
+                            'Nombre (el de un empleado lleva sus apellidos) y correo
+                            For intJ = 1 To darCve.FieldCount - 2
+                                If Not darCve.IsDBNull(intJ) Then strNomX = (strNomX & " " & darCve.GetString(intJ).Trim).Trim
+                            Next
+                            If Not darCve.IsDBNull(darCve.FieldCount - 1) Then strEmaX = darCve.GetString(darCve.FieldCount - 1).Trim
                             bolExisteCve = True
                     End Select
                 End If
@@ -425,6 +447,9 @@ Partial Public Class chkUno
             Enviar_Email()
         End If
 
+        ' The send is logged in OpeEnv when the last message went out.
+        If bolInter Then Grabar_Mail()
+
         lblEnv.Visible = False
         PBar1.Visible = False
 
@@ -437,11 +462,10 @@ Partial Public Class chkUno
     End Sub
 
     Private Sub Verifica_Envio()
-        ' A batch goes out only when intBlock already equals nupNum.Value after a new address has
-        ' been joined, so each message carries nupNum.Value + 1 addresses. With 3, the fourth,
-        ' eighth and twelfth recipients each trigger a send of four. With 0, every recipient goes
-        ' alone.
-        If intBlock = nupNum.Value Then
+        ' intBlock counts the addresses already joined before this one, so a batch goes out when
+        ' this address makes nupNum.Value of them. With 3, the third, sixth and ninth recipients
+        ' each trigger a send of three. With 0, every recipient goes alone.
+        If intBlock + 1 >= nupNum.Value Then
             Enviar_Email()
             ' The list and the counter are cleared together, so intBlock is above zero exactly
             ' while strEmaXX holds unsent addresses. The check after the loop relies on this.

@@ -182,6 +182,7 @@ Partial Public Class chkUno
                         Case Else
                             bolSsl = True     'default value
                     End Select
+                    cmbSsl.SelectedIndex = IIf(bolSsl, 0, 1)
 
                     Try
                         mPtoSmtp = darOpe.GetString(97).Trim
@@ -249,11 +250,13 @@ Partial Public Class chkUno
     End Sub
 
     ''' <summary>
-    ''' Same load as Leer_Parametros, but on its own connection and without setting
-    ''' cmbSvr.SelectedIndex. That lets the index-change handler call it without firing itself
-    ''' again.
+    ''' Same load as Leer_Parametros, but on its own connection, command and reader and without
+    ''' setting cmbSvr.SelectedIndex. That lets the index-change handler call it from inside
+    ''' Leer_Parametros without firing itself again or closing that reader.
     ''' </summary>
     Private Sub Leer_ParametrosSmtp()
+        Dim cmdOpe As SqlCommand = Nothing
+        Dim darOpe As SqlDataReader = Nothing
 
         Try
             '   Abre la conexión y define el objeto comando.
@@ -296,6 +299,7 @@ Partial Public Class chkUno
                         Case Else
                             bolSsl = True     'default value
                     End Select
+                    cmbSsl.SelectedIndex = IIf(bolSsl, 0, 1)
 
                     Try
                         mPtoSmtp = darOpe.GetString(97).Trim

@@ -71,11 +71,11 @@ Partial Public Class frmMail_ConEmp
 
 
     ''' <summary>
-    ''' Closing without picking a row clears modClaveCli, so the calling screen sees no selection.
+    ''' Closing without picking a row clears modClaveEmp, so the calling screen sees no selection.
     ''' </summary>
     Private Sub frmMail_ConCli_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         If bolClose = False Then
-            modClaveCli = ""
+            modClaveEmp = ""
         End If
     End Sub
 
@@ -87,7 +87,7 @@ Partial Public Class frmMail_ConEmp
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 
-        modClaveCli = ""
+        modClaveEmp = ""
 
         ' bLoad stops the TextChanged handlers from filtering while the boxes are cleared, because
         ' the table is only filled afterwards by Exhibe_grid.

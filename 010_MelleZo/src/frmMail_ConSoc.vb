@@ -71,12 +71,12 @@ Public Class frmMail_ConSoc
     Dim strZonDes As String
     Dim strMsg As String
     ''' <summary>
-    ''' If the window closes any way other than picking a member, modClaveCli is reset to empty.
+    ''' If the window closes any way other than picking a member, modClaveSoc is reset to empty.
     ''' bolClose is set just before Me.Close on a pick.
     ''' </summary>
     Private Sub frmMail_ConCli_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         If Not bolClose Then
-            modClaveCli = ""
+            modClaveSoc = ""
         End If
     End Sub
 
@@ -91,7 +91,7 @@ Public Class frmMail_ConSoc
         ''Se intenta cargar la imagen
         Call claExhibeLogo.clase_ExhibeLogo()
         Me.PicLogo.Image = claExhibeLogo.clase_imgLogo
-        modClaveCli = ""
+        modClaveSoc = ""
         bLoad = True
         ''Filtros de grid
         Inicializar_Filtros()

@@ -194,7 +194,9 @@ Public Class Form1
                 MessageBox.Show("Este sistema ya está en ejecución...", _
                   "Timer para respladar Bases de Datos", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
+                DoClose = True
                 Me.Close()
+                Exit Sub
             End If
         End If
 
@@ -225,7 +227,9 @@ Public Class Form1
             MessageBox.Show("No localizó el archivo ss.dat" & Chr(13) & _
                             "Comuniquese a Sierra...", _
                   "No autorizado", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            DoClose = True
             Me.Close()
+            Exit Sub
         End If
 
         If mPswUsr = "" Then
@@ -233,7 +237,9 @@ Public Class Form1
             MessageBox.Show("No localizó el archivo ss.dat" & Chr(13) & _
                             "Comuniquese a Sierra...", _
                   "No autorizado", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            DoClose = True
             Me.Close()
+            Exit Sub
         End If
 
         Dim datFecVal As Date
@@ -250,6 +256,7 @@ Public Class Form1
             MessageBox.Show("La fecha de su computadora es incorrecta..." & Chr(13) & _
                             "Comuniquese a Sierra...", _
                   "No autorizado", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            DoClose = True
             Me.Close()
             Exit Sub
         End If
@@ -257,6 +264,7 @@ Public Class Form1
         Define_conexion()
 
         Validar_FormatoFecha()
+        If DoClose Then Exit Sub
 
         ' This runs after Validar_FormatoFecha, because bolAutFecha picks the label format. It
         ' runs before Leer_Parametros, which selects an entry by index.
@@ -282,6 +290,7 @@ Public Class Form1
         bolErrLicPc = claLicPc.bolLicPc
 
         If bolErrLicPc Then
+            DoClose = True
             Me.Close()
             Exit Sub
         End If
@@ -289,6 +298,7 @@ Public Class Form1
         'Lee licencia de cada Pc
         Me.Leer_mLicPc()
         If Not Me.bolExisteLicPc Then
+            DoClose = True
             Me.Close()
             Exit Sub
         End If
@@ -301,6 +311,7 @@ Public Class Form1
             "para operar en esta pc." & Chr(13) & _
             "La licencia de esta pc es " & mLicPc.ToString() & "", _
             "Sistema no autorizado ", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            DoClose = True
             Me.Close()
             Exit Sub
         End If
@@ -340,6 +351,7 @@ Public Class Form1
                             "El supervisor debe autorizarle opciones, " & Chr(13) & _
                             "en el Sistema de Seguridad.", "Status", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
+            DoClose = True
             Me.Close()
             Exit Sub
         End If
@@ -362,8 +374,7 @@ Public Class Form1
 
         Timer1.Enabled = True
 
-        datFec = TimeOfDay
-        strFec = datFec.ToShortTimeString
+        strFec = TimeOfDay.ToShortTimeString
 
 
         ' Carga_controles fills ctrlMenu, which Autoriza_Opciones indexes, so it runs first.
@@ -553,14 +564,15 @@ Public Class Form1
 
         'Asigna conexión a BDSeg
         modstrBDSEG = "BDSeg"
-        ' All connections log in as sa with the password from positions 41-50 of ss.dat.
+        ' All connections log in as sa with the password from positions 41-50 of ss.dat. Without
+        ' pooling no idle connection keeps BDSeg or BDBak in use when the backup detaches them.
         modstrCnnBDSEG = "Data Source=" & modSvrSql & ";" & _
             "User ID=sa;Password=" & modPswSql & ";" & _
-            "Initial Catalog=" & modstrBDSEG
+            "Initial Catalog=" & modstrBDSEG & ";POOLING=FALSE"
         modstrBDBak = "BDBak"
         modstrcnnBDBak = "Data Source=" & modSvrSql & ";" & _
                 "User ID=sa;Password=" & modPswSql & ";" & _
-                "Initial Catalog=" & modstrBDBak
+                "Initial Catalog=" & modstrBDBak & ";POOLING=FALSE"
 
         'Obtiene servidor
         Me.Asigna_modCnx()
@@ -659,6 +671,7 @@ Public Class Form1
             ("Modifique en configuracion regional y de idioma, para poder operar."), _
             "Error: Formato de fecha no permitido", System.Windows.Forms.MessageBoxButtons.OK, _
             System.Windows.Forms.MessageBoxIcon.Error)
+            DoClose = True
             Me.Close()
             Exit Sub
         End If
@@ -820,10 +833,7 @@ Public Class Form1
                     Me.Respaldar_BaseDeDatos()
 
                     If bolStatus Then
-                        ' The success status and its log entry are written before the database is
-                        ' reattached.
                         strSta = "1"
-                        Me.Actualiza_Status()
                         ' Copiar_BD may have turned strPath into a share path for the copy.
                         ' Calling Asignar_Sistema again restores the server-local folder in
                         ' strPath and rebuilds strConecBD, because sp_attach_db resolves file
@@ -837,8 +847,14 @@ Public Class Form1
                             strBdBak = strBdBak & " " & Mid(strBD, 3, 3)
                             intBd = intBd + 1
                         End If
+                        ' The success status and its log entry are written once the database
+                        ' (BDBak and BDSeg among them) is attached again.
+                        Me.Actualiza_Status()
                     Else
                         strSta = "0"
+                        ' A failed copy still attaches the database again.
+                        Me.Asignar_Sistema()
+                        Me.Adjuntar_BD()
                         Me.Actualiza_Seguridad()
                     End If
                 Else
@@ -1093,10 +1109,8 @@ Public Class Form1
                 Copiar_BD()
 
             Case 16
-                strBDDat = "BDAvt_Data.MDF"
-                strBDLog = "BDAvt_Log.LDF"
-                strPathBak = Mid(CurDir(), 1, 2) & "\SierraBDBak\Avt"
-
+                strBdML = "BDAvt"
+                Me.Asignar_strBd()
                 Copiar_BD()
 
             Case 17
@@ -1105,10 +1119,8 @@ Public Class Form1
                 Copiar_BD()
 
             Case 18
-                strBDDat = "BDAud_Data.MDF"
-                strBDLog = "BDAud_Log.LDF"
-                strPathBak = Mid(CurDir(), 1, 2) & "\SierraBDBak\Aud"
-
+                strBdML = "BDAud"
+                Me.Asignar_strBd()
                 Copiar_BD()
 
         End Select

@@ -199,6 +199,7 @@ Module Module1
     Public modPswSqlNew As String = "<SQL_PASSWORD>"
     Public modSa As String = "sa"
     Public modPathUrl As String = ""
+    Public modUrl As String
     ''' <summary>
     ''' These paths are drive-rooted the same way and are also computed only once.
     ''' </summary>

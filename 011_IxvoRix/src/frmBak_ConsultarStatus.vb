@@ -61,6 +61,10 @@ Public Class frmBak_ConsultarStatus
     Dim objStreamReader As StreamReader
     Dim strLinea As String
     Dim objDesencriptado
+    ' Vista y columnas de BakPrm (fecha, hora) que exhibe; 012_SieTmf las cambia para la transferencia.
+    Protected strVista As String = "vwBak"
+    Protected intColFec As Integer = 1
+    Protected intColHor As Integer = 2
 
     Public Sub New()
 
@@ -132,7 +136,7 @@ Public Class frmBak_ConsultarStatus
         Try
             cnnBDBak.ConnectionString = modstrcnnBDBak
             cnnBDBak.Open()
-            strCdx = "SELECT * FROM vwBak"
+            strCdx = "SELECT * FROM " & strVista
             'Asigna la instruccion al dataadapter
             dapCdx.SelectCommand = New SqlClient.SqlCommand(strCdx, cnnBDBak)
             dasCdx = New DataSet
@@ -216,7 +220,7 @@ Public Class frmBak_ConsultarStatus
                 If darPrm.Read Then
                     Try
                         ' A null or non-date value throws here, so today's date is shown instead.
-                        datFec = darPrm.GetDateTime(1)
+                        datFec = darPrm.GetDateTime(intColFec)
                     Catch ex As Exception
                         datFec = Today
                     End Try
@@ -224,7 +228,7 @@ Public Class frmBak_ConsultarStatus
                     Try
                         ' The text is converted to an index into the 96 hour entries; a
                         ' non-numeric or out-of-range value falls back to 24, which is 6:00 a.m.
-                        cmbHora.SelectedIndex = darPrm.GetString(2)
+                        cmbHora.SelectedIndex = darPrm.GetString(intColHor)
                     Catch ex As Exception
                         cmbHora.SelectedIndex = 24
                     End Try

@@ -175,7 +175,9 @@ Public Class Form1
             If Process.GetProcessesByName(Process.GetCurrentProcess().ProcessName).Length > 1 Then
                 Beep()
                 MessageBox.Show("Este sistema ya está en ejecución...", "Timer para transferir Bases de Datos", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                DoClose = True
                 Me.Close()
+                Exit Sub
             End If
         End If
 
@@ -204,7 +206,9 @@ Public Class Form1
             Beep()
             MessageBox.Show("No localizó el archivo ss.dat" & vbCr & "Comuniquese a Sierra..." _
                    , "No autorizado", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            DoClose = True
             Me.Close()
+            Exit Sub
         End If
         ' An empty mPswUsr means ss.dat was missing or unreadable, or decrypted to a line with a
         ' blank first field.
@@ -212,7 +216,9 @@ Public Class Form1
             Beep()
             MessageBox.Show("No localizó el archivo ss.dat" & vbCr & "Comuniquese a Sierra..." _
                    , "No autorizado", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            DoClose = True
             Me.Close()
+            Exit Sub
         End If
 
         ' If mFecVal does not parse as a date, today is used and the check passes. A clock set
@@ -227,6 +233,7 @@ Public Class Form1
             Beep()
             MessageBox.Show("La fecha de su computadora es incorrecta..." & vbCr & "Comuniquese a Sierra..." _
                    , "No autorizado", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            DoClose = True
             Me.Close()
             Exit Sub
         End If
@@ -236,6 +243,7 @@ Public Class Form1
 
         ' Must run before Carga_Anos, which reads bolAutFecha to pick the hour text format.
         Validar_FormatoFecha()
+        If DoClose Then Exit Sub
 
         ' cmbHora must be filled before Leer_Parametros sets SelectedIndex on it.
         Carga_Anos()
@@ -283,6 +291,7 @@ Public Class Form1
                             & "No está autorizado.  No tiene opciones asignadas." & vbCr _
                             & "El supervisor debe autorizarle opciones, " & vbCr _
                             & "en el Sistema de Seguridad.", "Status", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            DoClose = True
             Me.Close()
             Exit Sub
         End If
@@ -299,8 +308,7 @@ Public Class Form1
         NotifyIcon()
         Timer1.Enabled = True
 
-        datFec = TimeOfDay
-        strFec = datFec.ToShortTimeString
+        strFec = TimeOfDay.ToShortTimeString
 
         ' ctrlMenu must be filled before Autoriza_Opciones indexes it; otherwise its entries are
         ' Nothing.
@@ -309,8 +317,8 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Closing is cancelled and the form goes to the tray. DoClose is set only by mnuCerrar, so
-    ''' only that menu item ends the program.
+    ''' Closing is cancelled and the form goes to the tray. DoClose is set by mnuCerrar and by the
+    ''' start's failing checks, so only these end the program.
     ''' </summary>
     Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If Not DoClose Then
@@ -600,6 +608,7 @@ Public Class Form1
             "Error: Formato de fecha no permitido", _
             MessageBoxButtons.OK, _
             MessageBoxIcon.Error)
+            DoClose = True
             Me.Close()
         End If
     End Sub
@@ -757,8 +766,8 @@ Public Class Form1
                 ' The remote and local file name is the database name, an underscore, the date as
                 ' ddMMyyyy, and .zip, e.g. BDCnt_ddMMyyyy.zip.
                 strBKmmddaaaa = strBDz & "_" & strFecha & ".zip"    'Archivo con extension a transferir y descomprimir (bd_ddmmaa.zip)
-                modPathCarpPcHtp = "http://" & dr1("aSvr")
-                modPathSvrSieSqlHtp = strPath2
+                modPathCarpPcHtp = strPath2
+                modPathSvrSieSqlHtp = "http://" & dr1("aSvr")
                 Traer_archivos()
                 If Not bolErrTransf Then
                     strSta = "1"
@@ -1610,7 +1619,7 @@ Public Class Form1
             mstrUrl = "http://" & mPswUsr & ":" & mPswDoc & "@" & mSvr
             objStreamReader.Close()
         Catch ex As Exception
-            objStreamReader.Close()
+            If objStreamReader IsNot Nothing Then objStreamReader.Close()
         End Try
     End Sub
 #End Region

@@ -11,7 +11,7 @@ Public Class Form1
     Private strSqlSvr As String
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim frm As New frmSvr_AccesoSierra
+        Dim frm As New AccesoSierra
         frm.ShowDialog()
         ' The dialog is modal, so this check runs only after it closes.
         If Not CBool(modPassword) Then

@@ -1,0 +1,43 @@
+Imports CrystalDecisions.CrystalReports.Engine
+Imports CrystalDecisions.ReportSource
+Imports CrystalDecisions.Shared
+Imports System
+Imports System.ComponentModel
+
+''' <summary>
+''' Reporte tipificado sobre la plantilla incrustada cyrNotaVenta.rpt.
+''' </summary>
+Public Class cyrNotaVenta
+    Inherits ReportClass
+
+    Public Sub New()
+    End Sub
+
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "cyrNotaVenta.rpt"
+        End Get
+        Set
+            ' Do nothing
+        End Set
+    End Property
+
+    Public Overrides Property NewGenerator() As Boolean
+        Get
+            Return true
+        End Get
+        Set
+            ' Do nothing
+        End Set
+    End Property
+
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "TorvoVo.cyrNotaVenta.rpt"
+        End Get
+        Set
+            ' Do nothing
+        End Set
+    End Property
+
+End Class

@@ -1,0 +1,55 @@
+Option Strict Off
+Option Explicit On
+
+''' <summary>
+''' Variables globales del Sistema de Correo Electrónico que no declara Module1 (011_IxvoRix, ligado
+''' al proyecto): conexiones, logos, claves que regresan las consultas, reportes y servidor SMTP.
+''' </summary>
+Module modCorreo
+
+    'Conexiones (el nombre de cada base lleva licencia y año)
+    Public modstrBDOpe As String
+    Public modstrcnnBDOpe As String
+    Public modstrBDNom As String
+    Public modstrcnnBDNom As String
+    Public modstrBDCsd As String
+    Public modstrcnnBDCsd As String
+
+    'Logos
+    Public modLogoChico As String
+    Public modLogoGrande As String
+    Public modLogoSolo As String
+    Public modLogoSierra As String
+    Public modSierraNet As String
+
+    'Claves que regresan las formas de consulta
+    Public modClaveCli As String
+    Public modClavePrv As String
+    Public modClaveOtr As String
+    Public modClaveSoc As String
+    Public modClaveEmp As String
+    Public modClaveZon As String
+    Public modClaveIns As String
+
+    'Reportes
+    Public modRep As Integer
+    Public modStaRep As Integer
+    Public modStaRei As String
+    Public modFiltro As String
+    Public modGpo As String
+    Public modNomGpo As String
+    Public mDatTab As DataTable
+
+    'Servidor de correo saliente (OpePrm columnas 94 a 102)
+    Public mSvrSmtp As String
+    Public mCveSmtp As String
+    Public mSegSmtp As String
+    Public mPtoSmtp As String
+    Public mDeEmi As String
+    Public mPswEmi As String
+    Public mAsuEmi As String
+    Public mMsgEmi As String
+    Public mCopia As String
+    Public mFeRutSel As String
+
+End Module

@@ -1,0 +1,217 @@
+Imports System.Data.SqlClient
+Imports System.Globalization
+Imports System.IO.Compression
+Imports System.Reflection
+
+''' <summary>
+''' SieBkz (011) against the SQL stand-in on 127.0.0.1,1433 (BDAut holding the ss.dat line that
+''' 002's "SS" keeps, BDSeg, BDBak), Program Files in a temporary folder and the drive folders
+''' (SierraDocs, SierraBD, SierraBDBak, WinLic) under /t, the drive of a working folder in /tmp.
+''' No licence key is made: the start stops at its checks, and the backup begins behind them
+''' through Form1's own methods.
+''' </summary>
+Public Class IxvoRixTests
+    Implements IClassFixture(Of Entorno)
+
+    Public Class Entorno
+        Implements IDisposable
+        Public ReadOnly Sql As SqlStandIn = SqlStandIn.Start(1433, "BDAut=002_CreVer/sql/BDAut.sql",
+                                                             "BDSeg=011_IxvoRix/sql/BDSeg.sql", "BDBak=011_IxvoRix/sql/BDBak.sql")
+        Public ReadOnly Unidad As String
+        Public ReadOnly SsDat As String
+
+        Public Sub New()
+            Dim work = Path.Combine(Path.GetTempPath(), "ixvorix" & Guid.NewGuid().ToString("N"))
+            Dim pf = Path.Combine(work, "PF")
+            Directory.CreateDirectory(Path.Combine(pf, "Utilerias SIERRA", "Utilerias de Base de Datos SQL"))
+            SsDat = Path.Combine(pf, "Utilerias SIERRA", "Utilerias de Base de Datos SQL", "ss.dat")
+            Directory.SetCurrentDirectory(work)
+            Unidad = work.Substring(0, 2)
+            Environment.SetEnvironmentVariable("processor_architecture", Nothing)
+            Environment.SetEnvironmentVariable("programfiles", pf)
+            Borrar()
+            Directory.CreateDirectory(Unidad & "/SierraDocs")
+            File.WriteAllText(Unidad & "/SierraDocs/sierra.txt", "")
+            CultureInfo.DefaultThreadCurrentCulture = New CultureInfo("es-MX")
+            ' 002's "SS" (behind its staff password) keeps the ss.dat line in BDAut.AutLic2.
+            Directory.CreateDirectory("/sqlserver.example/c/File Server")
+            Ui.Call(New CreVer.Form1(), "Crear_ssDat")
+        End Sub
+
+        Private Sub Borrar()
+            For Each d In {"SierraDocs", "SierraBD", "SierraBDBak", "WinLic"}
+                If Directory.Exists(Unidad & "/" & d) Then Directory.Delete(Unidad & "/" & d, True)
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Sql.Dispose()
+            Borrar()
+        End Sub
+    End Class
+
+    Private ReadOnly e As Entorno
+    Private ReadOnly sql As SqlStandIn
+    Private Shared ReadOnly Modulo As Type = GetType(IxvoRix.Form1).Assembly.GetType("IxvoRix.Module1")
+
+    Public Sub New(entorno As Entorno)
+        e = entorno
+        sql = e.Sql
+        Threading.Thread.CurrentThread.CurrentCulture = New CultureInfo("es-MX")
+        File.WriteAllText(e.Unidad & "/SierraDocs/SqlServer.txt", sql.Server & vbCrLf)
+    End Sub
+
+    Private Shared Function Glob(nombre As String) As Object
+        Return Modulo.GetField(nombre, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Nothing)
+    End Function
+
+    Private Shared Sub Glob(nombre As String, valor As Object)
+        Modulo.GetField(nombre, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).SetValue(Nothing, valor)
+    End Sub
+
+    ''' <summary>Starts the program as its start does; a check that ends it leaves the form disposed.</summary>
+    Private Function Arrancar() As IxvoRix.Form1
+        Ui.Messages.Clear()
+        Dim frm As New IxvoRix.Form1()
+        Try
+            Ui.Open(frm)
+        Catch ex As ObjectDisposedException
+            ' Mono's Show goes on with the form the Load has closed.
+        End Try
+        Return frm
+    End Function
+
+    Private Function Consulta(catalogo As String, query As String) As List(Of Object())
+        Dim filas As New List(Of Object())
+        Using cnn As New SqlConnection(sql.ConnectionString(catalogo))
+            cnn.Open()
+            Using cmd As New SqlCommand(query, cnn), rd = cmd.ExecuteReader()
+                While rd.Read()
+                    Dim v(rd.FieldCount - 1) As Object
+                    rd.GetValues(v)
+                    filas.Add(v)
+                End While
+            End Using
+        End Using
+        Return filas
+    End Function
+
+    <Fact>
+    Public Sub SinSsDatNoArranca()
+        File.Delete(e.Unidad & "/SierraDocs/SqlServer.txt")   ' no server to install it from
+        File.Delete(e.SsDat)
+        Dim frm = Arrancar()
+        Assert.True(frm.IsDisposed)
+        Assert.Equal(1, Ui.Messages.Count)
+        Assert.Contains("No localizó el archivo ss.dat", Ui.Messages(0))
+    End Sub
+
+    <Fact>
+    Public Sub SsDatInstaladoSeLeeConLeerSsDat()
+        File.Delete(e.SsDat)
+        Dim frm As New IxvoRix.Form1()
+        dllActualizaSsDat.claActSsDat.Instalar_SsDat()
+        Assert.True(File.Exists(e.SsDat))
+        frm.GetType().GetField("strPF", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(frm, Environment.GetEnvironmentVariable("programfiles"))
+        Ui.Call(frm, "Leer_SsDat")
+        ' 002's fields as its form proposes them, and its date
+        Assert.Equal("ORION", Glob("mPswUsr"))
+        Assert.Equal("CLAVESQL", Glob("mPswSql"))
+        Assert.Equal(Today.ToShortDateString, Glob("mFecVal"))
+    End Sub
+
+    <Fact>
+    Public Sub SinLicenciaDeLaPcNoArranca()
+        Dim frm = Arrancar()
+        Assert.True(frm.IsDisposed)
+        Assert.Contains(Ui.Messages, Function(m) m.Contains("LicPc.key"))
+        Assert.DoesNotContain(Ui.Messages, Function(m) m.Contains("No localizó el archivo ss.dat"))
+        Assert.DoesNotContain(Ui.Messages, Function(m) m.Contains("no está autorizado"))
+    End Sub
+
+    <Fact>
+    Public Sub LicenciaDeOtraPcNoArranca()
+        ' A PC licence that none of this PC's network adapters gives.
+        CType(Ui.Field(New IxvoRix.Form1(), "claLicMacAdrVista"), Object).Licencia_MacAdrVista()
+        Dim propias = CType(Glob("modLicMacAdr"), String())
+        Dim ajena = Enumerable.Range(0, 1000).Select(Function(i) i.ToString("000000")).First(Function(l) Not propias.Contains(l))
+        Directory.CreateDirectory(e.Unidad & "/WinLic")
+        File.WriteAllText(e.Unidad & "/WinLic/LicPc.key", New IxvoRix.EncDecMD5().EncryptPassword(ajena) & vbCrLf)
+        Try
+            Dim frm = Arrancar()
+            Assert.True(frm.IsDisposed)
+            Assert.Equal(ajena, Glob("mLicPc"))
+            Assert.DoesNotContain(Ui.Messages, Function(m) m.Contains("LicPc.key") OrElse m.Contains("no está autorizado"))
+        Finally
+            File.Delete(e.Unidad & "/WinLic/LicPc.key")
+        End Try
+    End Sub
+
+    ''' <summary>Puts a catalog where SQL Server keeps it: &lt;drive&gt;\SierraBD\&lt;Sis&gt;\&lt;name&gt;_Data.MDF and _Log.LDF.</summary>
+    Private Sub Colocar(bd As String, sis As String)
+        Dim carpeta = e.Unidad & "/SierraBD/" & sis
+        Directory.CreateDirectory(carpeta)
+        Using cnn As New SqlConnection(sql.ConnectionString("master"))
+            cnn.Open()
+            Using cmd As New SqlCommand("EXEC sp_detach_db '" & bd & "'", cnn)
+                cmd.ExecuteNonQuery()
+            End Using
+            File.Move(Path.Combine(sql.DataDir, bd & ".mdf"), carpeta & "/" & bd & "_Data.MDF")
+            File.WriteAllText(carpeta & "/" & bd & "_Log.LDF", "")
+            Using cmd As New SqlCommand("EXEC sp_attach_db '" & bd & "', '" & carpeta & "/" & bd & "_Data.MDF', '" & carpeta & "/" & bd & "_Log.LDF'", cnn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RespaldoDeDosBasesDeDatos()
+        Colocar("BDSeg", "Seg")
+        Colocar("BDBak", "Bak")
+        Consulta("BDBak", "INSERT INTO BakBak VALUES ('01', 0, 'BDSeg', '000001', 24, 'SERVIDOR', '0') " &
+                          "INSERT INTO BakBak VALUES ('02', 8, 'BDBak', '000001', 24, 'SERVIDOR', '0')")
+        Dim bak = e.Unidad & "/SierraBDBak/Seg/Bak/"
+        Directory.CreateDirectory(bak)
+        File.WriteAllText(bak & "BDSeg_01012000.zip", "")
+        File.SetLastWriteTime(bak & "BDSeg_01012000.zip", Now.AddDays(-8))
+        File.WriteAllText(bak & "BDSeg_02012000.zip", "")
+        File.SetLastWriteTime(bak & "BDSeg_02012000.zip", Now.AddDays(-6))
+
+        ' Behind the start's checks: what its Load sets after them.
+        Dim frm As New IxvoRix.Form1()
+        Ui.WatchMessages()
+        Ui.Messages.Clear()
+        Ui.Call(frm, "Define_conexion")
+        Ui.Call(frm, "Validar_FormatoFecha")
+        Ui.Call(frm, "Carga_Anos")
+        Glob("modClaveUsuarioAcceso", "9111")
+        Glob("modNombreUsuarioAcceso", "SUPERVISOR RESPALDOS PROGRAMADOS")
+        Ui.Call(frm, "Leer_Parametros")
+        Ui.Call(frm, "Inicia_Proceso")
+
+        Assert.Empty(Ui.Messages)
+        Dim fecha = Today.ToString("ddMMyyyy")
+        For Each x In {({"BDSeg", "Seg"}), ({"BDBak", "Bak"})}
+            Using zip = ZipFile.OpenRead(e.Unidad & "/SierraBDBak/" & x(1) & "/Bak/" & x(0) & "_" & fecha & ".zip")
+                Assert.Equal({x(0) & "_Data.MDF", x(0) & "_Log.LDF"}, zip.Entries.Select(Function(z) z.FullName).OrderBy(Function(n) n))
+            End Using
+        Next
+        Assert.False(File.Exists(bak & "BDSeg_01012000.zip"))
+        Assert.True(File.Exists(bak & "BDSeg_02012000.zip"))
+        ' Both catalogs are attached again and say what the run did.
+        Assert.Equal({"1", "1"}, Consulta("BDBak", "SELECT BakBak_Sta FROM BakBak ORDER BY BakBak_Cve").Select(Function(f) CStr(f(0))))
+        Assert.Equal(Today, CDate(Consulta("BDBak", "SELECT BakPrm_Fec FROM BakPrm")(0)(0)))
+        Assert.Equal({"Bkz. Respaldo programado de Base de Datos BDBak", "Bkz. Respaldo programado de Base de Datos BDSeg"},
+                     Consulta("BDSeg", "SELECT SegBitacora_Act FROM SegBitacora WHERE SegBitacora_Tip = 'P' ORDER BY SegBitacora_Act").Select(Function(f) CStr(f(0))))
+
+        ' The tray menu's status form lists them.
+        Dim st = Ui.Open(New IxvoRix.frmBak_ConsultarStatus())
+        Assert.Equal("2", Ui.Field(st, "lblReg").Text)
+        Dim vista = CType(CType(Ui.Field(st, "GrdCdx"), DataGrid).DataSource, DataView)
+        Assert.Equal({"SI", "SI"}, vista.Cast(Of DataRowView).Select(Function(r) CStr(r("aSt2"))))
+        Assert.Equal("Seguridad", CStr(vista(0)("aDsis")))
+        Assert.Equal(Today.ToShortDateString, Ui.Field(st, "lblUltFec").Text)
+        st.Close()
+    End Sub
+
+End Class

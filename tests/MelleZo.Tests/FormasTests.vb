@@ -1,0 +1,124 @@
+Public Class FormasTests
+    Implements IClassFixture(Of BasesCorreo)
+
+    Private ReadOnly bd As BasesCorreo
+
+    Public Sub New(b As BasesCorreo)
+        bd = b
+        Ui.Messages.Clear()
+        Fallas.Clear()
+    End Sub
+
+    <Theory>
+    <InlineData("mnuAltCli", "frmMail_AltCli", "txtCli", "00004", "txtEma", "nuevo.cli@correo.example")>
+    <InlineData("mnuAltPrv", "frmMail_AltPrv", "txtPrv", "00002", "txtEma", "nuevo.prv@correo.example")>
+    <InlineData("mnuAltOtr", "frmMail_AltOtr", "txtCve", "00005", "txtEma", "nuevo.otr@correo.example")>
+    <InlineData("mnuAltEmp", "frmMail_AltEmp", "txtEmp", "00002", "txtEma", "nuevo.emp@correo.example")>
+    <InlineData("mnuAltSoc", "frmMail_AltSoc", "txtCli", "00002", "txtEma", "nuevo.soc@correo.example")>
+    <InlineData("mnuAltGpo", "frmMail_AltGpo", "txtCve", "003", "txtDesc", "Grupo nuevo")>
+    Public Sub LaAltaGrabaYAlReleerLaClaveMuestraLoGrabado(menu As String, forma As String, clave As String, valor As String, campo As String, dato As String)
+        Dim frm = AbrirChkUno()
+        Dim leido As String = Nothing
+        Try
+            Using AlAbrir(forma, Sub(f)
+                                     Pon(f, clave, valor)
+                                     Pon(f, campo, dato)
+                                     Ui.Click(f, "Grabar")
+                                     Assert.Equal("", Texto(f, campo))
+                                     Pon(f, clave, valor)
+                                     leido = Texto(f, campo)
+                                     f.Close()
+                                 End Sub)
+                Ui.Click(frm, menu)
+            End Using
+            Assert.Empty(Fallas)
+            Assert.Equal(dato, leido)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LaAgrupacionAgregaAlMiembroConSuCorreoYElEnvioPorGrupoLoToma()
+        Dim frm = AbrirChkUno()
+        Try
+            Using AlAbrir("frmMail_AltAgr", Sub(f)
+                                                Pon(f, "txtGpo", "009")
+                                                DirectCast(Ui.Field(f, "cmbTip"), ComboBox).SelectedIndex = 3
+                                                Pon(f, "txtCve", "00001")
+                                                Assert.Equal("Ana Perez Lopez", Texto(f, "txtNom"))
+                                                Ui.Click(f, "Grabar")
+                                                f.Close()
+                                            End Sub)
+                Ui.Click(frm, "mnuAltAgr")
+            End Using
+            Using AlAbrir("frmMail_ConAgr", Sub(f)
+                                                Pon(f, "txtNombre", "Agregados")
+                                                DirectCast(Ui.Field(f, "grdGpo"), DataGrid).CurrentRowIndex = 0
+                                                Ui.Call(f, "grdGpo_DoubleClick", f, EventArgs.Empty)
+                                            End Sub)
+                Ui.Click(frm, "btnAgr")
+            End Using
+            Assert.Empty(Fallas)
+            Assert.Equal({"ana@correo.example"}, Destinatarios(frm))
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    <Theory>
+    <InlineData("cmsInsprv", "frmMail_ConPrv", "Proveedor Uno", "prv@correo.example")>
+    <InlineData("cmsInsOtr", "frmMail_ConOtr", "Otro Uno", "otro@correo.example")>
+    <InlineData("EmpleadosToolStripMenuItem", "frmMail_ConEmp", "Ana", "ana@correo.example")>
+    <InlineData("SociosToolStripMenuItem", "frmMail_ConSoc", "Socio Uno", "socio@correo.example")>
+    Public Sub LaConsultaRegresaLaClaveYSuCorreoEntraALosDestinatarios(menu As String, forma As String, nombre As String, correo As String)
+        Dim frm = AbrirChkUno()
+        Try
+            Using AlAbrir(forma, Sub(f)
+                                     Pon(f, "txtNombre", nombre)
+                                     DirectCast(Ui.Field(f, "grdCli"), DataGrid).CurrentRowIndex = 0
+                                     Ui.Call(f, "grdCli_DoubleClick", f, EventArgs.Empty)
+                                 End Sub)
+                Ui.Click(frm, menu)
+            End Using
+            Assert.Empty(Fallas)
+            Assert.Equal({correo}, Destinatarios(frm))
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ElReporteDeClientesMuestraSusRenglones()
+        Dim frm = AbrirChkUno()
+        Dim reporte As String = Nothing
+        Try
+            Dim visor = AlAbrir("frmMail_ImpReportes", Sub(r)
+                                                           reporte = TextoDe(Ui.Field(r, "CrystalReportViewer1"))
+                                                           r.Close()
+                                                       End Sub)
+            Using AlAbrir("frmMail_ConCli", Sub(f)
+                                                Ui.Click(f, "tsImprimir")
+                                                f.Close()
+                                            End Sub)
+                Ui.Click(frm, "mnuRepCli")
+            End Using
+            visor.Dispose()
+            Assert.Empty(Fallas)
+            Assert.Contains("cyrMailCli.rpt", reporte)
+            Assert.Contains("Cliente Uno", reporte)
+            Assert.Contains("tres@correo.example", reporte)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Function TextoDe(c As Control) As String
+        For Each h As Control In c.Controls
+            If TypeOf h Is TextBox AndAlso h.Text <> "" Then Return h.Text
+            Dim t = TextoDe(h)
+            If t <> "" Then Return t
+        Next
+        Return ""
+    End Function
+End Class
