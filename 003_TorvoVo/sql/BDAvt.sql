@@ -246,7 +246,6 @@ CREATE TABLE AvtVod (
     AvtVod_Rcd varchar(5) NULL,
     AvtVod_Ptr varchar(5) NULL,
     AvtVod_Nol varchar(24) NULL,
-    AvtVod_GteCanc varchar(4) NULL,
     AvtVod_Spl varchar(3) NULL,
     AvtVod_MotCan varchar(1) NULL
 )

@@ -110,7 +110,7 @@ Partial Public Class frmMan_ConsultarNota
                 davPag = dasPag.Tables("tblPag").DefaultView
                 grdPag.DataSource = davPag
                 ' CurrentRowIndex is -1 when the grid has no rows, and then nothing is selected.
-                If grdPag.CurrentRowIndex <> -1 Then
+                If grdPag.CurrentRowIndex <> -1 AndAlso davPag.Count > 0 Then
                     grdPag.CurrentRowIndex = 0
                     grdPag.Select(0)
                 End If
@@ -149,12 +149,12 @@ Partial Public Class frmMan_ConsultarNota
         ' The grid moves to the last row to read the payment time, then goes back to the first row
         ' below.
         intReg = davPag.Count
-        If grdPag.CurrentRowIndex <> -1 Then
+        If grdPag.CurrentRowIndex <> -1 AndAlso davPag.Count > 0 Then
             grdPag.CurrentRowIndex = intReg - 1
             strHor2 = davPag.Item(grdPag.CurrentRowIndex)("aHor").ToString.Trim
             grdPag.UnSelect(grdPag.CurrentRowIndex)
         End If
-        If grdPag.CurrentRowIndex <> -1 Then
+        If grdPag.CurrentRowIndex <> -1 AndAlso davPag.Count > 0 Then
             grdPag.CurrentRowIndex = 0
             grdPag.Select(0)
         End If
@@ -166,7 +166,7 @@ Partial Public Class frmMan_ConsultarNota
         'Si hay registros asignamos datasource
         grdCta.DataSource = davCta
         'Si hay registros seleccionamos el primero del grid
-        If grdCta.CurrentRowIndex <> -1 Then
+        If grdCta.CurrentRowIndex <> -1 AndAlso davCta.Count > 0 Then
             grdCta.Select(0)
         End If
     End Sub
@@ -244,7 +244,7 @@ Partial Public Class frmMan_ConsultarNota
                 davCta = New DataView
                 davCta = dasCta.Tables("tabCta").DefaultView
                 grdCta.DataSource = davCta
-                If grdCta.CurrentRowIndex <> -1 Then
+                If grdCta.CurrentRowIndex <> -1 AndAlso davCta.Count > 0 Then
                     grdCta.CurrentRowIndex = 0
                     grdCta.Select(0)
                 End If

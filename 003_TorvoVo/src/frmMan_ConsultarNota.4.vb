@@ -68,6 +68,7 @@ Partial Public Class frmMan_ConsultarNota
 
         Leer_UrlSku()
         bLoad = False
+        ActiveControl = txtLoc
     End Sub
 
     ''' <summary>

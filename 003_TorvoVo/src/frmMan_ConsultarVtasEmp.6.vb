@@ -104,7 +104,7 @@ Partial Public Class frmMan_ConsultarVtasEmp
                 grdPlu.DataSource = davPlu
                 ' The first row is selected only when the grid has a current row, which avoids
                 ' selecting in an empty grid.
-                If grdPlu.CurrentRowIndex <> -1 Then
+                If grdPlu.CurrentRowIndex <> -1 AndAlso davPlu.Count > 0 Then
                     grdPlu.Select(0)
                 End If
             End If
@@ -170,7 +170,7 @@ Partial Public Class frmMan_ConsultarVtasEmp
                 davPag = New DataView
                 davPag = dasPag.Tables("tabPag").DefaultView
                 grdPag.DataSource = davPag
-                If grdPag.CurrentRowIndex <> -1 Then
+                If grdPag.CurrentRowIndex <> -1 AndAlso davPag.Count > 0 Then
                     grdPag.Select(0)
                 End If
             End If

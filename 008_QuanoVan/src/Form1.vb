@@ -39,7 +39,7 @@ Public Class Form1
     Dim datFec3 As Date
     Dim datTem As Date
     Dim strDirSie As String = "\Sistemas NORVALIA"
-    Dim strDirUti As String = "\Utilerias NORVALIA"
+    Dim strDirUti As String = "\Utilerias Norvalia"
     Dim frmReporte As New frmPag_ImpReportes
     Dim claImpTxt As New claseImporteAtexto
     Dim strPath As String

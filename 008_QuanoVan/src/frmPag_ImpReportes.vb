@@ -22,7 +22,7 @@ Partial Public Class frmPag_ImpReportes
     Dim strPagare As String
     Dim strPF As String
     Dim strDirSie As String = "\Grupo Ejemplo"
-    Dim strDirUti As String = "\Utilerias NORVALIA\Utilerias de Base de Datos SQL\"
+    Dim strDirUti As String = "\Utilerias Norvalia\Utilerias de Base de Datos SQL\"
 
     Private Sub frmCnt_ImpReportes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Detecta si tiene o no el carpetas Archivos de programa (x86)
@@ -58,7 +58,7 @@ Partial Public Class frmPag_ImpReportes
                 Try
                     If modNumPag = 1 Then
                         ' strDirUti begins and ends with a backslash, so this gives e.g.
-                        ' "<ProgramFiles>\Utilerias NORVALIA\...\Reps\1Pagare000.rpt" for format 000. modNumPag =
+                        ' "<ProgramFiles>\Utilerias Norvalia\...\Reps\1Pagare000.rpt" for format 000. modNumPag =
                         ' 1 picks the "1" variant.
                         strPagare = strPF & strDirUti & "Reps\1Pagare" & modForPag & ".rpt"
                     Else

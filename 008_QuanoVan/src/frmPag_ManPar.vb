@@ -13,7 +13,7 @@ Public Class frmPag_ManPar
     Dim strPathCalc As String
     Dim strPf As String 'Program files
     Dim strDirSie As String = "\Contoso"
-    Dim strDirUti As String = "\Utilerias NORVALIA"
+    Dim strDirUti As String = "\Utilerias Norvalia"
     Dim strDoc1 As String
     Dim strDoc2 As String
     Dim strDoc3 As String

@@ -625,7 +625,7 @@ Partial Public Class chkUno
 
     ''' <summary>
     ''' Looks for strEmaX among the recipients already in grdCdx and returns True on the first
-    ''' exact, case-sensitive match against the trimmed stored address. It walks the rows by moving
+    ''' exact, case-sensitive match against the trimmed stored address. It reads row intI and moves
     ''' grdCdx.CurrentRowIndex, so the grid's current row changes as a side effect. It uses the
     ''' field intI, so callers must not loop on intI themselves.
     ''' </summary>
@@ -637,7 +637,7 @@ Partial Public Class chkUno
         For intI = 0 To davCdx.Count - 1
             ' Only the stored value is trimmed. A strEmaX with surrounding spaces will not match
             ' and gets added as a new row.
-            strEmaA = davCdx.Item(grdCdx.CurrentRowIndex).Item("aEma").ToString.Trim
+            strEmaA = davCdx.Item(intI).Item("aEma").ToString.Trim
             If strEmaX = strEmaA Then Return True
             grdCdx.UnSelect(grdCdx.CurrentRowIndex)
             grdCdx.CurrentRowIndex = intI + 1

@@ -406,9 +406,9 @@ Partial Public Class chkUno
         For IntB = 0 To davCdx.Count - 1
             PBar1.PerformStep()
 
-            ' CurrentRowIndex moves in step with IntB, so it always points at the row of this
-            ' pass.
-            strEmaX = davCdx(grdCdx.CurrentRowIndex)("aEma").Trim
+            ' The row of this pass is read by IntB, the index CurrentRowIndex is moved in step
+            ' with (Mono's DataGrid can leave CurrentRowIndex at 0 once rows were added).
+            strEmaX = davCdx(IntB)("aEma").Trim
 
             Try
                 If Len(strEmaXX) = 0 Then
@@ -563,39 +563,39 @@ Partial Public Class chkUno
             bolInter = False
 
             ' The paths are read from the attachment list in row order, so the files appear in the
-            ' message in grid order.
+            ' message in grid order (by row index: Mono's DataGrid can keep CurrentRowIndex at 0).
             Select Case davCdx2.Count
                 Case 1
                     'Definir el attachment
                     grdCdx2.CurrentRowIndex = 0
-                    strPath0 = davCdx2(grdCdx2.CurrentRowIndex)("aRut")
+                    strPath0 = davCdx2(0)("aRut")
                 Case 2
                     'Definir el attachment
                     grdCdx2.CurrentRowIndex = 0
-                    strPath0 = davCdx2(grdCdx2.CurrentRowIndex)("aRut")
+                    strPath0 = davCdx2(0)("aRut")
                     grdCdx2.CurrentRowIndex = 1
-                    strPath1 = davCdx2(grdCdx2.CurrentRowIndex)("aRut")
+                    strPath1 = davCdx2(1)("aRut")
                 Case 3
                     'Definir el attachment
                     grdCdx2.CurrentRowIndex = 0
-                    strPath0 = davCdx2(grdCdx2.CurrentRowIndex)("aRut")
+                    strPath0 = davCdx2(0)("aRut")
                     grdCdx2.CurrentRowIndex = 1
-                    strPath1 = davCdx2(grdCdx2.CurrentRowIndex)("aRut")
+                    strPath1 = davCdx2(1)("aRut")
                     grdCdx2.CurrentRowIndex = 2
-                    strPath2 = davCdx2(grdCdx2.CurrentRowIndex)("aRut")
+                    strPath2 = davCdx2(2)("aRut")
                     Dim attachment1 As New System.Net.Mail.Attachment(strPath0)
                     Dim attachment2 As New System.Net.Mail.Attachment(strPath1)
                     Dim attachment3 As New System.Net.Mail.Attachment(strPath2)
                 Case 4
                     'Definir el attachment
                     grdCdx2.CurrentRowIndex = 0
-                    strPath0 = davCdx2(grdCdx2.CurrentRowIndex)("aRut")
+                    strPath0 = davCdx2(0)("aRut")
                     grdCdx2.CurrentRowIndex = 1
-                    strPath1 = davCdx2(grdCdx2.CurrentRowIndex)("aRut")
+                    strPath1 = davCdx2(1)("aRut")
                     grdCdx2.CurrentRowIndex = 2
-                    strPath2 = davCdx2(grdCdx2.CurrentRowIndex)("aRut")
+                    strPath2 = davCdx2(2)("aRut")
                     grdCdx2.CurrentRowIndex = 3
-                    strPath3 = davCdx2(grdCdx2.CurrentRowIndex)("aRut")
+                    strPath3 = davCdx2(3)("aRut")
                     Dim attachment1 As New System.Net.Mail.Attachment(strPath0)
                     Dim attachment2 As New System.Net.Mail.Attachment(strPath1)
                     Dim attachment3 As New System.Net.Mail.Attachment(strPath2)
@@ -603,15 +603,15 @@ Partial Public Class chkUno
                 Case 5
                     'Definir el attachment
                     grdCdx2.CurrentRowIndex = 0
-                    strPath0 = davCdx2(grdCdx2.CurrentRowIndex)("aRut")
+                    strPath0 = davCdx2(0)("aRut")
                     grdCdx2.CurrentRowIndex = 1
-                    strPath1 = davCdx2(grdCdx2.CurrentRowIndex)("aRut")
+                    strPath1 = davCdx2(1)("aRut")
                     grdCdx2.CurrentRowIndex = 2
-                    strPath2 = davCdx2(grdCdx2.CurrentRowIndex)("aRut")
+                    strPath2 = davCdx2(2)("aRut")
                     grdCdx2.CurrentRowIndex = 3
-                    strPath3 = davCdx2(grdCdx2.CurrentRowIndex)("aRut")
+                    strPath3 = davCdx2(3)("aRut")
                     grdCdx2.CurrentRowIndex = 4
-                    strPath4 = davCdx2(grdCdx2.CurrentRowIndex)("aRut")
+                    strPath4 = davCdx2(4)("aRut")
                     Dim attachment1 As New System.Net.Mail.Attachment(strPath0)
                     Dim attachment2 As New System.Net.Mail.Attachment(strPath1)
                     Dim attachment3 As New System.Net.Mail.Attachment(strPath2)

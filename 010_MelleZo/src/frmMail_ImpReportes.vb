@@ -5,7 +5,7 @@ Imports System.Data
 
 ''' <summary>
 ''' Muestra el reporte que pide la forma que la abre (modRep) con los renglones que ésta deja en
-''' modDataView y el filtro en modFiltro. Los formatos están en la carpeta Reportes del programa.
+''' modDataView y el filtro en modFiltro. Los formatos están en la carpeta Reportes junto al programa.
 ''' </summary>
 Public Class frmMail_ImpReportes
     Private cyrReporte As New ReportDocument
@@ -50,7 +50,7 @@ Public Class frmMail_ImpReportes
         End If
 
         Try
-            cyrReporte.Load(Application.StartupPath & "\Reportes\" & strReporte & ".rpt")
+            cyrReporte.Load(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reportes", strReporte & ".rpt"))
 
             davCdx = modDataView
             Convierte_DataView_en_Tabla()

@@ -69,7 +69,11 @@ Public Module Funciones
                                        End Function, True)
         cn.CreateFunction("space", Function(n As Long) New String(" "c, CInt(Math.Max(0, n))), True)
         cn.CreateFunction("sqlsrv_getdate", Function() TextoFecha(DateTime.Now), False)
-        cn.CreateFunction("sqlsrv_fecha", Function(v As Object) NormalizarFecha(v), True)
+        cn.CreateFunction("sqlsrv_fecha", Function(v As Object, dia As Long) As Object
+                                              Dim r = NormalizarFecha(v)
+                                              If dia = 1 AndAlso TypeOf r Is String Then Return CStr(r).Substring(0, 10) & " 00:00:00.000"
+                                              Return r
+                                          End Function, True)
         cn.CreateFunction(Of String, Object, Object, Object)("sqlsrv_convert", Function(t, v, estilo) Convertir(t, v, estilo), True)
         cn.CreateFunction("db_name", Function(id As Long) As Object
                                          Dim n = NombrePorId(id)
@@ -237,7 +241,9 @@ Public Class TipoColumna
 
     Public Shared Function Leer(decl As String) As TipoColumna
         If String.IsNullOrWhiteSpace(decl) Then Return Nothing
-        Dim s = decl.ToLowerInvariant().Replace(" ", "").Replace("""", "").Replace("[", "").Replace("]", "")
+        Dim s = decl.ToLowerInvariant().Trim()
+        If s.EndsWith(" text") AndAlso s.Contains("date") Then s = s.Substring(0, s.Length - 5)
+        s = s.Replace(" ", "").Replace("""", "").Replace("[", "").Replace("]", "")
         Dim args As String() = {}
         Dim p = s.IndexOf("("c)
         If p >= 0 Then

@@ -19,6 +19,9 @@ Public Class ColSalida
             ElseIf valores.Count > 0 AndAlso valores.All(Function(v) TypeOf v Is Long OrElse TypeOf v Is Double) Then
                 Dim escala = valores.Max(Function(v) (Decimal.GetBits(ADecimal(v))(3) >> 16) And 255)
                 c.Tipo = New TipoColumna With {.Nombre = "decimal", .Clase = "d", .Precision = 38, .Escala = Math.Min(escala, 10)}
+            ElseIf valores.Count > 0 AndAlso valores.All(Function(v) TypeOf v Is String AndAlso EsFecha(CStr(v))) Then
+                ' what the date functions give (GETDATE, DATEADD, CONVERT(datetime, ...))
+                c.Tipo = New TipoColumna With {.Nombre = "datetime", .Clase = "t"}
             ElseIf valores.Count > 0 AndAlso valores.All(Function(v) TypeOf v Is Byte()) Then
                 c.Tipo = New TipoColumna With {.Nombre = "varbinary", .Clase = "x", .Largo = 8000}
             Else
@@ -38,6 +41,11 @@ Public Class ColSalida
                 c.MaxBytes = If(c.Plp, 0, largo)
         End Select
         Return c
+    End Function
+
+    Private Shared Function EsFecha(s As String) As Boolean
+        Dim f As DateTime
+        Return s.Length = FORMATO_FECHA.Length AndAlso DateTime.TryParseExact(s, FORMATO_FECHA, Inv, DateTimeStyles.None, f)
     End Function
 
     Public Shared Function Texto(v As Object) As String

@@ -17,7 +17,7 @@ Public Module Servidor
     Public ReadOnly Cerrojo As New Object
     Public ReadOnly Catalogos As New Dictionary(Of String, Catalogo)(StringComparer.OrdinalIgnoreCase)
     Public ReadOnly Sesiones As New List(Of Sesion)
-    Public Const COLACION_CI As String = "SQLSRV_CI"
+    Public Const COLACION_CI As String = "SQLSRV_CI", COLACION_FECHA As String = "SQLSRV_FECHA"
     Private ReadOnly Cultura As CultureInfo = CultureInfo.InvariantCulture
 
     Private ReadOnly Property Indice As String
@@ -88,6 +88,11 @@ Public Module Servidor
     Public Function Abrir(archivo As String) As SqliteConnection
         Dim cn As New SqliteConnection("Data Source=" & archivo & ";Pooling=False")
         cn.Open()
+        cn.CreateCollation(COLACION_FECHA, Function(a As String, b As String) As Integer
+                                               Dim f1, f2 As DateTime
+                                               If LeerFecha(a, f1) AndAlso LeerFecha(b, f2) Then Return DateTime.Compare(f1, f2)
+                                               Return String.CompareOrdinal(a, b)
+                                           End Function)
         cn.CreateCollation(COLACION_CI, Function(a As String, b As String) String.Compare(a.TrimEnd(" "c), b.TrimEnd(" "c), Cultura, CompareOptions.IgnoreCase))
         Funciones.Registrar(cn)
         Using cmd = cn.CreateCommand()

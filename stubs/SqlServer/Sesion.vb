@@ -208,21 +208,37 @@ Public Class Sesion
         Dim tokDone = If(enProc, &HFF, &HFD)
         Dim sentencias = Dividir(Tokenizar(texto))
         Dim saltar = False, ultimoSi = True, fallo = False, mensaje As String = Nothing
-        For Each s In sentencias
-            If saltar Then saltar = False : Continue For
+        Dim k = -1
+        While k + 1 < sentencias.Count
+            k += 1
+            Dim s = sentencias(k)
+            If saltar Then
+                ' a skipped BEGIN ... END block is skipped whole
+                saltar = False
+                If EsBloque(s) Then
+                    Dim nivel = 0
+                    Do
+                        If EsBloque(sentencias(k)) Then nivel += 1
+                        If sentencias(k)(0).Es("END") Then nivel -= 1
+                        k += 1
+                    Loop While nivel > 0 AndAlso k < sentencias.Count
+                    k -= 1
+                End If
+                Continue While
+            End If
             Try
                 If s(0).Es("IF") Then
                     ultimoSi = Condicion(s.Skip(1).ToList(), parametros)
                     saltar = Not ultimoSi
-                    Continue For
+                    Continue While
                 End If
                 If s(0).Es("ELSE") Then
                     saltar = ultimoSi
                     If s.Count > 1 Then
-                        If saltar Then saltar = False : Continue For
+                        If saltar Then saltar = False : Continue While
                         s = s.Skip(1).ToList()
                     Else
-                        Continue For
+                        Continue While
                     End If
                 End If
                 Cmd = s(0).X.ToUpperInvariant()
@@ -240,17 +256,21 @@ Public Class Sesion
                 r.Done(tokDone, DONE_ERROR Or DONE_MORE, 0, 0)
                 fallo = True
                 mensaje = msg
-                Exit For
+                Exit While
             Finally
                 Desadjuntar()
             End Try
-        Next
+        End While
         If Not enProc Then r.Done(&HFD, If(fallo, DONE_ERROR, DONE_FINAL), 0, 0)
         If enProc Then
             r.U8(&H79) : r.I32(If(fallo, -6, 0))
             r.Done(&HFE, If(fallo, DONE_ERROR, DONE_FINAL), &HE0, 0)
         End If
         Return mensaje
+    End Function
+
+    Private Shared Function EsBloque(s As List(Of Tok)) As Boolean
+        Return s(0).Es("BEGIN") AndAlso (s.Count = 1 OrElse Not s(1).Es("TRAN", "TRANSACTION"))
     End Function
 
     Private Function MensajeSqlite(se As SqliteException, ByRef numero As Integer) As String
@@ -483,8 +503,12 @@ Public Class Sesion
             j += 1
         End While
         Dim tc = TipoColumna.Leer(tipoTxt)
-        If tc IsNot Nothing AndAlso (tc.Clase = "t" OrElse tc.Clase = "dt") Then fechas.Add(col.X)
+        If tc IsNot Nothing AndAlso (tc.Clase = "t" OrElse tc.Clase = "dt") Then fechas.Add(col.X & If(tc.Clase = "dt", "|", ""))
         Dim sql = col.Sql() & " " & tipoTxt
+        If tc IsNot Nothing AndAlso (tc.Clase = "t" OrElse tc.Clase = "dt") Then
+            ' dates are kept as text (TEXT affinity) and compared as dates: '20120101' = '2012-01-01'
+            sql = col.Sql() & " " & tc.Nombre & " text COLLATE " & COLACION_FECHA
+        End If
         If tc IsNot Nothing AndAlso tc.EsTexto Then sql &= " COLLATE " & COLACION_CI
         If resto.Count > 0 Then sql &= " " & Reescribir(Limpiar(resto), Me)
         If esIdentidad Then
@@ -533,9 +557,11 @@ Public Class Sesion
 
     Private Sub TriggersFecha(prefijo As String, tabla As String, fechas As List(Of String))
         Dim q = """" & tabla.Replace("""", """""") & """"
-        For Each c In fechas
+        For Each cf In fechas
+            ' a date column (marked "|") keeps the day only
+            Dim c = cf.TrimEnd("|"c)
             Dim qc = """" & c & """"
-            Dim cuerpo = " FOR EACH ROW WHEN NEW." & qc & " IS NOT NULL BEGIN UPDATE " & q & " SET " & qc & " = sqlsrv_fecha(NEW." & qc & ") WHERE rowid = NEW.rowid; END"
+            Dim cuerpo = " FOR EACH ROW WHEN NEW." & qc & " IS NOT NULL BEGIN UPDATE " & q & " SET " & qc & " = sqlsrv_fecha(NEW." & qc & ", " & If(cf.EndsWith("|"), 1, 0) & ") WHERE rowid = NEW.rowid; END"
             EjecutarSimple("CREATE TRIGGER " & prefijo & """__fi_" & tabla & "_" & c & """ AFTER INSERT ON " & q & cuerpo)
             EjecutarSimple("CREATE TRIGGER " & prefijo & """__fu_" & tabla & "_" & c & """ AFTER UPDATE OF " & qc & " ON " & q & cuerpo)
         Next
@@ -690,7 +716,7 @@ Public Class Sesion
         Dim res As New Resultado
         Using cmd = c.CreateCommand()
             cmd.CommandText = sql
-            For Each v In toks.Where(Function(t) t.T = "v"c AndAlso Not t.X.StartsWith("@@")).Select(Function(t) t.X).Distinct()
+            For Each v In toks.Where(Function(t) t.T = "v"c AndAlso Not t.X.StartsWith("@@")).Select(Function(t) t.X.ToLowerInvariant()).Distinct()
                 If Not parametros.ContainsKey(v.ToLowerInvariant()) Then Throw New SqlError(137, "Must declare the scalar variable """ & v & """.", 15)
                 cmd.Parameters.AddWithValue(v, Global.SqlServer.Parametros.ParaSqlite(parametros(v.ToLowerInvariant())))
             Next
@@ -700,7 +726,8 @@ Public Class Sesion
                     For k = 0 To rd.FieldCount - 1
                         ' an expression without an alias has no name, as in SQL Server
                         Dim n = rd.GetName(k)
-                        res.Nombres.Add(If(n.Contains("("c) OrElse n.Contains(" "c) AndAlso (k >= res.Declarados.Count OrElse res.Declarados(k) Is Nothing), "", n))
+                        Dim expr = k >= res.Declarados.Count OrElse res.Declarados(k) Is Nothing
+                        res.Nombres.Add(If(expr AndAlso (n = "" OrElse n.Contains("("c) OrElse n.Contains(" "c) OrElse Not (Char.IsLetter(n(0)) OrElse n(0) = "_"c)), "", n))
                     Next
                     While rd.Read()
                         Dim fila(rd.FieldCount - 1) As Object

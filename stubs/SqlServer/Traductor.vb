@@ -28,6 +28,7 @@ Public Class Tok
         Select Case T
             Case "q"c : Return """" & X.Replace("""", """""") & """"
             Case "s"c : Return "'" & X.Replace("'", "''") & "'"
+            Case "v"c : Return If(X.StartsWith("@@"), X, X.ToLowerInvariant())
             Case Else : Return X
         End Select
     End Function
@@ -119,21 +120,25 @@ Public Module Traductor
     End Function
 
     Private ReadOnly Iniciales As String() = {"INSERT", "DELETE", "UPDATE", "DROP", "ALTER", "EXEC", "EXECUTE", "TRUNCATE", "DBCC", "USE",
-        "PRINT", "DECLARE", "CREATE", "COMMIT", "ROLLBACK", "BEGIN", "IF", "ELSE", "SET", "SELECT", "GRANT", "RAISERROR"}
+        "PRINT", "DECLARE", "CREATE", "COMMIT", "ROLLBACK", "BEGIN", "END", "IF", "ELSE", "SET", "SELECT", "GRANT", "RAISERROR"}
 
     ''' <summary>Splits a batch into statements: at ';' and where a statement keyword begins.</summary>
     Public Function Dividir(toks As List(Of Tok)) As List(Of List(Of Tok))
         Dim r As New List(Of List(Of Tok))
         Dim act As New List(Of Tok)
         Dim prof = 0
-        Dim conSet = False, conCuerpo = False
+        Dim conSet = False, conCuerpo = False, casos = 0
         For Each t In toks
             If t.EsO(";") AndAlso prof = 0 Then
                 If act.Count > 0 Then r.Add(act)
                 act = New List(Of Tok) : conSet = False : conCuerpo = False
                 Continue For
             End If
-            If prof = 0 AndAlso act.Count > 0 AndAlso t.T = "w"c AndAlso Iniciales.Contains(t.X.ToUpperInvariant()) Then
+            ' CASE ... ELSE ... END inside a statement is no statement boundary
+            Dim enCaso = casos > 0 AndAlso t.Es("ELSE", "END")
+            If t.Es("CASE") Then casos += 1
+            If t.Es("END") AndAlso casos > 0 Then casos -= 1
+            If prof = 0 AndAlso act.Count > 0 AndAlso Not enCaso AndAlso t.T = "w"c AndAlso Iniciales.Contains(t.X.ToUpperInvariant()) Then
                 Dim k = act(0).X.ToUpperInvariant()
                 Dim ant = act(act.Count - 1)
                 Dim corta = True
@@ -148,6 +153,8 @@ Public Module Traductor
                         If k = "ALTER" Then corta = False
                 End Select
                 If k = "IF" AndAlso act.Count = 1 Then corta = False
+                ' WITH cte AS (...) SELECT|INSERT|UPDATE|DELETE: the CTE's statement
+                If k = "WITH" AndAlso Not conCuerpo AndAlso t.Es("SELECT", "INSERT", "UPDATE", "DELETE") Then corta = False : conCuerpo = True
                 If corta Then
                     r.Add(act)
                     act = New List(Of Tok) : conSet = False : conCuerpo = False
@@ -211,7 +218,7 @@ Public Module Traductor
     Private ReadOnly Renombres As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {
         {"ISNULL", "ifnull"}, {"SUBSTRING", "substr"}, {"LEFT", "sqlsrv_left"}, {"RIGHT", "sqlsrv_right"},
         {"GETDATE", "sqlsrv_getdate"}, {"CHARINDEX", "sqlsrv_charindex"}, {"CURRENT_TIMESTAMP", "sqlsrv_getdate()"},
-        {"NEWID", "lower(hex(randomblob(16)))"}}
+        {"NEWID", "lower(hex(randomblob(16)))"}, {"SCOPE_IDENTITY", "sqlsrv_identity"}}
 
     ''' <summary>Rewrites the tokens of a statement (or part of one) to SQLite text.</summary>
     Public Function Reescribir(toks As List(Of Tok), ctx As IContexto) As String

@@ -34,7 +34,10 @@ Public Class BasesCorreo
         Ejecuta("BDCsd", "INSERT INTO CsdSoc (CsdSoc_Cve, CsdSoc_Nom, CsdSoc_Gpo, CsdSoc_Ema) VALUES ('00001', 'Socio Uno', '001', 'socio@correo.example')",
                 "INSERT INTO CsdSoc (CsdSoc_Cve, CsdSoc_Nom, CsdSoc_Ema) VALUES ('00002', 'Socio Dos', 'socio2@correo.example')")
 
-        ' Las conexiones como las arma Form1_Load con la clave de licencia y el año.
+        ' Lo que Form1_Load toma de SS000000.key y las conexiones que arma con la clave y el año.
+        Global_("modClaveLicencia", "000001")
+        Global_("modNombreEmpresa", "Empresa de Prueba")
+        Global_("modAno", Ano)
         For Each bd In {"BDOpe", "BDNom", "BDCsd"}
             Global_("modstr" & bd, bd & "_000001_" & Ano)
             Global_("modstrcnn" & bd, "Data Source=" & Sql.Server & ";User ID=sa;Password=x;Initial Catalog=" & bd & "_000001_" & Ano & ";POOLING=FALSE")
@@ -89,6 +92,12 @@ Public Class BasesCorreo
     Public Sub Dispose() Implements IDisposable.Dispose
         Sql.Dispose()
     End Sub
+End Class
+
+''' <summary>Las pruebas de formas corren una tras otra sobre las mismas bases.</summary>
+<CollectionDefinition("Correo")>
+Public Class ColeccionCorreo
+    Implements ICollectionFixture(Of BasesCorreo)
 End Class
 
 Public Module Arranque

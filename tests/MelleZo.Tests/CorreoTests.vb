@@ -1,8 +1,8 @@
 Imports System.Net
 Imports System.Net.Sockets
 
+<Collection("Correo")>
 Public Class CorreoTests
-    Implements IClassFixture(Of BasesCorreo)
 
     Private ReadOnly bd As BasesCorreo
 

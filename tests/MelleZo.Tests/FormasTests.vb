@@ -1,5 +1,5 @@
+<Collection("Correo")>
 Public Class FormasTests
-    Implements IClassFixture(Of BasesCorreo)
 
     Private ReadOnly bd As BasesCorreo
 
@@ -7,6 +7,36 @@ Public Class FormasTests
         bd = b
         Ui.Messages.Clear()
         Fallas.Clear()
+    End Sub
+
+    <Fact>
+    Public Sub ElServidorDeCorreoGrabadoLoLeeLaVentanaPrincipal()
+        Dim frm = AbrirChkUno()
+        Try
+            Using AlAbrir("frmMail_Svr", Sub(f)
+                                             DirectCast(Ui.Field(f, "cmbSvr"), ComboBox).SelectedIndex = 5
+                                             Pon(f, "txtServidor", "smtp.prueba.example")
+                                             DirectCast(Ui.Field(f, "cmbSsl"), ComboBox).SelectedIndex = 1
+                                             Pon(f, "txtPuerto", "2525")
+                                             Pon(f, "txtDe", "yo@correo.example")
+                                             Pon(f, "txtPsw1", "secreto")
+                                             Pon(f, "txtPsw2", "secreto")
+                                             Pon(f, "txtAsunto", "Asunto guardado")
+                                             Ui.Click(f, "Grabar")
+                                         End Sub)
+                Ui.Click(frm, "mnuAltSvrSmtp")
+            End Using
+            Assert.Empty(Fallas)
+            Assert.Equal("Smtp.png", Texto(frm, "cmbSvr"))
+            Assert.Equal("smtp.prueba.example", Texto(frm, "txtServidor"))
+            Assert.Equal("No", Texto(frm, "cmbSsl"))
+            Assert.Equal("2525", Texto(frm, "txtPuerto"))
+            Assert.Equal("yo@correo.example", Texto(frm, "txtDe"))
+            Assert.Equal("secreto", Texto(frm, "txtPsw2"))
+            Assert.Equal("Asunto guardado", Texto(frm, "txtAsunto"))
+        Finally
+            frm.Dispose()
+        End Try
     End Sub
 
     <Theory>

@@ -45,10 +45,8 @@ Public Class PagaresTests
                 Ui.Click(crever, "btnSS")
                 crever.Close()
             End Using
-            Mensajes = String.Join(" | ", Ui.Messages)
         End Sub
 
-        Public Mensajes As String
         Public Sub Dispose() Implements IDisposable.Dispose
             Sql.Dispose()
         End Sub
@@ -67,17 +65,7 @@ Public Class PagaresTests
 
     Private Function Abrir() As QuanoVan.Form1
         Dim frm = Ui.Open(New QuanoVan.Form1())
-        Dim dbg = ""
-        Try
-            Using cnn As New System.Data.SqlClient.SqlConnection(ent.Sql.ConnectionString("BDAut"))
-                cnn.Open()
-                dbg = CStr(New System.Data.SqlClient.SqlCommand("SELECT AutLic2_Key FROM AutLic2 WHERE AutLic2_Cve = 'ssdat00000000'", cnn).ExecuteScalar().ToString())
-            End Using
-        Catch ex As Exception
-            dbg = ex.Message
-        End Try
-        dbg &= " / " & ent.Mensajes & " / " & File.ReadAllText("/q/SierraDocs/SqlServer.txt") & " / " & CurDir() & " / " & String.Join(",", Directory.GetFiles(ent.Uti))
-        Assert.True(frm.Visible, String.Join(" | ", Ui.Messages) & dbg)
+        Assert.True(frm.Visible, String.Join(" | ", Ui.Messages))
         Return frm
     End Function
 
@@ -246,7 +234,7 @@ Public Class PagaresTests
     Public Sub ImporteConLetraEnPesosYDolares()
         Dim frm = Abrir()
         Dim chkDls = DirectCast(Ui.Field(frm, "chkDls"), CheckBox)
-        Dim txtTexto = DirectCast(Ui.Field(frm, "txtTexto"), TextBox)
+        Dim txtTexto = DirectCast(Ui.Field(frm, "txtTexto"), Label)
         Dim casos = {
             ({"1", "P", "UN PESO 00/100 M.N."}),
             ({"21.05", "D", "VEINTIÚN DÓLARES 05/100 USD"}),

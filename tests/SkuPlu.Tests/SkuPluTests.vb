@@ -29,10 +29,10 @@ Public Class SkuPluTests
     Public Sub New(b As BaseSku)
         base = b
         Directory.CreateDirectory(Path.Combine(work, "C:", "POS"))
+        Directory.SetCurrentDirectory(work)
         IO.File.Copy(Path.Combine(b.Sql.Root, "tests", "SkuPlu.Tests", "data", "POS-B"), Path.Combine(work, "C:", "POS", "POS-B"))
         ' The code writes both C:\POS and C:\Pos, one folder on Windows.
         Process.Start("ln", "-s POS """ & Path.Combine(work, "C:", "Pos") & """").WaitForExit()
-        Directory.SetCurrentDirectory(work)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -44,12 +44,12 @@ Public Class SkuPluTests
     End Sub
 
     ''' <summary>The menu as the program's start creates it: My.Forms' default instance, which the lists read.</summary>
-    Private Function Menu() As SkuPlu.frmSku_MenuPrincipal
+    Private Function Menu(Optional tecleaServidor As Boolean = True) As SkuPlu.frmSku_MenuPrincipal
         Dim forms = GetType(SkuPlu.frmSku_MenuPrincipal).Assembly.GetType("SkuPlu.My.MyProject") _
             .GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
         Dim frm = DirectCast(forms.GetType().GetProperty("frmSku_MenuPrincipal").GetValue(forms), SkuPlu.frmSku_MenuPrincipal)
         Ui.Open(frm)
-        DirectCast(Ui.Field(frm, "TxbSQLServer"), TextBox).Text = base.Sql.Server
+        If tecleaServidor Then DirectCast(Ui.Field(frm, "TxbSQLServer"), TextBox).Text = base.Sql.Server
         Return frm
     End Function
 
@@ -67,10 +67,12 @@ Public Class SkuPluTests
     End Function
 
     <Fact>
-    Public Sub SkusListsTheDecodedRecordsOfSku2InUpcOrderAndKeepsTheSettings()
-        Dim dat = Path.Combine(work, "C:", "POS", "SKUvPLU.dat")
-        Dim frm = Menu()
-        Assert.Equal("C:\Pos\POS-B", IO.File.ReadAllLines(dat)(1))
+    Public Sub SkusListsTheDecodedRecordsOfSku2InUpcOrderFromTheServerOfTheSettings()
+        IO.File.WriteAllLines(Path.Combine(work, "C:", "POS", "SKUvPLU.dat"), {base.Sql.Server, "C:\POS\POS-B"})
+        ' Mono's File.Exists does not map backslashes: the name the code tests is a link to the file.
+        Process.Start("ln", "-s C:/POS/SKUvPLU.dat ""C:\POS\SKUvPLU.dat""").WaitForExit()
+        Dim frm = Menu(False)
+        Assert.Equal(base.Sql.Server, DirectCast(Ui.Field(frm, "TxbSQLServer"), TextBox).Text)
 
         Ui.Click(frm, "btnSku")
         Dim lst = Lista()
@@ -82,12 +84,12 @@ Public Class SkuPluTests
         Assert.Equal(50D, r("Precio"))
         Assert.Equal(18.5D, Renglon(lst, 2)("Precio"))
         Assert.Equal("5", DirectCast(Ui.Field(lst, "LblCount"), Label).Text)
-        Assert.Equal({base.Sql.Server, "C:\Pos\POS-B"}, IO.File.ReadAllLines(dat))
     End Sub
 
     <Fact>
-    Public Sub PlusListsThePluRecordsOfPosB()
-        Ui.Click(Menu(), "btnPlu")
+    Public Sub PlusListsThePluRecordsOfPosBAtTheDefaultPath()
+        Ui.Click(Menu(False), "btnPlu")
+        Assert.Equal({Net.Dns.GetHostName() & "\SQLEXPRESS", "C:\Pos\POS-B"}, IO.File.ReadAllLines(Path.Combine(work, "C:", "POS", "SKUvPLU.dat")))
         Dim lst = Lista()
         Assert.Equal("Listado 02", lst.Text)
         Assert.Equal({"10001", "10002", "20001"}, Columna(lst, "PLU"))

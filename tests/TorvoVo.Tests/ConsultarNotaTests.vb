@@ -1,7 +1,7 @@
 ' Issue 14: the main window (frmMan_ConsultarNota), the sales report (frmMan_ConsultarVtasEmp) and
 ' the report viewer (frmMan_ImpReportes), as the program creates them, over the test day in BDAvt:
-' location 1: checks 000101 (120 + 19.20, cash 150, change -10.80) and 000102 (150 + 24, card 100
-' with tip 20, cash 94, one void of 35); location 2: 000201 (90 + 14.40 on credit) and 000202
+' location 9: checks 000101 (120 + 19.20, cash 150, change -10.80) and 000102 (150 + 24, card 100
+' with tip 20, cash 94, one void of 35); location 1: 000201 (90 + 14.40 on credit) and 000202
 ' (70 + 11.20 as courtesy).
 Imports TorvoVo
 
@@ -52,7 +52,7 @@ Public Class ConsultarNotaTests
     <Fact>
     Public Sub FiltraLasCuentasPorLocalizacion()
         Dim cn = AbreCN()
-        DirectCast(Ui.Field(cn, "txtLoc"), TextBox).Text = "2"
+        DirectCast(Ui.Field(cn, "txtLoc"), TextBox).Text = "1"
         Application.DoEvents()
         Assert.Equal("2", Lbl(cn, "lblReg"))
         Assert.Equal(Format(160D, "#,##0.00"), Lbl(cn, "lblSub"))
@@ -105,14 +105,14 @@ Public Class ConsultarNotaTests
     <Fact>
     Public Sub ReporteDeVentasDelDiaPorLocalizacion()
         Dim cn = AbreCN()
-        Dim todas As New Dictionary(Of String, String), loc1 As New Dictionary(Of String, String)
+        Dim todas As New Dictionary(Of String, String), loc9 As New Dictionary(Of String, String)
         Ambiente.AlAbrir(Of frmMan_ConsultarVtasEmp)(Sub(ve)
                                                            For Each n In {"lblImp", "lblIva", "lblTotVta", "lblAbierto", "txtCla1", "txtCla2", "lblCanc", "lbl91", "lblCli"}
                                                                todas(n) = Lbl(ve, n)
                                                            Next
-                                                           DirectCast(Ui.Field(ve, "txtLoc"), TextBox).Text = "1"
-                                                           loc1("lblImp") = Lbl(ve, "lblImp")
-                                                           loc1("lblCob") = Lbl(ve, "lblCob")
+                                                           DirectCast(Ui.Field(ve, "txtLoc"), TextBox).Text = "9"
+                                                           loc9("lblImp") = Lbl(ve, "lblImp")
+                                                           loc9("lblCob") = Lbl(ve, "lblCob")
                                                            ve.Close()
                                                        End Sub)
         Ambiente.Boton(cn, 8)
@@ -126,8 +126,8 @@ Public Class ConsultarNotaTests
         Assert.Equal(Format(35D, "#,##0.00"), todas("lblCanc"))
         Assert.Equal(Format(213.2D, "#,##0.00"), todas("lbl91"))
         Assert.Equal("8", todas("lblCli"))
-        Assert.Equal(Format(270D, "#,##0.00"), loc1("lblImp"))
-        Assert.Equal(Format(344D, "#,##0.00"), loc1("lblCob"))
+        Assert.Equal(Format(270D, "#,##0.00"), loc9("lblImp"))
+        Assert.Equal(Format(344D, "#,##0.00"), loc9("lblCob"))
         Assert.Equal(25, Ambiente.Modulo("modRep"))
     End Sub
 

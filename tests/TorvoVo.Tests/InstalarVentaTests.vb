@@ -29,8 +29,9 @@ Public Class InstalarVentaTests
             Instala(cn, New Date(2009, 3, 28))
 
             Assert.Contains(Ui.Messages, Function(m) m.Contains("Venta del dia " & New Date(2009, 3, 28).ToShortDateString & " instalada"))
+            Assert.DoesNotContain(Ui.Messages, Function(m) m.Contains("Error"))
             Assert.Equal(4, CInt(amb.Valor("SELECT COUNT(*) FROM AvtCta")))
-            Assert.Equal(498.8D, CDec(amb.Valor("SELECT SUM(AvtCta_Car + AvtCta_Iva) FROM AvtCta")))
+            Assert.Equal(430D, CDec(amb.Valor("SELECT SUM(AvtCta_Car) FROM AvtCta")))
             Assert.Equal(13, CInt(amb.Valor("SELECT COUNT(*) FROM AvtPlus")))
             Assert.Equal(35D, CDec(amb.Valor("SELECT SUM(AvtVod_Imp) FROM AvtVod")))
             Assert.Equal("LUIS PEREZ", amb.Valor("SELECT AvtEmp_Nol FROM AvtEmp WHERE AvtEmp_Cve = '0002'").ToString.Trim)

@@ -16,7 +16,7 @@ Public Class ServicioTests
         Environment.SetEnvironmentVariable("PATH", netsh & ":" & Environment.GetEnvironmentVariable("PATH"))
         Environment.SetEnvironmentVariable("NETSH_LOG", Path.Combine(work, "netsh.log"))
 
-        Dim adaptadores = NetworkInterface.GetAllNetworkInterfaces().Where(Function(a) a.NetworkInterfaceType <> NetworkInterfaceType.Loopback).ToList()
+        Dim adaptadores = NetworkInterface.GetAllNetworkInterfaces().Where(Function(a) a.NetworkInterfaceType <> NetworkInterfaceType.Loopback AndAlso a.GetPhysicalAddress().GetAddressBytes().Length = 6).ToList()
         Dim cambiado = adaptadores(0)
         Using k = Registry.LocalMachine.CreateSubKey(Clase & "0007")
             k.SetValue("DriverDesc", cambiado.Description)
