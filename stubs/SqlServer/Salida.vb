@@ -9,9 +9,12 @@ Public Class ColSalida
     Public MaxBytes As Integer
     Private Shared ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
-    Public Shared Function Crear(nombre As String, tipo As TipoColumna, filas As List(Of Object()), k As Integer) As ColSalida
+    Public Shared Function Crear(nombre As String, tipo As TipoColumna, filas As List(Of Object()), k As Integer, estimado As Boolean) As ColSalida
         Dim c As New ColSalida With {.Nombre = nombre, .Tipo = tipo}
         Dim valores = filas.Select(Function(f) f(k)).Where(Function(v) v IsNot Nothing AndAlso Not TypeOf v Is DBNull).ToList()
+        ' a type told from the expression stands only if every value fits it
+        If estimado AndAlso tipo IsNot Nothing AndAlso Not valores.All(Function(v) Cabe(tipo, v)) Then c.Tipo = Nothing
+        If estimado AndAlso c.Tipo IsNot Nothing AndAlso c.Tipo.Clase = "i" AndAlso valores.Any(Function(v) Math.Abs(AEntero(v, "int")) > Integer.MaxValue) Then c.Tipo = TipoColumna.Leer("bigint")
         If c.Tipo Is Nothing Then
             If valores.Count > 0 AndAlso valores.All(Function(v) TypeOf v Is Long) Then
                 Dim grande = valores.Any(Function(v) CLng(v) > Integer.MaxValue OrElse CLng(v) < Integer.MinValue)
@@ -41,6 +44,19 @@ Public Class ColSalida
                 c.MaxBytes = If(c.Plp, 0, largo)
         End Select
         Return c
+    End Function
+
+    Private Shared Function Cabe(t As TipoColumna, v As Object) As Boolean
+        Dim d As Double
+        Select Case t.Clase
+            Case "i" : Return TypeOf v Is Long OrElse (TypeOf v Is Double AndAlso Math.Floor(CDbl(v)) = CDbl(v))
+            Case "d", "m", "f", "b" : Return TypeOf v Is Long OrElse TypeOf v Is Double OrElse (TypeOf v Is String AndAlso Double.TryParse(CStr(v), NumberStyles.Float, Inv, d))
+            Case "t", "dt"
+                Dim f As DateTime
+                Return LeerFecha(v, f)
+            Case "x" : Return TypeOf v Is Byte()
+            Case Else : Return True
+        End Select
     End Function
 
     Private Shared Function EsFecha(s As String) As Boolean

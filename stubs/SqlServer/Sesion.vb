@@ -756,7 +756,7 @@ Public Class Sesion
     Private Sub Ejecutar(sql As String, toks As List(Of Tok), parametros As Dictionary(Of String, Object), r As Respuesta, tokDone As Integer, codigo As Integer)
         Dim res = Consultar(sql, toks, parametros)
         If res.Nombres.Count > 0 Then
-            Dim cols = Columnas(res)
+            Dim cols = Columnas(res, sql)
             Salida.Escribir(r, cols, res.Filas)
             r.Done(tokDone, DONE_MORE Or If(sinCuenta, 0, DONE_COUNT), &HC1, res.Filas.Count)
         ElseIf codigo <> 0 AndAlso codigo <> &HC1 Then
@@ -770,11 +770,19 @@ Public Class Sesion
         End If
     End Sub
 
-    Private Function Columnas(res As Resultado) As List(Of ColSalida)
+    Private Function Columnas(res As Resultado, sql As String) As List(Of ColSalida)
         Dim cols As New List(Of ColSalida)
+        Dim estimados As List(Of TipoColumna) = Nothing
         For k = 0 To res.Nombres.Count - 1
             Dim decl = If(k < res.Declarados.Count, res.Declarados(k), Nothing)
-            cols.Add(ColSalida.Crear(res.Nombres(k), TipoColumna.Leer(decl), res.Filas, k))
+            Dim t = TipoColumna.Leer(decl)
+            Dim estimado = False
+            If t Is Nothing Then
+                If estimados Is Nothing Then estimados = New Expresiones(Conexion()).Tipos(sql, res.Nombres)
+                t = estimados(k)
+                estimado = True
+            End If
+            cols.Add(ColSalida.Crear(res.Nombres(k), t, res.Filas, k, estimado))
         Next
         Return cols
     End Function

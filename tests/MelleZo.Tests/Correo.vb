@@ -22,6 +22,7 @@ Public Class BasesCorreo
             "INSERT INTO OpeCli (OpeCli_Cve, OpeCli_Nom, OpeCli_Ema) VALUES ('00004', 'Cliente Cuatro', 'cuatro@correo.example')",
             "INSERT INTO OpePrv (OpePrv_Cve, OpePrv_Nom, OpePrv_Ema) VALUES ('00002', 'Proveedor Dos', 'prv2@correo.example')",
             "INSERT INTO OpeSvr VALUES ('correo.example')",
+            "INSERT INTO OpeZon VALUES ('010', 'Zona Centro')",
             "INSERT INTO OpeCli (OpeCli_Cve, OpeCli_Nom, OpeCli_Ema, OpeCli_Gpo, OpeCli_CC) VALUES ('00001', 'Cliente Uno', 'uno@correo.example', '001', 'copia@correo.example')",
             "INSERT INTO OpeCli (OpeCli_Cve, OpeCli_Nom, OpeCli_Ema, OpeCli_Gpo) VALUES ('00002', 'Cliente Dos', 'dos@correo.example', '001')",
             "INSERT INTO OpeCli (OpeCli_Cve, OpeCli_Nom, OpeCli_Ema, OpeCli_Gpo) VALUES ('00003', 'Cliente Tres', 'tres@correo.example', '001')",

@@ -48,7 +48,7 @@ Public Class CorreoTests
             Loop
             ' Servidor guardado (opción 5 del combo) sin SSL, como lo deja frmMail_Svr.
             bd.Ejecuta("BDOpe", "UPDATE OpePrm SET OpePrm_SvrSmtp = '127.0.0.1', OpePrm_CveSmtp = '5', OpePrm_SegSmtp = '1', OpePrm_PtoSmtp = '" & puerto & "', " &
-                       "OpePrm_DeEmi = 'envios@correo.example', OpePrm_PswEmi = 'clave', OpePrm_AsuEmi = 'Aviso', OpePrm_MsgEmi = 'Hola', OpePrm_Copia = NULL WHERE OpePrm_Cve = '0001'",
+                       "OpePrm_DeEmi = 'envios@correo.example', OpePrm_PswEmi = 'clave', OpePrm_AsuEmi = 'Aviso', OpePrm_MsgEmi = 'Hola', OpePrm_Copia = 'general@correo.example' WHERE OpePrm_Cve = '0001'",
                        "DELETE FROM OpeEnv")
 
             Dim frm = AbrirChkUno()
@@ -62,6 +62,12 @@ Public Class CorreoTests
                 End Using
                 Assert.Empty(Fallas)
                 Assert.Equal(5, Destinatarios(frm).Count)
+                ' Dos adjuntos, como los deja btnAdj tras el diálogo de archivos.
+                For Each adjunto In {"uno.txt", "dos.txt"}
+                    File.WriteAllText(Path.Combine(bd.Trabajo, adjunto), "contenido " & adjunto)
+                    frm.GetType().GetField("strRut", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(frm, Path.Combine(bd.Trabajo, adjunto))
+                    Ui.Call(frm, "Registra_EnGrid2")
+                Next
 
                 DirectCast(Ui.Field(frm, "nupNum"), NumericUpDown).Value = 2
                 DirectCast(Ui.Field(frm, "nudMin"), NumericUpDown).Value = 0
@@ -70,13 +76,16 @@ Public Class CorreoTests
                 Assert.Contains(Ui.Messages, Function(m) m.Contains("Fueron Enviados"))
                 Dim mensajes = Directory.GetFiles(Path.Combine(buzon, "new")).Select(Function(a) File.ReadAllText(a)).ToList()
                 Dim bloques = mensajes.Select(Function(m) m.Split({vbLf}, StringSplitOptions.None).First(Function(l) l.StartsWith("X-RcptTo:")).Substring(9).Split(","c).Select(Function(d) d.Trim()).ToList()).ToList()
-                Assert.Equal({1, 2, 2}, bloques.Select(Function(b) b.Count).OrderBy(Function(n) n))
-                Assert.Equal(Destinatarios(frm).OrderBy(Function(d) d), bloques.SelectMany(Function(b) b).OrderBy(Function(d) d))
+                ' Tres bloques de a 2 y la copia para el correo general.
+                Assert.Equal({1, 1, 2, 2}, bloques.Select(Function(b) b.Count).OrderBy(Function(n) n))
+                Assert.Equal(Destinatarios(frm).Concat({"general@correo.example"}).OrderBy(Function(d) d), bloques.SelectMany(Function(b) b).OrderBy(Function(d) d))
                 Assert.All(mensajes, Sub(m)
                                          Assert.Contains("Subject: Aviso", m)
                                          Assert.DoesNotContain("Bcc:", m)
+                                         Assert.Contains("uno.txt", m)
+                                         Assert.Contains("dos.txt", m)
                                      End Sub)
-                Assert.Equal("Enviados 5 correos, y 0 adjuntos", bd.Valor("BDOpe", "SELECT OpeEnv_Ema FROM OpeEnv").ToString().Trim())
+                Assert.Equal("Enviados 5 correos, y 2 adjuntos", bd.Valor("BDOpe", "SELECT OpeEnv_Ema FROM OpeEnv").ToString().Trim())
             Finally
                 frm.Dispose()
             End Try

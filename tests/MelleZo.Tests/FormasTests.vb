@@ -119,6 +119,32 @@ Public Class FormasTests
     End Sub
 
     <Fact>
+    Public Sub LaConsultaDeZonasDaLaClaveALaAltaDeOtros()
+        Dim frm = AbrirChkUno()
+        Dim zona As String = Nothing
+        Try
+            Using AlAbrir("frmMail_AltOtr", Sub(f)
+                                                Pon(f, "txtCve", "00007")
+                                                Using AlAbrir("frmMail_ConZon", Sub(z)
+                                                                                    Pon(z, "txtNombre", "Zona")
+                                                                                    DirectCast(Ui.Field(z, "grdGpo"), DataGrid).CurrentRowIndex = 0
+                                                                                    Ui.Call(z, "grdGpo_DoubleClick", z, EventArgs.Empty)
+                                                                                End Sub)
+                                                    Ui.Click(f, "smiConZon")
+                                                End Using
+                                                zona = Texto(f, "txtZon") & " " & Texto(f, "lblZon")
+                                                f.Close()
+                                            End Sub)
+                Ui.Click(frm, "mnuAltOtr")
+            End Using
+            Assert.Empty(Fallas)
+            Assert.Equal("010 Zona Centro", zona)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ElReporteDeClientesMuestraSusRenglones()
         Dim frm = AbrirChkUno()
         Dim reporte As String = Nothing
@@ -138,6 +164,30 @@ Public Class FormasTests
             Assert.Contains("cyrMailCli.rpt", reporte)
             Assert.Contains("Cliente Uno", reporte)
             Assert.Contains("tres@correo.example", reporte)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BorrarCorreosEnviadosVaciaElRegistroYDejaSuMarca()
+        bd.Ejecuta("BDOpe", "INSERT INTO OpeEnv VALUES ('20260101', '0', '00000', 'Correo masivo - MelleZo', 'Enviados 3 correos, y 0 adjuntos', 'A', 'B')",
+                   "INSERT INTO OpeEnv VALUES ('20260102', '0', '00000', 'Correo masivo - MelleZo', 'Enviados 4 correos, y 0 adjuntos', 'C', 'D')")
+        Dim frm = AbrirChkUno()
+        Dim renglones As Integer = -1
+        Try
+            Using AlAbrir("frmMail_ConEnv", Sub(f)
+                                                DirectCast(Ui.Field(f, "chkBor"), CheckBox).Checked = True
+                                                Ui.Click(f, "tsbBorrar")
+                                                renglones = Ui.Field(f, "davPrv").Count
+                                                f.Close()
+                                            End Sub)
+                Ui.Click(frm, "mnuRepCorEnv")
+            End Using
+            Assert.Empty(Fallas)
+            Assert.Equal(1, renglones)
+            Assert.Equal("BORRAR CORREOS ENVIADOS", bd.Valor("BDOpe", "SELECT OpeEnv_Asu FROM OpeEnv").ToString().Trim())
+            Assert.Equal(1, CInt(bd.Valor("BDOpe", "SELECT COUNT(*) FROM OpeEnv")))
         Finally
             frm.Dispose()
         End Try

@@ -263,6 +263,41 @@ Public Class PagaresTests
     End Sub
 
     <Fact>
+    Public Sub LimpiarDejaLaCapturaEnBlanco()
+        Dim frm = Abrir()
+        Poner(frm, {"txtCli", "ANA LOPEZ", "txtCto", "C-1", "txtAv1", "LUIS DIAZ"})
+        Teclear(frm, "txtImp", "800")
+        Boton(frm, 8)
+        Assert.Equal({"", "", "", "0.00"}, {"txtCli", "txtCto", "txtAv1", "txtImp"}.Select(Function(n) DirectCast(Ui.Field(frm, n), TextBox).Text).ToArray())
+        Assert.StartsWith("CERO ", DirectCast(Ui.Field(frm, "txtTexto"), Label).Text)
+        Dim tba = DirectCast(Ui.Field(frm, "tbaPrincipal"), ToolBar)
+        Assert.False(tba.Buttons(2).Enabled)
+        Assert.False(tba.Buttons(4).Enabled)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub InformacionMuestraElSistema()
+        Dim frm = Abrir()
+        Dim visto = ""
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.OfType(Of QuanoVan.frmAcercaDe)().ToList()
+                                   If f.Visible Then
+                                       t.Stop()
+                                       visto = DirectCast(Ui.Field(f, "lblSistema"), Label).Text
+                                       Ui.Click(f, "btnAceptar")
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Boton(frm, 12)
+        t.Dispose()
+        Assert.StartsWith("Sistemas Norvalia - Pagarés", visto)
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub SinSsDatNoAbre()
         Dim vacio = Path.Combine(ent.Work, "SinUtilerias")
         Directory.CreateDirectory(vacio)
