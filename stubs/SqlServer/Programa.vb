@@ -13,12 +13,16 @@ Module Programa
     Function Main(args As String()) As Integer
         Dim puerto = 1433, datos = "data", padre = 0
         Dim inits As New List(Of String)
-        For k = 0 To args.Length - 2
-            Select Case args(k)
-                Case "--port" : puerto = CInt(args(k + 1))
-                Case "--data" : datos = args(k + 1)
-                Case "--init" : inits.Add(args(k + 1))
-                Case "--parent" : padre = CInt(args(k + 1))
+        For k = 0 To args.Length - 1 Step 2
+            Dim valor = If(k + 1 < args.Length, args(k + 1), Nothing)
+            Select Case If(valor Is Nothing, "", args(k))
+                Case "--port" : puerto = CInt(valor)
+                Case "--data" : datos = valor
+                Case "--init" : inits.Add(valor)
+                Case "--parent" : padre = CInt(valor)
+                Case Else
+                    Console.Error.WriteLine("usage: SqlServer [--port 1433] [--data <folder>] [--init <Catalog>[=<script.sql>]]... [--parent <pid>]")
+                    Return 2
             End Select
         Next
         Servidor.Cargar(datos)

@@ -288,6 +288,8 @@ Public Class Sesion
             numero = 2627 : Return "Violation of PRIMARY KEY constraint. Cannot insert duplicate key in object '" & que & "'."
         ElseIf m.StartsWith("NOT NULL constraint failed") Then
             numero = 515 : Return "Cannot insert the value NULL into column '" & que & "'; column does not allow nulls. INSERT fails."
+        ElseIf m.StartsWith("duplicate column name") Then
+            numero = 2705 : Return "Column names in each table must be unique. Column name '" & que & "' is specified more than once."
         ElseIf m.Contains("values for") AndAlso m.Contains("columns") Then
             numero = 213 : Return "Column name or number of supplied values does not match table definition."
         ElseIf m.Contains("syntax error") Then

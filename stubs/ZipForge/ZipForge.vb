@@ -8,7 +8,6 @@ Imports System.Text.RegularExpressions
 Namespace ComponentAce.Compression.ZipForge
 
     Public Class ZipForge
-        Implements IDisposable
 
         Private zipArchivo As ZipArchive
 
@@ -77,10 +76,6 @@ Namespace ComponentAce.Compression.ZipForge
             Finally
                 zipArchivo = Nothing
             End Try
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            CloseArchive()
         End Sub
 
         Private Sub Abierto()

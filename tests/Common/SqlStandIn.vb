@@ -49,6 +49,16 @@ Public Class SqlStandIn
             puerto = DirectCast(l.LocalEndpoint, IPEndPoint).Port
             l.Stop()
         End If
+        If puerto <> 0 Then
+            ' a fixed port must be free: another server there would answer in place of this one
+            Try
+                Using c As New TcpClient()
+                    c.Connect(IPAddress.Loopback, puerto)
+                End Using
+                Throw New InvalidOperationException("Port " & puerto & " of 127.0.0.1 is already in use by another process")
+            Catch ex As SocketException
+            End Try
+        End If
         Port = puerto
         DataDir = Path.Combine(Path.GetTempPath(), "sqlstandin_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(DataDir)
@@ -71,15 +81,10 @@ Public Class SqlStandIn
         proceso.BeginOutputReadLine()
         proceso.BeginErrorReadLine()
         Dim limite = DateTime.Now.AddSeconds(60)
+        ' it prints "listening on" once its catalogs are ready and its port is open
         Do
+            If Log.Contains("listening on") Then Exit Do
             If proceso.HasExited Then Throw New InvalidOperationException("SQL stand-in ended: " & Log)
-            Try
-                Using c As New TcpClient()
-                    c.Connect(IPAddress.Loopback, Port)
-                    Exit Do
-                End Using
-            Catch ex As SocketException
-            End Try
             If DateTime.Now > limite Then
                 Dispose()
                 Throw New TimeoutException("SQL stand-in did not listen on " & Port & ": " & Log)

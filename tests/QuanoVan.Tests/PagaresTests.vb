@@ -5,7 +5,7 @@ Imports System.Reflection
 ''' BDAut.AutLic2 on the SQL stand-in at sqlhost.example,1433) and installed by Form1's own
 ''' Instalar_SsDat from the server named in &lt;drive&gt;\SierraDocs\SqlServer.txt. Program Files is a
 ''' temporary folder holding the blank report placeholders of 008_QuanoVan/Reps; the report
-''' stand-in spools printed reports into that folder too.
+''' stand-in spools printed reports into the work folder's spool/.
 ''' </summary>
 Public Class PagaresTests
     Implements IClassFixture(Of Entorno)
@@ -49,6 +49,8 @@ Public Class PagaresTests
 
         Public Sub Dispose() Implements IDisposable.Dispose
             Sql.Dispose()
+            Directory.SetCurrentDirectory("/")
+            Directory.Delete(Work, True)
         End Sub
     End Class
 

@@ -28,8 +28,10 @@ Public Class UsuariosConectadosTests
             Assert.Equal(Drawing.Color.Red, usuarios.ForeColor)
 
             otra.Close()
-            Ui.Click(frm, "btnLimpiar")
             Esperar(Function() usuarios.Text = "0")
+            Ui.Click(frm, "btnLimpiar")
+            Dim limpiado = DateTime.Now
+            Esperar(Function() DateTime.Now > limpiado.AddMilliseconds(600))
             Assert.Equal("0", usuarios.Text)
             Assert.Empty(lista.Items)
             Assert.Empty(Ui.Messages)
