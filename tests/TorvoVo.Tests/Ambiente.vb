@@ -1,6 +1,6 @@
 ' Working area of the 003 tests. The part builds its folders from the drive of the current
-' folder (Mid(CurDir, 1, 2): /t for /tmp/TorvoVo) and its POS folder from "\Pos" (/Pos), so the
-' tests work in /tmp/TorvoVo with /t/TrfAvt, /t/SierraDocs, /t/POS (= /Pos), /t/BDrive and the
+' folder (Mid(CurDir, 1, 2): /3 for /3/TorvoVo) and its POS folder from "\Pos" (/Pos), so the
+' tests work in /3/TorvoVo with /3/TrfAvt, /3/SierraDocs, /3/POS (= /Pos), /3/BDrive and the
 ' utilities folder that "programfiles" names; the SQL Server stand-in serves BDAvt, BDSeg and Sku.
 Imports System.Data.SqlClient
 Imports System.Reflection
@@ -8,7 +8,7 @@ Imports System.Reflection
 Public Class Ambiente
     Implements IDisposable
 
-    Public Shared ReadOnly Trabajo As String = "/tmp/TorvoVo"
+    Public Shared ReadOnly Trabajo As String = "/3/TorvoVo"
     Public ReadOnly Unidad As String
     Public ReadOnly Sql As SqlStandIn
     Private ReadOnly Datos As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data")
@@ -24,7 +24,7 @@ Public Class Ambiente
         For Each d In {"TrfAvt/Bak", "SierraDocs/Pdf", "POS", "BDrive/ZBack2/ZBack", "ProgramFiles/Utilerias SIERRA/Utilerias de Base de Datos SQL"}
             Directory.CreateDirectory(Unidad & "/" & d)
         Next
-        If Not Directory.Exists("/Pos") Then Process.Start("ln", "-sfn " & Unidad & "/POS /Pos").WaitForExit()
+        Process.Start("ln", "-sfn " & Unidad & "/POS /Pos").WaitForExit()
         Dim raiz = AppDomain.CurrentDomain.BaseDirectory
         For i = 1 To 5
             raiz = Path.GetDirectoryName(raiz.TrimEnd("/"c))
