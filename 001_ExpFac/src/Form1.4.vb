@@ -105,24 +105,26 @@ Partial Public Class Form1
             Dim strXmls() As String = System.IO.Directory.GetFiles(strPathCfd, "*.xml")
             Array.Sort(strXmls)
             For Each strXml As String In strXmls
+                'Sólo los documentos de la fecha o del rango
+                Dim xmlDocumento As New XmlDocument
+                Try : xmlDocumento.Load(strXml) : Catch Ex As Exception : End Try
+                Try : datFec = CDate(Leer_Atributo(xmlDocumento, "cfdi:Comprobante", "Fecha", "fecha")).Date : Catch Ex As Exception : Continue For : End Try
+                If (chkT.Checked And (datFec < dtpFechaIni.Value.Date Or datFec > dtpFechaFin.Value.Date)) Or _
+                   (Not chkT.Checked And datFec <> dtpFec.Value.Date) Then Continue For
                 strNom = My.Computer.FileSystem.GetName(strXml)
                 Leer_Xml()
                 If bolExisteSer And strFec <> "" Then
-                    datFec = Date.ParseExact(strFec, "dd/MM/yyyy", Nothing)
-                    If (chkT.Checked And datFec >= dtpFechaIni.Value.Date And datFec <= dtpFechaFin.Value.Date) Or _
-                       (Not chkT.Checked And datFec = dtpFec.Value.Date) Then
-                        drwCdx = datCdx.NewRow
-                        drwCdx("aSer") = strSerie : drwCdx("aFol") = strFol : drwCdx("aFec") = datFec
-                        drwCdx("aUuid") = strUuid : drwCdx("aRfc") = strRfc : drwCdx("aNom") = strNomRec
-                        drwCdx("aSub") = CDec(strSub) : drwCdx("aIva") = CDec(strIva) : drwCdx("aTot") = CDec(strTot)
-                        drwCdx("aIeps1") = decIepsX(1) : drwCdx("aIeps2") = decIepsX(2) : drwCdx("aIeps") = CDec(strIeps)
-                        drwCdx("aTipComp") = strTipComp : drwCdx("aCon") = strCon : drwCdx("aFp") = strFp
-                        drwCdx("aXml") = strNom
-                        For intJ = 1 To 12
-                            drwCdx("aSub" & intJ.ToString) = decSubNieps(intJ)
-                        Next
-                        datCdx.Rows.Add(drwCdx)
-                    End If
+                    drwCdx = datCdx.NewRow
+                    drwCdx("aSer") = strSerie : drwCdx("aFol") = strFol : drwCdx("aFec") = datFec
+                    drwCdx("aUuid") = strUuid : drwCdx("aRfc") = strRfc : drwCdx("aNom") = strNomRec
+                    drwCdx("aSub") = CDec(strSub) : drwCdx("aIva") = CDec(strIva) : drwCdx("aTot") = CDec(strTot)
+                    drwCdx("aIeps1") = decIepsX(1) : drwCdx("aIeps2") = decIepsX(2) : drwCdx("aIeps") = CDec(strIeps)
+                    drwCdx("aTipComp") = strTipComp : drwCdx("aCon") = strCon : drwCdx("aFp") = strFp
+                    drwCdx("aXml") = strNom
+                    For intJ = 1 To 12
+                        drwCdx("aSub" & intJ.ToString) = decSubNieps(intJ)
+                    Next
+                    datCdx.Rows.Add(drwCdx)
                 End If
             Next
         End If

@@ -81,7 +81,7 @@ Public Class frmMail_AltPrv
             txtPrv.Enabled = False
             If bolExistePrv = False Then
                 Beep()
-                ErrorProv.SetError(txtPrv, "No Existe el proveedor")
+                ErrorProv.SetError(txtPrv, Msg_NoExiste())
                 Activar_Controles(False)
                 txtPrv.Enabled = True
                 txtPrv.Focus()
@@ -137,7 +137,7 @@ Public Class frmMail_AltPrv
     End Sub
     ' Menús contextuales
     'Proveedores
-    Private Sub tsmConPrv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmConPrv.Click
+    Protected Overridable Sub tsmConPrv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmConPrv.Click
         Dim frmMail_ConPrv As New frmMail_ConPrv
         frmMail_ConPrv.ShowDialog()
         ' An empty modClavePrv after the dialog closes is taken as nothing picked.
@@ -199,8 +199,7 @@ Public Class frmMail_AltPrv
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
             'Carga Proveedores
-            strPrv = "SELECT * FROM OpePrv" & _
-                        " WHERE OpePrv_Cve = @Cve"
+            strPrv = Sql_Leer()
             cmdPrv = New SqlCommand(strPrv, cnnBDOpe)
             cmdPrv.Parameters.AddWithValue("@Cve", PreparaStr(txtPrv.Text.Trim))
             dapPrv.SelectCommand = New SqlCommand(strPrv, cnnBDOpe)
@@ -293,10 +292,7 @@ Public Class frmMail_AltPrv
     Private Sub Proceso_Grabar()
         Try
             ' Only e-mail, CC and group are written. The other fields shown are read-only.
-            strPrv = "UPDATE OpePrv SET OpePrv_Ema = @Ema" & _
-                         " ,OpePrv_CC = @CC" & _
-                         " ,OpePrv_Gpo = @Gpo" & _
-                         " WHERE OpePrv_Cve = @Cve"
+            strPrv = Sql_Grabar()
             dapPrv.UpdateCommand = New System.Data.SqlClient.SqlCommand(strPrv, cnnBDOpe)
             strDatos = strPrv
             ' Blank fields are stored as NULL through PreparaStr.
@@ -346,4 +342,20 @@ Public Class frmMail_AltPrv
         modLogoSierra = modPathImag & "\Sierra4.jpg"
         modSierraNet = modPathImag & "\SierraNet.png"
     End Sub
+    '-------------------------------------------------------------------------------'
+    '   Lo propio de los proveedores; frmMail_AltCli hereda esta forma y cambia solo esto
+    '-------------------------------------------------------------------------------'
+    Protected Overridable Function Msg_NoExiste() As String
+        Return "No Existe el proveedor"
+    End Function
+    Protected Overridable Function Sql_Leer() As String
+        Return "SELECT * FROM OpePrv" & _
+                        " WHERE OpePrv_Cve = @Cve"
+    End Function
+    Protected Overridable Function Sql_Grabar() As String
+        Return "UPDATE OpePrv SET OpePrv_Ema = @Ema" & _
+                         " ,OpePrv_CC = @CC" & _
+                         " ,OpePrv_Gpo = @Gpo" & _
+                         " WHERE OpePrv_Cve = @Cve"
+    End Function
 End Class

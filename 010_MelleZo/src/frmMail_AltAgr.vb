@@ -22,7 +22,6 @@ Public Class frmMail_AltAgr
     Dim strGpo As String
     '
     Dim strDatos As String
-    Dim cmdDatos As New SqlCommand
     Dim bolExisteGpo As Boolean
     Dim bolExisteCve As Boolean
     Dim Respuesta As Object
@@ -152,7 +151,7 @@ Public Class frmMail_AltAgr
             Exit Sub
         End If
         strDatos = "INSERT INTO OpeAgr (OpeAgr_Gpo, OpeAgr_Tip, OpeAgr_Cve, OpeAgr_Nom, OpeAgr_Ema) VALUES (@Gpo, @Tip, @Cve, @Nom, @Ema)"
-        Actualiza_datos(New SqlParameter("@Gpo", txtGpo.Text.Trim), _
+        Actualiza_datos(modstrcnnBDOpe, strDatos, New SqlParameter("@Gpo", txtGpo.Text.Trim), _
                         New SqlParameter("@Tip", cmbTip.SelectedIndex.ToString), _
                         New SqlParameter("@Cve", txtCve.Text.Trim), _
                         New SqlParameter("@Nom", PreparaStr(txtNom.Text)), _
@@ -168,7 +167,7 @@ Public Class frmMail_AltAgr
         Respuesta = MessageBox.Show("Desea quitar del grupo a " + davAgr.Item(grdAgr.CurrentRowIndex).Item("aNom").ToString.Trim + "?", "Confirmar!", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
         If Respuesta = vbYes Then
             strDatos = "DELETE FROM OpeAgr WHERE OpeAgr_Con = @Con"
-            Actualiza_datos(New SqlParameter("@Con", intCon))
+            Actualiza_datos(modstrcnnBDOpe, strDatos, New SqlParameter("@Con", intCon))
             Beep()
         End If
         Exhibe_Agr()
@@ -277,26 +276,4 @@ Public Class frmMail_AltAgr
         End Try
         lblReg.Text = davAgr.Count.ToString
     End Sub
-    Private Sub Actualiza_datos(ByVal ParamArray parParametros() As SqlParameter)
-        Try
-            cnnBDOpe.ConnectionString = modstrcnnBDOpe
-            cnnBDOpe.Open()
-            cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
-            cmdDatos.Parameters.AddRange(parParametros)
-            cmdDatos.ExecuteNonQuery()
-        Catch ex As Exception
-            MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        Finally
-            cmdDatos.Dispose()
-            cnnBDOpe.Close()
-            cnnBDOpe.Dispose()
-        End Try
-    End Sub
-    Private Function PreparaStr(ByVal strValor As String) As Object
-        'NULL si está vacío
-        If strValor.Trim = "" Then
-            Return DBNull.Value
-        End If
-        Return strValor.Trim
-    End Function
 End Class

@@ -21,7 +21,6 @@ Public Class frmMail_AltEmp
     Dim strGpo As String
     '
     Dim strDatos As String
-    Dim cmdDatos As New SqlCommand
     Dim bolExisteEmp As Boolean
     Dim bolExisteGpo As Boolean
     Private Sub frmMail_AltEmp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -219,31 +218,9 @@ Public Class frmMail_AltEmp
         strDatos = "UPDATE NomEmp SET NomEmp_Ema = @Ema" & _
                      " ,NomEmp_Gpo = @Gpo" & _
                      " WHERE NomEmp_Cve = @Cve"
-        Actualiza_datos(New SqlParameter("@Ema", PreparaStr(txtEma.Text.Trim)), _
+        Actualiza_datos(modstrcnnBDNom, strDatos, New SqlParameter("@Ema", PreparaStr(txtEma.Text.Trim)), _
                         New SqlParameter("@Gpo", PreparaStr(txtGpo.Text.Trim)), _
                         New SqlParameter("@Cve", PreparaStr(txtEmp.Text)))
         Beep()
     End Sub
-    Private Sub Actualiza_datos(ByVal ParamArray parParametros() As SqlParameter)
-        Try
-            cnnBDNom.ConnectionString = modstrcnnBDNom
-            cnnBDNom.Open()
-            cmdDatos = New SqlCommand(strDatos, cnnBDNom)
-            cmdDatos.Parameters.AddRange(parParametros)
-            cmdDatos.ExecuteNonQuery()
-        Catch ex As Exception
-            MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        Finally
-            cmdDatos.Dispose()
-            cnnBDNom.Close()
-            cnnBDNom.Dispose()
-        End Try
-    End Sub
-    Private Function PreparaStr(ByVal strValor As String) As Object
-        'NULL si está vacío
-        If strValor.Trim = "" Then
-            Return DBNull.Value
-        End If
-        Return strValor.Trim
-    End Function
 End Class

@@ -16,7 +16,6 @@ Public Class frmMail_AltGpo
     Dim strGpo As String
     '
     Dim strDatos As String
-    Dim cmdDatos As New SqlCommand
     Dim bolExisteGpo As Boolean
     Dim Respuesta As Object
 
@@ -124,7 +123,7 @@ Public Class frmMail_AltGpo
         Else
             strDatos = "INSERT INTO OpeGpo (OpeGpo_Clave, OpeGpo_Desc) VALUES (@Clave, @Desc)"
         End If
-        Actualiza_datos(New SqlParameter("@Clave", txtCve.Text.Trim), New SqlParameter("@Desc", txtDesc.Text.Trim))
+        Actualiza_datos(modstrcnnBDOpe, strDatos, New SqlParameter("@Clave", txtCve.Text.Trim), New SqlParameter("@Desc", txtDesc.Text.Trim))
         Beep()
         Exhibe_Gpo()
         Proceso_Cancelar()
@@ -133,7 +132,7 @@ Public Class frmMail_AltGpo
         Respuesta = MessageBox.Show("Desea borrar el grupo " + strClave + "?", "Confirmar!", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
         If Respuesta = vbYes Then
             strDatos = "DELETE FROM OpeGpo WHERE OpeGpo_Clave = @Clave"
-            Actualiza_datos(New SqlParameter("@Clave", strClave))
+            Actualiza_datos(modstrcnnBDOpe, strDatos, New SqlParameter("@Clave", strClave))
             Beep()
         End If
         Exhibe_Gpo()
@@ -157,20 +156,5 @@ Public Class frmMail_AltGpo
             cnnBDOpe.Dispose()
         End Try
         lblReg.Text = davGpo.Count.ToString
-    End Sub
-    Private Sub Actualiza_datos(ByVal ParamArray parParametros() As SqlParameter)
-        Try
-            cnnBDOpe.ConnectionString = modstrcnnBDOpe
-            cnnBDOpe.Open()
-            cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
-            cmdDatos.Parameters.AddRange(parParametros)
-            cmdDatos.ExecuteNonQuery()
-        Catch ex As Exception
-            MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        Finally
-            cmdDatos.Dispose()
-            cnnBDOpe.Close()
-            cnnBDOpe.Dispose()
-        End Try
     End Sub
 End Class

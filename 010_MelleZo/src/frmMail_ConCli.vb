@@ -79,7 +79,7 @@ Public Class frmMail_ConCli
     Private Sub frmMail_ConCli_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' The form was closed without a pick (window close rather than Insertar or double click),
         ' so the key is cleared and the caller sees no selection.
-        If bolClose = False Then modClaveCli = ""
+        If bolClose = False Then Asigna_Clave("")
     End Sub
 
     '-----------------------------------------------------------------------------------------'
@@ -94,7 +94,7 @@ Public Class frmMail_ConCli
 
 
         '   Inicializa
-        modClaveCli = ""
+        Asigna_Clave("")
         ' bLoad stays True while the boxes are cleared, so their TextChanged handlers do not
         ' filter before Exhibe_grid has loaded the table.
         bLoad = True
@@ -180,12 +180,12 @@ Public Class frmMail_ConCli
         If chkExp.Checked = False Then
             ' modRep tells the report form which output to produce: 1 for the catalogue, 12 when
             ' the bulk-mail export is checked.
-            modRep = 1
+            modRep = Rep_Catalogo()
         Else
-            modRep = 12
+            modRep = Rep_Exportar()
         End If
 
-        strMsg = "Catálogo de clientes"
+        strMsg = Titulo_Reporte()
 
         '   Se ejecutará el reporte
         modGpo = txtGpo.Text
@@ -364,7 +364,7 @@ Public Class frmMail_ConCli
     Private Sub Asigna_Campos()
 
         ' Asigna las variables tomadas en el grid
-        modClaveCli = davCli(grdCli.CurrentRowIndex)("aCve").ToString.Trim()
+        Asigna_Clave(davCli(grdCli.CurrentRowIndex)("aCve").ToString.Trim())
     End Sub
 
     '-----------------------------------------------------------------------------------------------------------------'
@@ -448,7 +448,7 @@ Public Class frmMail_ConCli
             cnnBDOpe.Open()
 
             ' Lee los clientes
-            strCli = "SELECT OpeCli_Cve AS aCve, OpeCli_Gpo AS aGpo, OpeCli_Nom AS aNom, OpeCli_NomCom AS aNomCom, OpeCli_Rfc AS aRfc, OpeCli_Ema AS aEma, OpeCli_CC AS aCC FROM OpeCli ORDER BY aCve"
+            strCli = Sql_Catalogo()
 
             ' Indica el comando de lectura
             dapCli.SelectCommand = New SqlClient.SqlCommand(strCli, cnnBDOpe)
@@ -614,5 +614,29 @@ Public Class frmMail_ConCli
         ToolTip1.SetToolTip(grdCli, "Doble click en registro para insertar" + Chr(13) + "Click en columna para ordenar")
     End Sub
 
+
+    '-------------------------------------------------------------------------------'
+    '   Lo propio del catálogo de clientes; frmMail_ConPrv y frmMail_ConOtr heredan
+    '   esta forma y cambian solo esto
+    '-------------------------------------------------------------------------------'
+    Protected Overridable Sub Asigna_Clave(ByVal strClave As String)
+        modClaveCli = strClave
+    End Sub
+
+    Protected Overridable Function Rep_Catalogo() As Integer
+        Return 1
+    End Function
+
+    Protected Overridable Function Rep_Exportar() As Integer
+        Return 12
+    End Function
+
+    Protected Overridable Function Titulo_Reporte() As String
+        Return "Catálogo de clientes"
+    End Function
+
+    Protected Overridable Function Sql_Catalogo() As String
+        Return "SELECT OpeCli_Cve AS aCve, OpeCli_Gpo AS aGpo, OpeCli_Nom AS aNom, OpeCli_NomCom AS aNomCom, OpeCli_Rfc AS aRfc, OpeCli_Ema AS aEma, OpeCli_CC AS aCC FROM OpeCli ORDER BY aCve"
+    End Function
 
 End Class

@@ -20,7 +20,7 @@ Public Class frmMail_ConGpo
         ' Only a pick sets bolClose, so closing any other way leaves the caller an empty group
         ' key.
         If Not bolClose Then
-            modClaveGpo = ""
+            Asigna_Clave("")
         End If
     End Sub
 
@@ -28,7 +28,7 @@ Public Class frmMail_ConGpo
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 
-        modClaveGpo = ""
+        Asigna_Clave("")
         Inicializar_filtros()
         Exhibe_grid()
         Tool_tips()
@@ -122,7 +122,7 @@ Public Class frmMail_ConGpo
 
     Private Sub Asigna_campos()
             ' The row index points into the filtered and sorted view, not the table.
-            modClaveGpo = davGpo(grdGpo.CurrentRowIndex)("aCve").ToString.Trim
+            Asigna_Clave(davGpo(grdGpo.CurrentRowIndex)("aCve").ToString.Trim)
     End Sub
 
     Private Sub Tool_tips()
@@ -135,7 +135,7 @@ Public Class frmMail_ConGpo
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
 
-            strGpo = "SELECT * FROM vwGpo "
+            strGpo = Sql_Consulta()
             dapGpo.SelectCommand = New SqlClient.SqlCommand(strGpo, cnnBDOpe)
             dasGpo = New DataSet
             dapGpo.Fill(dasGpo, "grdGpo")
@@ -171,6 +171,15 @@ Public Class frmMail_ConGpo
             strValor = Replace(strValor, "'", "''")
             Return "'" & strValor.Trim & "'"
         End If
+    End Function
+
+    ' Lo propio de los grupos; frmMail_ConZon hereda esta forma y cambia solo esto
+    Protected Overridable Sub Asigna_Clave(ByVal strClave As String)
+        modClaveGpo = strClave
+    End Sub
+
+    Protected Overridable Function Sql_Consulta() As String
+        Return "SELECT * FROM vwGpo "
     End Function
 
 End Class

@@ -12,7 +12,6 @@ Public Class frmMail_Svr
     Dim darPrm As SqlDataReader
     Dim strPrm As String
     Dim strDatos As String
-    Dim cmdDatos As New SqlCommand
     Dim strClavePrm As String = "0001"
 
     Private Sub frmMail_Svr_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -111,7 +110,7 @@ Public Class frmMail_Svr
                    " ,OpePrm_MsgEmi = @Msg" & _
                    " ,OpePrm_Copia = @Copia" & _
                    " WHERE OpePrm_Cve = @Cve"
-        Actualiza_datos(New SqlParameter("@Svr", PreparaStr(txtServidor.Text)), _
+        Actualiza_datos(modstrcnnBDOpe, strDatos, New SqlParameter("@Svr", PreparaStr(txtServidor.Text)), _
                         New SqlParameter("@CveSmtp", IIf(cmbSvr.SelectedIndex < 0, "0", cmbSvr.SelectedIndex.ToString)), _
                         New SqlParameter("@Seg", IIf(cmbSsl.SelectedIndex = 1, "1", "0")), _
                         New SqlParameter("@Pto", PreparaStr(txtPuerto.Text)), _
@@ -123,28 +122,4 @@ Public Class frmMail_Svr
                         New SqlParameter("@Cve", strClavePrm))
         Beep()
     End Sub
-
-    Private Sub Actualiza_datos(ByVal ParamArray parParametros() As SqlParameter)
-        Try
-            cnnBDOpe.ConnectionString = modstrcnnBDOpe
-            cnnBDOpe.Open()
-            cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
-            cmdDatos.Parameters.AddRange(parParametros)
-            cmdDatos.ExecuteNonQuery()
-        Catch ex As Exception
-            MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        Finally
-            cmdDatos.Dispose()
-            cnnBDOpe.Close()
-            cnnBDOpe.Dispose()
-        End Try
-    End Sub
-
-    Private Function PreparaStr(ByVal strValor As String) As Object
-        'NULL si está vacío
-        If strValor.Trim = "" Then
-            Return DBNull.Value
-        End If
-        Return strValor.Trim
-    End Function
 End Class

@@ -52,4 +52,37 @@ Module modCorreo
     Public mCopia As String
     Public mFeRutSel As String
 
+    ''' <summary>
+    ''' Ejecuta strSql con sus parámetros en la base de strCnn; así graban y borran las altas de
+    ''' grupos, agrupaciones, empleados y el servidor de correo. Un error se avisa y no sigue.
+    ''' </summary>
+    Public Sub Actualiza_datos(ByVal strCnn As String, ByVal strSql As String, ByVal ParamArray parParametros() As SqlClient.SqlParameter)
+        Dim cnnDatos As New SqlClient.SqlConnection
+        Dim cmdDatos As New SqlClient.SqlCommand
+        Try
+            cnnDatos.ConnectionString = strCnn
+            cnnDatos.Open()
+            cmdDatos = New SqlClient.SqlCommand(strSql, cnnDatos)
+            cmdDatos.Parameters.AddRange(parParametros)
+            cmdDatos.ExecuteNonQuery()
+        Catch ex As Exception
+            MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            cmdDatos.Dispose()
+            cnnDatos.Close()
+            cnnDatos.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Valor de un parámetro: NULL si el texto está vacío, si no el texto sin blancos a los lados.
+    ''' (Las formas que tienen su propio PreparaStr usan el suyo.)
+    ''' </summary>
+    Public Function PreparaStr(ByVal strValor As String) As Object
+        If strValor.Trim = "" Then
+            Return DBNull.Value
+        End If
+        Return strValor.Trim
+    End Function
+
 End Module

@@ -39,9 +39,14 @@ Public Module Ui
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Calls a method of the object by name, private ones too.</summary>
+    ''' <summary>Calls a method of the object by name, private ones too (also those of its base forms).</summary>
     Public Function [Call](owner As Object, name As String, ParamArray args() As Object) As Object
-        Dim m = owner.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)
+        Dim t As Type = owner.GetType()
+        Dim m = t.GetMethod(name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)
+        While m Is Nothing AndAlso t.BaseType IsNot Nothing
+            t = t.BaseType
+            m = t.GetMethod(name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)
+        End While
         Return m.Invoke(owner, args)
     End Function
 

@@ -35,6 +35,7 @@ Public Class IxvoRixTests
             CultureInfo.DefaultThreadCurrentCulture = New CultureInfo("es-MX")
             ' 002's "SS" (behind its staff password) keeps the ss.dat line in BDAut.AutLic2.
             Directory.CreateDirectory("/sqlserver.example/c/File Server")
+            Ui.WatchMessages()
             Ui.Call(New CreVer.Form1(), "Crear_ssDat")
         End Sub
 

@@ -40,7 +40,7 @@ Public Class FormasTests
     End Sub
 
     <Theory>
-    <InlineData("mnuAltCli", "frmMail_AltCli", "txtCli", "00004", "txtEma", "nuevo.cli@correo.example")>
+    <InlineData("mnuAltCli", "frmMail_AltCli", "txtPrv", "00004", "txtEma", "nuevo.cli@correo.example")>
     <InlineData("mnuAltPrv", "frmMail_AltPrv", "txtPrv", "00002", "txtEma", "nuevo.prv@correo.example")>
     <InlineData("mnuAltOtr", "frmMail_AltOtr", "txtCve", "00005", "txtEma", "nuevo.otr@correo.example")>
     <InlineData("mnuAltEmp", "frmMail_AltEmp", "txtEmp", "00002", "txtEma", "nuevo.emp@correo.example")>

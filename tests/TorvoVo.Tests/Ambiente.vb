@@ -37,9 +37,9 @@ Public Class Ambiente
         Environment.SetEnvironmentVariable("programfiles", Unidad & "/ProgramFiles")
 
         Sql = SqlStandIn.Start(puerto, "BDAvt=003_TorvoVo/sql/BDAvt.sql", "BDSeg=011_IxvoRix/sql/BDSeg.sql",
-                               "Sku=tests/TorvoVo.Tests/data/Sku.sql")
+                               "Sku=005_SkuPlu/sql/SKU.sql")
         File.WriteAllText(Unidad & "/SierraDocs/SqlServer.txt", Sql.Server & vbCrLf)
-        File.WriteAllText(Unidad & "/SierraDocs/UrlSku.txt", "127.0.0.1,POSSVR" & vbCrLf)
+        Ejecuta(File.ReadAllText(Path.Combine(Datos, "SKU2.sql")), "Sku")
         If conVenta Then
             Ejecuta(File.ReadAllText(Path.Combine(Datos, "Dia.sql")))
             File.Copy(Path.Combine(Datos, "PLUtoCSV.csv"), Unidad & "/TrfAvt/PLUtoCSV.csv", True)
@@ -56,8 +56,8 @@ Public Class Ambiente
         File.Copy(Path.Combine(Datos, "BK03282009.zip"), Unidad & "/BDrive/ZBack2/ZBack/BK03282009.zip", True)
     End Sub
 
-    Public Sub Ejecuta(sqlTexto As String)
-        Using cnn As New SqlConnection(Sql.ConnectionString("BDAvt"))
+    Public Sub Ejecuta(sqlTexto As String, Optional catalogo As String = "BDAvt")
+        Using cnn As New SqlConnection(Sql.ConnectionString(catalogo))
             cnn.Open()
             For Each linea In sqlTexto.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
                 If linea.Trim = "" OrElse linea.StartsWith("--") Then Continue For

@@ -60,7 +60,7 @@ Public Class ConsultarNotaTests
     End Sub
 
     <Fact>
-    Public Sub GrabaElPluDeCobroModificado()
+    Public Sub GrabaElPluDeCobroModificadoYActualizaElBK()
         Dim cn = AbreCN()
         Dim dav = DirectCast(Ui.Field(cn, "davCta"), DataView)
         Dim grdCta = DirectCast(Ui.Field(cn, "grdCta"), DataGrid)
@@ -68,8 +68,15 @@ Public Class ConsultarNotaTests
         Application.DoEvents()
         Ui.Click(cn, "grdPag")
         Assert.Equal("91001", DirectCast(Ui.Field(cn, "txtPlu"), TextBox).Text)
-        DirectCast(Ui.Field(cn, "txtPlu"), TextBox).Text = "92001"
-        DirectCast(Ui.Field(cn, "txtDes"), TextBox).Text = "TARJETA"
+        Ambiente.AlAbrir(Of frmCon_FormasPago)(Sub(con)
+                                                    Dim grd = DirectCast(Ui.Field(con, "grdCon"), DataGrid)
+                                                    Dim davCon = DirectCast(Ui.Field(con, "davCon"), DataView)
+                                                    grd.CurrentRowIndex = Enumerable.Range(0, davCon.Count).First(Function(i) davCon(i)("aCve").ToString = "92001")
+                                                    Ui.Call(con, "grdCon_DoubleClick", grd, EventArgs.Empty)
+                                                End Sub)
+        Ui.Click(cn, "tsmConForPag")
+        Ambiente.Revisa()
+        Assert.Equal("TARJETA", DirectCast(Ui.Field(cn, "txtDes"), TextBox).Text)
         Ui.Click(cn, "btnGrabar")
 
         Assert.Equal("92001", amb.Valor("SELECT AvtPlus_Plu FROM AvtPlus WHERE AvtPlus_Rcd = '10003'").ToString.Trim)
@@ -79,6 +86,14 @@ Public Class ConsultarNotaTests
         Dim linea = File.ReadAllLines(amb.Unidad & "/TrfAvt/ORDER1.QUE")(3)
         Assert.Equal("92001", Mid(linea, 31, 5))
         Assert.Equal("TARJETA", Mid(linea, 51, 12).Trim)
+
+        ' Paso 3: Actualizar BK vuelve a compactar la venta modificada donde Instalar venta la toma
+        Ambiente.Boton(cn, 6)
+        Using zip = IO.Compression.ZipFile.OpenRead(amb.Unidad & "/BDrive/ZBack2/ZBack/BK03282009.zip")
+            Using rd As New StreamReader(zip.GetEntry("ORDER1.QUE").Open())
+                Assert.Contains(linea, rd.ReadToEnd())
+            End Using
+        End Using
     End Sub
 
     <Fact>

@@ -26,6 +26,11 @@ Public Class InstalarVentaTests
         Using amb As New Ambiente(conVenta:=False, puerto:=1433)
             amb.PonerBK()
             Dim cn = Ui.Open(New frmMan_ConsultarNota())
+            ' Servidor de la BD Sku del punto de venta (UrlSku.txt, que Instalar venta lee)
+            Ui.Click(cn, "chkHabTxt")
+            DirectCast(Ui.Field(cn, "txtUrl"), TextBox).Text = "127.0.0.1"
+            DirectCast(Ui.Field(cn, "txtSvrVta"), TextBox).Text = "POSSVR"
+            Ui.Click(cn, "btnUrlSku")
             Instala(cn, New Date(2009, 3, 28))
 
             Assert.Contains(Ui.Messages, Function(m) m.Contains("Venta del dia " & New Date(2009, 3, 28).ToShortDateString & " instalada"))
@@ -37,6 +42,7 @@ Public Class InstalarVentaTests
             Assert.Equal("LUIS PEREZ", amb.Valor("SELECT AvtEmp_Nol FROM AvtEmp WHERE AvtEmp_Cve = '0002'").ToString.Trim)
             Assert.Equal("HOTEL MONTE ALBAN", amb.Valor("SELECT AvtCli_Nol FROM AvtCli WHERE AvtCli_Cve = '00000123'").ToString.Trim)
             Assert.Equal("20090328", amb.Valor("SELECT AvtPrm_UltFec FROM AvtPrm").ToString.Trim)
+            Assert.Equal(1, CInt(amb.Valor("SELECT COUNT(*) FROM SegBitacora WHERE SegBitacora_Tip = 'A'", "BDSeg")))
 
             DirectCast(Ui.Field(cn, "txtLoc"), TextBox).Text = ""
             Application.DoEvents()
