@@ -43,17 +43,9 @@ Partial Public Class frmMan_ConsultarNota
         Define_conexion()
 
         strClavePrm = "0001"
-        strPluToCsv = "PLUtoCSV.csv"
         strOrder1 = "ORDER1.QUE"
         strPathTrfAvt = Mid(CurDir(), 1, 2) & "\TrfAvt"
         strPathDocs = Mid(CurDir(), 1, 2) & "\SierraDocs"
-        strDirUti = "\Utilerias SIERRA"
-        strPF = Environment.GetEnvironmentVariable("processor_architecture")
-        If strPF = "AMD64" Then
-            strPF = Environment.GetEnvironmentVariable("programfiles(x86)")
-        Else
-            strPF = Environment.GetEnvironmentVariable("programfiles")
-        End If
         strPathCalc = "calc.exe"
         modClaveUsuarioAcceso = ""
         modNombreUsuarioAcceso = Environment.UserName
@@ -382,7 +374,9 @@ Partial Public Class frmMan_ConsultarNota
 
     Private Sub Modifica_Archivo(ByVal strArchivo As String, ByVal strRegistro As String, ByVal intCol1 As Integer, ByVal strValor1 As String, ByVal intCol2 As Integer, ByVal strValor2 As String)
         Try
-            Dim Lineas() As String = IO.File.ReadAllLines(strArchivo)
+            ' Texto ANSI del punto de venta; los renglones guardan su fin (CR LF)
+            Dim encAnsi As System.Text.Encoding = System.Text.Encoding.GetEncoding(1252)
+            Dim Lineas() As String = Split(IO.File.ReadAllText(strArchivo, encAnsi), vbLf)
             For intJ = 0 To Lineas.Length - 1
                 strLinea = Lineas(intJ)
                 If intCol2 = 0 Then
@@ -396,7 +390,7 @@ Partial Public Class frmMan_ConsultarNota
                     Lineas(intJ) = strLinea
                 End If
             Next
-            IO.File.WriteAllLines(strArchivo, Lineas)
+            IO.File.WriteAllText(strArchivo, Join(Lineas, vbLf), encAnsi)
         Catch exc As Exception
         End Try
     End Sub

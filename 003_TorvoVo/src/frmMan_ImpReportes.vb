@@ -7,7 +7,7 @@ Imports System.Data
 ''' Shows either a single customer bill (modRep 25) or the daily sales summary (modRep 27). All
 ''' values are read from shared module variables.
 ''' </summary>
-Public Class frmMan_ImpReportes
+Partial Public Class frmMan_ImpReportes
     ''' <summary>
     ''' Each form instance creates its own report objects. Data and parameters set on them last only
     ''' as long as that instance.

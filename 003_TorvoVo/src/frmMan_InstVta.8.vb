@@ -14,7 +14,9 @@ Partial Public Class frmMan_InstVta
     Inherits System.Windows.Forms.Form
 
     Private Sub Registrar_Venta()
-        strFecG = Format(dtpFecha.Value.Date, "yyyyMMdd")
+        ' Fecha de la venta: la del encabezado de ORDER1.QUE
+        Obtener_fecha()
+        strFecG = Format(datFecVta, "yyyyMMdd")
 
         Calcula_registros()
         intMax = 16 + 2 * intReg

@@ -148,10 +148,28 @@ Public Class IxvoRixTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub OpcionesDelUsuarioHabilitanElMenu()
+        Consulta("BDSeg", "UPDATE SegOpciones SET SegOpciones_Opciones = '101' WHERE SegOpciones_ClaveUsuarioSistema = '911134'")
+        Try
+            ' Behind the start's checks, as its Load goes on after them.
+            Dim frm As New IxvoRix.Form1()
+            Ui.Call(frm, "Define_conexion")
+            frm.GetType().GetField("strUsuarioSistema", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(frm, "911134")
+            Ui.Call(frm, "Leer_Opciones")
+            Ui.Call(frm, "Carga_controles")
+            Ui.Call(frm, "Autoriza_Opciones")
+            Assert.Equal({True, False, True}, {"mnuExhibir", "mnuStatus", "mnuCerrar"}.Select(Function(m) CType(Ui.Field(frm, m), MenuItem).Enabled))
+        Finally
+            Consulta("BDSeg", "UPDATE SegOpciones SET SegOpciones_Opciones = '111' WHERE SegOpciones_ClaveUsuarioSistema = '911134'")
+        End Try
+    End Sub
+
     ''' <summary>Puts a catalog where SQL Server keeps it: &lt;drive&gt;\SierraBD\&lt;Sis&gt;\&lt;name&gt;_Data.MDF and _Log.LDF.</summary>
     Private Sub Colocar(bd As String, sis As String)
         Dim carpeta = e.Unidad & "/SierraBD/" & sis
         Directory.CreateDirectory(carpeta)
+        SqlConnection.ClearAllPools()   ' 002's connection to BDAut is pooled
         Using cnn As New SqlConnection(sql.ConnectionString("master"))
             cnn.Open()
             Using cmd As New SqlCommand("EXEC sp_detach_db '" & bd & "'", cnn)
@@ -165,20 +183,8 @@ Public Class IxvoRixTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub RespaldoDeDosBasesDeDatos()
-        Colocar("BDSeg", "Seg")
-        Colocar("BDBak", "Bak")
-        Consulta("BDBak", "INSERT INTO BakBak VALUES ('01', 0, 'BDSeg', '000001', 24, 'SERVIDOR', '0') " &
-                          "INSERT INTO BakBak VALUES ('02', 8, 'BDBak', '000001', 24, 'SERVIDOR', '0')")
-        Dim bak = e.Unidad & "/SierraBDBak/Seg/Bak/"
-        Directory.CreateDirectory(bak)
-        File.WriteAllText(bak & "BDSeg_01012000.zip", "")
-        File.SetLastWriteTime(bak & "BDSeg_01012000.zip", Now.AddDays(-8))
-        File.WriteAllText(bak & "BDSeg_02012000.zip", "")
-        File.SetLastWriteTime(bak & "BDSeg_02012000.zip", Now.AddDays(-6))
-
-        ' Behind the start's checks: what its Load sets after them.
+    ''' <summary>Behind the start's checks, what its Load sets after them, then a run.</summary>
+    Private Sub Respaldar()
         Dim frm As New IxvoRix.Form1()
         Ui.WatchMessages()
         Ui.Messages.Clear()
@@ -189,6 +195,38 @@ Public Class IxvoRixTests
         Glob("modNombreUsuarioAcceso", "SUPERVISOR RESPALDOS PROGRAMADOS")
         Ui.Call(frm, "Leer_Parametros")
         Ui.Call(frm, "Inicia_Proceso")
+    End Sub
+
+    <Fact>
+    Public Sub UnaCopiaFallidaVuelveAAdjuntarLaBase()
+        Colocar("BDAut", "Aut")
+        File.Delete(e.Unidad & "/SierraBD/Aut/BDAut_Log.LDF")
+        Consulta("BDSeg", "DELETE FROM SegBitacora")
+        Consulta("BDBak", "DELETE FROM BakBak INSERT INTO BakBak VALUES ('03', 9, 'BDAut', '000001', 24, 'SERVIDOR', '1')")
+        Respaldar()
+
+        Assert.Contains(Ui.Messages, Function(m) m.Contains("BDAut_Log.LDF"))
+        Assert.Equal(2, Consulta("BDAut", "SELECT AutLic2_Cve FROM AutLic2").Count)
+        Assert.Equal("0", CStr(Consulta("BDBak", "SELECT BakBak_Sta FROM BakBak")(0)(0)))
+        Assert.Equal("Bkz. NO se realizó respaldo programado de Base de Datos BDAut",
+                     CStr(Consulta("BDSeg", "SELECT SegBitacora_Act FROM SegBitacora")(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub RespaldoDeDosBasesDeDatos()
+        Colocar("BDSeg", "Seg")
+        Colocar("BDBak", "Bak")
+        Consulta("BDSeg", "DELETE FROM SegBitacora")
+        Consulta("BDBak", "DELETE FROM BakBak INSERT INTO BakBak VALUES ('01', 0, 'BDSeg', '000001', 24, 'SERVIDOR', '0') " &
+                          "INSERT INTO BakBak VALUES ('02', 8, 'BDBak', '000001', 24, 'SERVIDOR', '0')")
+        Dim bak = e.Unidad & "/SierraBDBak/Seg/Bak/"
+        Directory.CreateDirectory(bak)
+        File.WriteAllText(bak & "BDSeg_01012000.zip", "")
+        File.SetLastWriteTime(bak & "BDSeg_01012000.zip", Now.AddDays(-8))
+        File.WriteAllText(bak & "BDSeg_02012000.zip", "")
+        File.SetLastWriteTime(bak & "BDSeg_02012000.zip", Now.AddDays(-6))
+
+        Respaldar()
 
         Assert.Empty(Ui.Messages)
         Dim fecha = Today.ToString("ddMMyyyy")

@@ -77,9 +77,16 @@ Public Class ConsultarNotaTests
         Ui.Click(cn, "tsmConForPag")
         Ambiente.Revisa()
         Assert.Equal("TARJETA", DirectCast(Ui.Field(cn, "txtDes"), TextBox).Text)
+        Ambiente.AlAbrir(Of frmCon_Clientes)(Sub(con)
+                                                  DirectCast(Ui.Field(con, "grdCon"), DataGrid).CurrentRowIndex = 0
+                                                  Ui.Call(con, "grdCon_DoubleClick", Nothing, EventArgs.Empty)
+                                              End Sub)
+        Ui.Click(cn, "ToolStripMenuItem1")
+        Ambiente.Revisa()
         Ui.Click(cn, "btnGrabar")
 
         Assert.Equal("92001", amb.Valor("SELECT AvtPlus_Plu FROM AvtPlus WHERE AvtPlus_Rcd = '10003'").ToString.Trim)
+        Assert.Equal("00000123", amb.Valor("SELECT AvtCta_Cli FROM AvtCta WHERE AvtCta_Ptr = '10001'").ToString.Trim)
         Dim r = Renglon(cn, "000101")
         Assert.Equal(0D, CDec(r("a91")))
         Assert.Equal(150D, CDec(r("a92")))
