@@ -273,7 +273,7 @@ Partial Public Class Form1
             Else
                 strCtaContab = strCtaCnt(1)
             End If
-            Try : strCtaContab = strCtaContab.Trim & StrDup(19 - Len(strCtaContab), " ")
+            Try : strCtaContab = strCtaContab.Trim & StrDup(19 - Len(strCtaContab.Trim), " ")
             Catch ex As Exception : strCtaContab = StrDup(19, " ")
             End Try
             ' Record layout: "M ", account (19), debit (15), credit (15), 8 blanks, description

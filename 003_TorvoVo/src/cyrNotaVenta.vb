@@ -1,7 +1,6 @@
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.ReportSource
 Imports CrystalDecisions.Shared
-Imports System
 Imports System.ComponentModel
 
 ''' <summary>

@@ -14,6 +14,7 @@ Partial Public Class frmMan_ConsultarNota
             cnnBDPlu2.ConnectionString = modstrcnnBDAvt
             cnnBDPlu2.Open()
             dapPlu2.SelectCommand = New SqlCommand(strPlu2, cnnBDPlu2)
+            dapPlu2.SelectCommand.Parameters.AddWithValue("@Ptr", strClave)
             dasPlu2 = New DataSet
             dapPlu2.Fill(dasPlu2, "tblPlu2")
             datPlu2 = dasPlu2.Tables("tblPlu2")

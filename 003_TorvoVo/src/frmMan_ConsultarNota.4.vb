@@ -255,8 +255,9 @@ Partial Public Class frmMan_ConsultarNota
         Try
             cnnBDPlu.ConnectionString = modstrcnnBDAvt
             cnnBDPlu.Open()
-            strPlu = "SELECT * FROM vwPlus WHERE aPtr = " & PreparaStr(strClave) & " ORDER BY aRcd"
+            strPlu = "SELECT * FROM vwPlus WHERE aPtr = @Ptr ORDER BY aRcd"
             dapPlu.SelectCommand = New SqlCommand(strPlu, cnnBDPlu)
+            dapPlu.SelectCommand.Parameters.AddWithValue("@Ptr", strClave)
             dasPlu = New DataSet
             dapPlu.Fill(dasPlu, "tblPlu")
             datPlu = dasPlu.Tables("tblPlu")

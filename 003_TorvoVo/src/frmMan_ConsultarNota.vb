@@ -273,8 +273,7 @@ Partial Public Class frmMan_ConsultarNota
     Dim Dg As DataGridTableStyle
     Dim bLoad As Boolean = True
     ''' <summary>
-    ''' Declared without New, so this field is Nothing until something assigns it. Any use before
-    ''' that throws NullReferenceException.
+    ''' Declared without New; the form's Load creates it.
     ''' </summary>
     Dim ZipForge1 As ComponentAce.Compression.ZipForge.ZipForge
     Dim strZip As String, strPF As String, strPathCalc As String

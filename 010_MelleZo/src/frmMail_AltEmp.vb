@@ -1,4 +1,3 @@
-Imports System.Data
 Imports System.Data.Sql
 Imports System.Data.SqlClient
 ''' <summary>

@@ -1,7 +1,6 @@
 Imports CrystalDecisions.Shared
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Windows.Forms
-Imports System.Data
 
 ''' <summary>
 ''' Muestra el reporte que pide la forma que la abre (modRep) con los renglones que ésta deja en

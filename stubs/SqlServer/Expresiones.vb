@@ -1,3 +1,4 @@
+' Part of the SQL Server stand-in (stubs/SqlServer; Programa.vb says what it stands in for).
 ' Types of the result columns that are expressions, for which SQLite declares none (SUM(x),
 ' a * b, CONVERT(...), a view's computed columns): from the expression itself, the declared types
 ' of the columns it uses and, through views, their definitions. SQL Server gives these columns

@@ -1,3 +1,4 @@
+' Part of the SQL Server stand-in (stubs/SqlServer; Programa.vb says what it stands in for).
 ' The T-SQL functions the statements use, registered on every SQLite connection, and the
 ' conversions of stored values (dates are kept as 'yyyy-MM-dd HH:mm:ss.fff' text).
 Imports System.Globalization

@@ -1,3 +1,4 @@
+' Part of the SQL Server stand-in (stubs/SqlServer; Programa.vb says what it stands in for).
 ' Typed values of RPC parameters (TYPE_INFO + value, as SqlClient sends them) and their SQLite form.
 Public Module Parametros
     Private ReadOnly Base1900 As New DateTime(1900, 1, 1)

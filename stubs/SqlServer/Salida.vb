@@ -1,3 +1,4 @@
+' Part of the SQL Server stand-in (stubs/SqlServer; Programa.vb says what it stands in for).
 ' Result sets as TDS: COLMETADATA from the declared types (or, for expressions, from the values),
 ' then one ROW token per row. char(n) comes back padded to n.
 Imports System.Globalization

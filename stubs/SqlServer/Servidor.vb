@@ -1,3 +1,4 @@
+' Part of the SQL Server stand-in (stubs/SqlServer; Programa.vb says what it stands in for).
 ' The server's shared state: the catalogs (one SQLite file each, listed in <data>/catalogos.txt),
 ' the live sessions (for master..sysprocesses), and the SQLite connections with the collation and
 ' the T-SQL functions registered on them.

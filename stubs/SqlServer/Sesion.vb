@@ -1,3 +1,4 @@
+' Part of the SQL Server stand-in (stubs/SqlServer; Programa.vb says what it stands in for).
 ' One client connection: login, SQL batches, RPCs (sp_executesql with typed parameters), the
 ' statements that SQL Server handles itself (databases, USE, identity, sp_detach_db/sp_attach_db),
 ' and the result sets written as TDS tokens.

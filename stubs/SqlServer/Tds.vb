@@ -1,3 +1,4 @@
+' Part of the SQL Server stand-in (stubs/SqlServer; Programa.vb says what it stands in for).
 ' TDS 7.x framing: reading the client's messages and writing the server's token stream.
 Imports System.Net.Sockets
 

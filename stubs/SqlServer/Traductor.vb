@@ -1,3 +1,4 @@
+' Part of the SQL Server stand-in (stubs/SqlServer; Programa.vb says what it stands in for).
 ' T-SQL to SQLite: tokens, statements of a batch, and the rewrites the parts' SQL needs
 ' ([name], TOP n, db..table, dbo.x, CONVERT/CAST, ISNULL, LEN, LEFT, RIGHT, SUBSTRING, GETDATE,
 ' DATEADD/DATEDIFF/DATEPART, CHARINDEX, 'text' + x, table hints).

@@ -9,7 +9,6 @@
 ' SqlStandIn.Start(1433, …) listens on a fixed port instead of a free one (for code that names
 ' `host,1433`; /etc/hosts points the host names the code holds at 127.0.0.1).
 Imports System.Diagnostics
-Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
 

@@ -96,7 +96,7 @@ Public Class ExpFacTests
                 Boton(frm, "ToolBar1", 6)
                 Dim lineas = File.ReadAllLines(Ambiente.Docs & "/Contabilidad/F03052024.txt")
                 Assert.Equal("P 05032024 NC ", lineas(0))
-                Assert.Equal({"1105 0002||46.40", "4100 0005|32.00|", "2080 0001|6.40|", "2090 0001|0.80|"}, Partidas(lineas).ToArray())
+                Assert.Equal({"1105 0002||46.40", "4100 0005|39.20|", "2080 0001|6.40|", "2090 0001|0.80|"}, Partidas(lineas).ToArray())
                 frm.Close()
             End Sub)
     End Sub
@@ -222,20 +222,20 @@ Public Class ExpFacTests
             Sub()
                 Dim frm = Ui.Open(New ExpFac.frmXml_AltaCuentas())
                 Texto(frm, "txtSer").Text = "NCR"
-                Texto(frm, "txtCve").Text = "05"
-                Assert.Equal("4100 0005", Texto(frm, "txtCta").Text)
-                Texto(frm, "txtCta").Text = "4100 0055"
+                Texto(frm, "txtCve").Text = "08"
+                Assert.Equal("4100 0008", Texto(frm, "txtCta").Text)
+                Texto(frm, "txtCta").Text = "4100 0088"
                 Texto(frm, "txtFacIeps").Text = "0.45"
-                Texto(frm, "txtFil").Text = "4200 0055"
+                Texto(frm, "txtFil").Text = "4200 0088"
                 Boton(frm, "tbaPrincipal", 2)
-                Assert.Equal("4100 0055", CStr(amb.Valor("SELECT XmlCta_Cta FROM XmlCta WHERE XmlCta_Ser = 'NCR' AND XmlCta_Cve = '05'")).Trim)
-                Assert.Equal(0.45D, CDec(amb.Valor("SELECT XmlCta_FacIeps FROM XmlCta WHERE XmlCta_Ser = 'NCR' AND XmlCta_Cve = '05'")))
+                Assert.Equal("4100 0088", CStr(amb.Valor("SELECT XmlCta_Cta FROM XmlCta WHERE XmlCta_Ser = 'NCR' AND XmlCta_Cve = '08'")).Trim)
+                Assert.Equal(0.45D, CDec(amb.Valor("SELECT XmlCta_FacIeps FROM XmlCta WHERE XmlCta_Ser = 'NCR' AND XmlCta_Cve = '08'")))
                 Texto(frm, "txtSer").Text = "NCR"
-                Using Elige(Of ExpFac.frmXml_ConsultarCuentas)("aCve", "05")
+                Using Elige(Of ExpFac.frmXml_ConsultarCuentas)("aCve", "08")
                     Ui.Click(frm, "ConsultarCuentasToolStripMenuItem")
                 End Using
-                Assert.Equal("4100 0055", Texto(frm, "txtCta").Text)
-                Assert.Equal("4200 0055", Texto(frm, "txtFil").Text)
+                Assert.Equal("4100 0088", Texto(frm, "txtCta").Text)
+                Assert.Equal("4200 0088", Texto(frm, "txtFil").Text)
                 frm.Close()
             End Sub)
     End Sub

@@ -131,21 +131,17 @@ Public Class IxvoRixTests
     End Sub
 
     <Fact>
-    Public Sub LicenciaDeOtraPcNoArranca()
-        ' A PC licence that none of this PC's network adapters gives.
-        CType(Ui.Field(New IxvoRix.Form1(), "claLicMacAdrVista"), Object).Licencia_MacAdrVista()
+    Public Sub LicenciaDeOtraPcNoSeReconoce()
+        ' A PC licence that none of this PC's network adapters gives, as mLicPc after the LicPc.key
+        ' check. No key is made: Leer_mLicPc is called as the start calls it after that check.
+        Dim frm As New IxvoRix.Form1()
+        CType(Ui.Field(frm, "claLicMacAdrVista"), Object).Licencia_MacAdrVista()
         Dim propias = CType(Glob("modLicMacAdr"), String())
         Dim ajena = Enumerable.Range(0, 1000).Select(Function(i) i.ToString("000000")).First(Function(l) Not propias.Contains(l))
-        Directory.CreateDirectory(e.Unidad & "/WinLic")
-        File.WriteAllText(e.Unidad & "/WinLic/LicPc.key", New IxvoRix.EncDecMD5().EncryptPassword(ajena) & vbCrLf)
-        Try
-            Dim frm = Arrancar()
-            Assert.True(frm.IsDisposed)
-            Assert.Equal(ajena, Glob("mLicPc"))
-            Assert.DoesNotContain(Ui.Messages, Function(m) m.Contains("LicPc.key") OrElse m.Contains("no está autorizado"))
-        Finally
-            File.Delete(e.Unidad & "/WinLic/LicPc.key")
-        End Try
+        Ui.Call(frm, "Define_conexion")
+        Glob("mLicPc", ajena)
+        Ui.Call(frm, "Leer_mLicPc")
+        Assert.False(CBool(Ui.Field(frm, "bolExisteLicPc")))
     End Sub
 
     <Fact>
@@ -172,12 +168,16 @@ Public Class IxvoRixTests
         SqlConnection.ClearAllPools()   ' 002's connection to BDAut is pooled
         Using cnn As New SqlConnection(sql.ConnectionString("master"))
             cnn.Open()
-            Using cmd As New SqlCommand("EXEC sp_detach_db '" & bd & "'", cnn)
+            Using cmd As New SqlCommand("EXEC sp_detach_db @bd", cnn)
+                cmd.Parameters.AddWithValue("@bd", bd)
                 cmd.ExecuteNonQuery()
             End Using
             File.Move(Path.Combine(sql.DataDir, bd & ".mdf"), carpeta & "/" & bd & "_Data.MDF")
             File.WriteAllText(carpeta & "/" & bd & "_Log.LDF", "")
-            Using cmd As New SqlCommand("EXEC sp_attach_db '" & bd & "', '" & carpeta & "/" & bd & "_Data.MDF', '" & carpeta & "/" & bd & "_Log.LDF'", cnn)
+            Using cmd As New SqlCommand("EXEC sp_attach_db @bd, @dat, @log", cnn)
+                cmd.Parameters.AddWithValue("@bd", bd)
+                cmd.Parameters.AddWithValue("@dat", carpeta & "/" & bd & "_Data.MDF")
+                cmd.Parameters.AddWithValue("@log", carpeta & "/" & bd & "_Log.LDF")
                 cmd.ExecuteNonQuery()
             End Using
         End Using

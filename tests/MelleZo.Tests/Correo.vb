@@ -64,6 +64,16 @@ Public Class BasesCorreo
         End Using
     End Sub
 
+    Public Sub Ejecuta(bd As String, sentencia As String, parametro As SqlParameter)
+        Using c As New SqlConnection(Cnn(bd))
+            c.Open()
+            Using cmd As New SqlCommand(sentencia, c)
+                cmd.Parameters.Add(parametro)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
     Public Function Valor(bd As String, consulta As String) As Object
         Using c As New SqlConnection(Cnn(bd))
             c.Open()

@@ -47,9 +47,10 @@ Public Class CorreoTests
                 End Try
             Loop
             ' Servidor guardado (opción 5 del combo) sin SSL, como lo deja frmMail_Svr.
-            bd.Ejecuta("BDOpe", "UPDATE OpePrm SET OpePrm_SvrSmtp = '127.0.0.1', OpePrm_CveSmtp = '5', OpePrm_SegSmtp = '1', OpePrm_PtoSmtp = '" & puerto & "', " &
+            bd.Ejecuta("BDOpe", "UPDATE OpePrm SET OpePrm_SvrSmtp = '127.0.0.1', OpePrm_CveSmtp = '5', OpePrm_SegSmtp = '1', OpePrm_PtoSmtp = @Pto, " &
                        "OpePrm_DeEmi = 'envios@correo.example', OpePrm_PswEmi = 'clave', OpePrm_AsuEmi = 'Aviso', OpePrm_MsgEmi = 'Hola', OpePrm_Copia = 'general@correo.example' WHERE OpePrm_Cve = '0001'",
-                       "DELETE FROM OpeEnv")
+                       New SqlClient.SqlParameter("@Pto", puerto.ToString))
+            bd.Ejecuta("BDOpe", "DELETE FROM OpeEnv")
 
             Dim frm = AbrirChkUno()
             Try

@@ -88,16 +88,19 @@ Public Class SieTmfTests
         Modulo.GetField(nombre, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).SetValue(Nothing, valor)
     End Sub
 
-    Private Function Consulta(catalogo As String, query As String) As List(Of Object())
+    Private Function Consulta(catalogo As String, query As String, Optional svr As String = Nothing) As List(Of Object())
         Dim filas As New List(Of Object())
         Using cnn As New SqlConnection(sql.ConnectionString(catalogo))
             cnn.Open()
-            Using cmd As New SqlCommand(query, cnn), rd = cmd.ExecuteReader()
-                While rd.Read()
-                    Dim v(rd.FieldCount - 1) As Object
-                    rd.GetValues(v)
-                    filas.Add(v)
-                End While
+            Using cmd As New SqlCommand(query, cnn)
+                If svr IsNot Nothing Then cmd.Parameters.AddWithValue("@Svr", svr)
+                Using rd = cmd.ExecuteReader()
+                    While rd.Read()
+                        Dim v(rd.FieldCount - 1) As Object
+                        rd.GetValues(v)
+                        filas.Add(v)
+                    End While
+                End Using
             End Using
         End Using
         Return filas
@@ -126,9 +129,9 @@ Public Class SieTmfTests
             Directory.CreateDirectory(Path.Combine(e.Host, "SierraBDBak", x(0), "Bak"))
             File.WriteAllText(Path.Combine(e.Host, "SierraBDBak", x(0), "Bak", x(1) & "_" & fecha & ".zip"), x(1))
         Next
-        Consulta("BDBak", "INSERT INTO BakTrf VALUES ('01', 0, 'BDSeg', '000001', 24, '" & e.Svr & "', '1') " &
-                          "INSERT INTO BakTrf VALUES ('02', 8, 'BDBak', '000001', 24, '" & e.Svr & "', '1') " &
-                          "INSERT INTO BakTrf VALUES ('03', 6, 'BDCnt_000001', '000001', 24, '" & e.Svr & "', '1')")
+        Consulta("BDBak", "INSERT INTO BakTrf VALUES ('01', 0, 'BDSeg', '000001', 24, @Svr, '1') " &
+                          "INSERT INTO BakTrf VALUES ('02', 8, 'BDBak', '000001', 24, @Svr, '1') " &
+                          "INSERT INTO BakTrf VALUES ('03', 6, 'BDCnt_000001', '000001', 24, @Svr, '1')", e.Svr)
         Dim local = e.Unidad & "/SierraBDBak/Seg/Bak/"
         Directory.CreateDirectory(local)
         File.WriteAllText(local & "BDSeg_01012000.zip", "")
