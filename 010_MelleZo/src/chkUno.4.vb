@@ -703,7 +703,7 @@ Partial Public Class chkUno
                 End With
 
                 Try
-                    ' R3MUT smtp.Send(correo)
+                    smtp.Send(correo)
                     ' bolInter turns true only after a send that did not throw.
                     bolInter = True
                 Catch ex As Exception

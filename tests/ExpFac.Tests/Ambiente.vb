@@ -34,24 +34,28 @@ Public Class Ambiente
                     MensajesDeArranque.AddRange(Ui.Messages)
                     frm.Close()
                 End Sub)
-        Dim datos As New List(Of String) From {
-            "INSERT INTO XmlSer VALUES ('FAC', 'FACTURAS')", "INSERT INTO XmlSer VALUES ('NCR', 'NOTAS DE CREDITO')",
-            "INSERT INTO XmlCre VALUES ('CACX7605101P8', '1105 0002', 'CLIENTE CREDITO SA')",
-            "INSERT INTO XmlCre VALUES ('FIL010101AAA', '2110 0001 0001 0001', 'GASOLINERA FILIAL SA')",
-            "UPDATE XmlPrm SET XmlPrm_Fil = '2110 0001 0001' WHERE XmlPrm_Cve = '0001'"}
+        ' (instrucción, valores) de las series, créditos, cuentas y la cuenta filial de las pruebas
+        Dim datos As New List(Of Object()) From {
+            New Object() {"INSERT INTO XmlSer VALUES (@P0, @P1)", "FAC", "FACTURAS"}, New Object() {"INSERT INTO XmlSer VALUES (@P0, @P1)", "NCR", "NOTAS DE CREDITO"},
+            New Object() {"INSERT INTO XmlCre VALUES (@P0, @P1, @P2)", "CACX7605101P8", "1105 0002", "CLIENTE CREDITO SA"},
+            New Object() {"INSERT INTO XmlCre VALUES (@P0, @P1, @P2)", "FIL010101AAA", "2110 0001 0001 0001", "GASOLINERA FILIAL SA"},
+            New Object() {"UPDATE XmlPrm SET XmlPrm_Fil = @P0 WHERE XmlPrm_Cve = '0001'", "2110 0001 0001"}}
         Dim cuentas = {"1105 0001", "2080 0001", "2090 0001", "4100 0004", "4100 0005", "4100 0006", "4100 0007", "4100 0008", "4100 0009"}
         Dim filial = {Nothing, Nothing, "2090 0099", "4200 0004", "4200 0005", "4200 0006", "4200 0007", "4200 0008", "4200 0009"}
-        Dim factores = {"0", "0", "0", "0.5", "0.4", "0.3", "0", "0", "0"}
+        Dim factores = {0D, 0D, 0D, 0.5D, 0.4D, 0.3D, 0D, 0D, 0D}
         For Each serie In {"FAC", "NCR"}
             For k = 0 To 8
-                datos.Add(String.Format("INSERT INTO XmlCta VALUES ('{0}', '0{1}', '{2}', 'CUENTA {1}', {3}, {4})",
-                                        serie, k + 1, cuentas(k), factores(k), If(filial(k) Is Nothing, "NULL", "'" & filial(k) & "'")))
+                datos.Add(New Object() {"INSERT INTO XmlCta VALUES (@P0, @P1, @P2, @P3, @P4, @P5)", serie, "0" & (k + 1), cuentas(k),
+                                        "CUENTA 0" & (k + 1), factores(k), If(filial(k), CObj(DBNull.Value))})
             Next
         Next
         Using cnn As New SqlConnection(Sql.ConnectionString("BDXml"))
             cnn.Open()
-            For Each s In datos
-                Using cmd As New SqlCommand(s, cnn)
+            For Each d In datos
+                Using cmd As New SqlCommand(CStr(d(0)), cnn)
+                    For k = 1 To d.Length - 1
+                        cmd.Parameters.AddWithValue("@P" & (k - 1), d(k))
+                    Next
                     cmd.ExecuteNonQuery()
                 End Using
             Next

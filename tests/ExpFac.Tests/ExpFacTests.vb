@@ -127,6 +127,50 @@ Public Class ExpFacTests
     End Sub
 
     <Fact>
+    Public Sub ConsultaLaCarpetaDeXml()
+        Ambiente.Ejecuta(
+            Sub()
+                Dim frm = Ui.Open(New ExpFac.Form1())
+                DirectCast(Ui.Field(frm, "dtpFec"), DateTimePicker).Value = New Date(2024, 3, 6)
+                Application.DoEvents()
+                Dim otra = Ambiente.Trabajo & "/OtraXml"
+                Directory.CreateDirectory(otra)
+                File.Copy(Ambiente.Docs & "/Xml/FAC104.xml", otra & "/FAC104.xml", True)
+                Dim tmr As New Timer With {.Interval = 100}
+                Dim visto As String = Nothing
+                AddHandler tmr.Tick,
+                    Sub()
+                        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+                            If f.Modal AndAlso Not f.GetType().Name.Contains("MessageBox") Then
+                                tmr.Stop()
+                                ' el diálogo de carpetas de la forma: se elige la otra carpeta
+                                Dim t = f.GetType()
+                                While t IsNot Nothing And visto Is Nothing
+                                    For Each c In t.GetFields(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+                                        Dim dlg = TryCast(c.GetValue(f), FolderBrowserDialog)
+                                        If dlg IsNot Nothing Then
+                                            visto = dlg.SelectedPath
+                                            dlg.SelectedPath = otra
+                                        End If
+                                    Next
+                                    t = t.BaseType
+                                End While
+                                f.DialogResult = DialogResult.OK
+                            End If
+                        Next
+                    End Sub
+                tmr.Start()
+                Ui.Click(frm, "btnXml")
+                tmr.Dispose()
+                Assert.Equal(Ambiente.Docs.Substring(0, 2) & "\SierraDocs\Xml", visto)
+                Dim dav = DirectCast(Ui.Field(frm, "davCdx"), DataView)
+                Assert.Equal({"FAC104.xml"}, dav.Cast(Of DataRowView).Select(Function(r) CStr(r("aXml"))).ToArray())
+                frm.Close()
+                Directory.Delete(otra, True)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ValidaElXmlEnElSat()
         Dim raiz = amb.Sql.Root
         Dim puerto As Integer

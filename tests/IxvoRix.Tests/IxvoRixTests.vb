@@ -108,23 +108,15 @@ Public Class IxvoRixTests
     End Sub
 
     <Fact>
-    Public Sub SsDatInstaladoSeLeeConLeerSsDat()
-        File.Delete(e.SsDat)
-        Dim frm As New IxvoRix.Form1()
-        dllActualizaSsDat.claActSsDat.Instalar_SsDat()
+    Public Sub SsDatDelServidorYSinLicenciaDeLaPcNoArranca()
+        File.Delete(e.SsDat)    ' the start installs it from the server of SqlServer.txt
+        Dim frm = Arrancar()
+        Assert.True(frm.IsDisposed)
         Assert.True(File.Exists(e.SsDat))
-        frm.GetType().GetField("strPF", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(frm, Environment.GetEnvironmentVariable("programfiles"))
-        Ui.Call(frm, "Leer_SsDat")
-        ' 002's fields as its form proposes them, and its date
+        ' 002's fields as its form proposes them, and its date, as Leer_SsDat reads them
         Assert.Equal("ORION", Glob("mPswUsr"))
         Assert.Equal("CLAVESQL", Glob("mPswSql"))
         Assert.Equal(Today.ToShortDateString, Glob("mFecVal"))
-    End Sub
-
-    <Fact>
-    Public Sub SinLicenciaDeLaPcNoArranca()
-        Dim frm = Arrancar()
-        Assert.True(frm.IsDisposed)
         Assert.Contains(Ui.Messages, Function(m) m.Contains("LicPc.key"))
         Assert.DoesNotContain(Ui.Messages, Function(m) m.Contains("No localizó el archivo ss.dat"))
         Assert.DoesNotContain(Ui.Messages, Function(m) m.Contains("no está autorizado"))
