@@ -17,6 +17,7 @@ Public Class ServicioTests
         Environment.SetEnvironmentVariable("NETSH_LOG", Path.Combine(work, "netsh.log"))
 
         Dim adaptadores = NetworkInterface.GetAllNetworkInterfaces().Where(Function(a) a.NetworkInterfaceType <> NetworkInterfaceType.Loopback AndAlso a.GetPhysicalAddress().GetAddressBytes().Length = 6).ToList()
+        Assert.True(adaptadores.Count > 0, "The service works on the network adapters: this test needs one besides loopback")
         Dim cambiado = adaptadores(0)
         Using k = Registry.LocalMachine.CreateSubKey(Clase & "0007")
             k.SetValue("DriverDesc", cambiado.Description)
