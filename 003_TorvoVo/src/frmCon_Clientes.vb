@@ -1,146 +1,28 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.Data.SqlClient
-
 ''' <summary>
-''' Consultar Clientes: lista de BDAvt; doble click regresa la clave y el nombre en modClaveCta y modNombreCta.
+''' Consultar Clientes: la consulta de frmCon_FormasPago sobre AvtCli; doble click regresa la clave y el
+''' nombre en modClaveCta y modNombreCta.
 ''' </summary>
 Public Class frmCon_Clientes
-    Inherits System.Windows.Forms.Form
-
-    Private components As System.ComponentModel.IContainer
-    Friend WithEvents grdCon As System.Windows.Forms.DataGrid
-    Friend WithEvents DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle
-    Friend WithEvents Clave As TorvoVo.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents Nombre As TorvoVo.DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents txtNombre As System.Windows.Forms.TextBox
-    Friend WithEvents Label1 As System.Windows.Forms.Label
-
-    Private cnnBDAvt As New SqlConnection
-    Private dapCon As New SqlDataAdapter
-    Private dasCon As New DataSet
-    Private davCon As New DataView
-    Private strCon As String
+    Inherits frmCon_FormasPago
 
     Public Sub New()
         MyBase.New()
-        InitializeComponent()
-    End Sub
-
-    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
-        If disposing Then
-            If Not (components Is Nothing) Then
-                components.Dispose()
-            End If
-        End If
-        MyBase.Dispose(disposing)
-    End Sub
-
-    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
-        Me.components = New System.ComponentModel.Container
-        Me.grdCon = New System.Windows.Forms.DataGrid
-        Me.DataGridTableStyle1 = New System.Windows.Forms.DataGridTableStyle
-        Me.Clave = New TorvoVo.DataGridTextBoxColumnNoActiveCell
-        Me.Nombre = New TorvoVo.DataGridTextBoxColumnNoActiveCell
-        Me.txtNombre = New System.Windows.Forms.TextBox
-        Me.Label1 = New System.Windows.Forms.Label
-        CType(Me.grdCon, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.SuspendLayout()
-        '
-        'Label1
-        '
-        Me.Label1.Location = New System.Drawing.Point(8, 11)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(60, 16)
-        Me.Label1.Text = "Nombre"
-        '
-        'txtNombre
-        '
-        Me.txtNombre.Location = New System.Drawing.Point(72, 8)
-        Me.txtNombre.Name = "txtNombre"
-        Me.txtNombre.Size = New System.Drawing.Size(240, 20)
-        Me.txtNombre.TabIndex = 0
-        '
-        'grdCon
-        '
         Me.grdCon.CaptionText = "CONSULTAR CLIENTES"
-        Me.grdCon.DataMember = ""
-        Me.grdCon.Location = New System.Drawing.Point(8, 36)
-        Me.grdCon.Name = "grdCon"
-        Me.grdCon.ReadOnly = True
-        Me.grdCon.Size = New System.Drawing.Size(384, 300)
-        Me.grdCon.TabIndex = 1
-        Me.grdCon.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle1})
-        '
-        'DataGridTableStyle1
-        '
-        Me.DataGridTableStyle1.DataGrid = Me.grdCon
-        Me.DataGridTableStyle1.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.Clave, Me.Nombre})
         Me.DataGridTableStyle1.MappingName = "tabCli"
-        Me.DataGridTableStyle1.ReadOnly = True
-        '
-        'Clave
-        '
         Me.Clave.HeaderText = "Cliente"
-        Me.Clave.MappingName = "aCve"
-        Me.Clave.NullText = ""
-        Me.Clave.Width = 80
-        '
-        'Nombre
-        '
-        Me.Nombre.HeaderText = "Nombre"
-        Me.Nombre.MappingName = "aDes"
-        Me.Nombre.NullText = ""
-        Me.Nombre.Width = 250
-        '
-        'frmCon_Clientes
-        '
-        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.ClientSize = New System.Drawing.Size(400, 344)
-        Me.Controls.Add(Me.grdCon)
-        Me.Controls.Add(Me.txtNombre)
-        Me.Controls.Add(Me.Label1)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
-        Me.MaximizeBox = False
-        Me.MinimizeBox = False
         Me.Name = "frmCon_Clientes"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Sistema Auditoria de Ventas - Consultar Clientes"
-        CType(Me.grdCon, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.ResumeLayout(False)
-        Me.PerformLayout()
     End Sub
 
-    Private Sub frmCon_Clientes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Try
-            cnnBDAvt.ConnectionString = modstrcnnBDAvt
-            cnnBDAvt.Open()
-            strCon = "SELECT AvtCli_Cve AS aCve, AvtCli_Nol AS aDes FROM AvtCli ORDER BY AvtCli_Nol"
-            dapCon.SelectCommand = New SqlCommand(strCon, cnnBDAvt)
-            dasCon = New DataSet
-            dapCon.Fill(dasCon, "tabCli")
-            davCon = dasCon.Tables("tabCli").DefaultView
-            grdCon.DataSource = davCon
-        Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        Finally
-            dapCon.Dispose()
-            cnnBDAvt.Close()
-            cnnBDAvt.Dispose()
-        End Try
-    End Sub
+    Protected Overrides Function Sql_Consulta() As String
+        Return "SELECT AvtCli_Cve AS aCve, AvtCli_Nol AS aDes FROM AvtCli ORDER BY AvtCli_Nol"
+    End Function
 
-    Private Sub txtNombre_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
-        davCon.RowFilter = "aDes LIKE '%" & Replace(txtNombre.Text, "'", "''") & "%'"
+    Protected Overrides Sub Asigna_Clave(ByVal strClave As String, ByVal strNombre As String)
+        modClaveCta = strClave
+        modNombreCta = strNombre
     End Sub
-
-    Private Sub grdCon_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCon.DoubleClick
-        If grdCon.CurrentRowIndex <> -1 Then
-            modClaveCta = davCon.Item(grdCon.CurrentRowIndex)("aCve").ToString.Trim
-            modNombreCta = davCon.Item(grdCon.CurrentRowIndex)("aDes").ToString.Trim
-            Close()
-        End If
-    End Sub
-
 End Class

@@ -112,15 +112,15 @@ Public Class frmCon_FormasPago
         Me.PerformLayout()
     End Sub
 
-    Private Sub frmCon_FormasPago_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCon_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             cnnBDAvt.ConnectionString = modstrcnnBDAvt
             cnnBDAvt.Open()
-            strCon = "SELECT AvtCat_Plu AS aCve, AvtCat_Noc AS aDes FROM AvtCat WHERE SUBSTRING(AvtCat_Plu, 1, 1) = '9' ORDER BY AvtCat_Plu"
+            strCon = Sql_Consulta()
             dapCon.SelectCommand = New SqlCommand(strCon, cnnBDAvt)
             dasCon = New DataSet
-            dapCon.Fill(dasCon, "tabCat")
-            davCon = dasCon.Tables("tabCat").DefaultView
+            dapCon.Fill(dasCon, DataGridTableStyle1.MappingName)
+            davCon = dasCon.Tables(DataGridTableStyle1.MappingName).DefaultView
             grdCon.DataSource = davCon
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -137,10 +137,20 @@ Public Class frmCon_FormasPago
 
     Private Sub grdCon_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCon.DoubleClick
         If grdCon.CurrentRowIndex <> -1 Then
-            modClavePlu = davCon.Item(grdCon.CurrentRowIndex)("aCve").ToString.Trim
-            modNombrePlu = davCon.Item(grdCon.CurrentRowIndex)("aDes").ToString.Trim
+            Asigna_Clave(davCon.Item(grdCon.CurrentRowIndex)("aCve").ToString.Trim, davCon.Item(grdCon.CurrentRowIndex)("aDes").ToString.Trim)
             Close()
         End If
+    End Sub
+
+    ''' <summary>La consulta de la lista (frmCon_Clientes da la suya).</summary>
+    Protected Overridable Function Sql_Consulta() As String
+        Return "SELECT AvtCat_Plu AS aCve, AvtCat_Noc AS aDes FROM AvtCat WHERE SUBSTRING(AvtCat_Plu, 1, 1) = '9' ORDER BY AvtCat_Plu"
+    End Function
+
+    ''' <summary>Regresa la clave y el nombre elegidos a quien abrió la consulta.</summary>
+    Protected Overridable Sub Asigna_Clave(ByVal strClave As String, ByVal strNombre As String)
+        modClavePlu = strClave
+        modNombrePlu = strNombre
     End Sub
 
 End Class
