@@ -65,7 +65,7 @@ Public Class Form1
         ' Cadena de conexion 
         strCnnBDAut = "Data Source=" & SvrSql & ";User ID=sa;Password=CLAVESQL;Initial Catalog=BDAut;POOLING=FALSE"
         ' A non-empty result means the database could not be opened.
-        If PruebaConexion_BDAut() <> "" Then Me.Close()
+        If PruebaConexion_BDAut() <> "" Then Me.Close() : Exit Sub
 
         ' Consulta si usuario tiene acceso al formato
         frmAcceso.ShowDialog()
@@ -75,6 +75,7 @@ Public Class Form1
         If Not CBool(modPassword) Then
             MessageBox.Show("Clave no autorizada", "Acceso no autorizado", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.Close()
+            Exit Sub
         Else
             Call Crea_controles()
             Call Cargar_PathSistemas()

@@ -136,7 +136,7 @@ Public Class frmCon_FormasPago
     End Sub
 
     Private Sub grdCon_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCon.DoubleClick
-        If grdCon.CurrentRowIndex <> -1 Then
+        If grdCon.CurrentRowIndex <> -1 AndAlso grdCon.CurrentRowIndex < davCon.Count Then
             Asigna_Clave(davCon.Item(grdCon.CurrentRowIndex)("aCve").ToString.Trim, davCon.Item(grdCon.CurrentRowIndex)("aDes").ToString.Trim)
             Close()
         End If

@@ -156,7 +156,7 @@ Partial Public Class frmMan_ConsultarNota
                 bLoad = False
 
             Case 4 'Imprimir nota
-                If grdCta.CurrentRowIndex = -1 Then Exit Sub
+                If grdCta.CurrentRowIndex = -1 OrElse grdCta.CurrentRowIndex >= davCta.Count Then Exit Sub
                 Cursor.Current = Cursors.WaitCursor
                 dr1 = davCta.Item(grdCta.CurrentRowIndex).Row
                 modRep = 25
@@ -244,7 +244,7 @@ Partial Public Class frmMan_ConsultarNota
     End Sub
 
     Private Sub grdCta_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCta.Click, grdCta.CurrentCellChanged
-        If grdCta.CurrentRowIndex = -1 Then Exit Sub
+        If grdCta.CurrentRowIndex = -1 OrElse grdCta.CurrentRowIndex >= davCta.Count Then Exit Sub
         grdCta.Select(grdCta.CurrentRowIndex)
         Dim drCta As DataRow = davCta.Item(grdCta.CurrentRowIndex).Row
         strClave = drCta.Item("aPtr").ToString.Trim
@@ -304,7 +304,7 @@ Partial Public Class frmMan_ConsultarNota
     End Sub
 
     Private Sub grdPag_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPag.Click
-        If grdPag.CurrentRowIndex = -1 Then Exit Sub
+        If grdPag.CurrentRowIndex = -1 OrElse grdPag.CurrentRowIndex >= davPag.Count Then Exit Sub
         grdPag.Select(grdPag.CurrentRowIndex)
         dr2 = davPag.Item(grdPag.CurrentRowIndex).Row
         strHorX = dr2.Item("aHor").ToString.Trim

@@ -39,12 +39,14 @@ Partial Public Class frmMan_ConsultarVtasEmp
         If modIva <> "1" Then
             strIva = "SELECT SUM(AvtCta_Iva) " & _
                    "FROM AvtCta "
+            ' Like the sales, the tax is of the location in txtLoc when it has one.
+            If txtLoc.Text <> "" Then strIva = strIva & "WHERE AvtCta_Loc = @aLoc"
             cnnBDIva.ConnectionString = modstrcnnBDAvt
             cnnBDIva.Open()
             Try
                 cmdIva = New SqlCommand(strIva, cnnBDIva)
-                ' The sum runs over every AvtCta row, with no filter. An empty table returns
-                ' DBNull, which fails the Decimal conversion and gives 0.
+                cmdIva.Parameters.AddWithValue("@aLoc", txtLoc.Text)
+                ' An empty table returns DBNull, which fails the Decimal conversion and gives 0.
                 decTotIva = cmdIva.ExecuteScalar
             Catch ex As Exception
                 decTotIva = 0

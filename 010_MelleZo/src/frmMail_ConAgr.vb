@@ -436,7 +436,7 @@ Public Class frmMail_ConAgr
         ' at a group that was filtered out.
         strClaveGpo = ""
         intCRI = grdGpo.CurrentRowIndex
-        grdGpo.CurrentRowIndex = intCRI
+        If davGpo.Count > 0 Then grdGpo.CurrentRowIndex = intCRI
         If davGpo.Count > 0 Then
             strClaveGpo = davGpo.Item(grdGpo.CurrentRowIndex).Item("aCve").ToString.Trim
             modClaveGpo = strClaveGpo
@@ -820,14 +820,14 @@ Public Class frmMail_ConAgr
         'Cargamos el datasource del grid
         Ejecuta_Filtro()
         grdGpo.DataSource = davGpo
-        If Not grdGpo.CurrentRowIndex = -1 Then
+        If Not grdGpo.CurrentRowIndex = -1 AndAlso davGpo.Count > 0 Then
             grdGpo.Select(0)
         End If
 
         ' When the filter leaves no groups, the block below is skipped. The contact grid and
         ' strClaveGpo then keep the group shown before, and button 2 still returns it.
         intCRI = grdGpo.CurrentRowIndex
-        grdGpo.CurrentRowIndex = intCRI
+        If davGpo.Count > 0 Then grdGpo.CurrentRowIndex = intCRI
         If davGpo.Count > 0 Then
             ' After filtering, the current row is read from the filtered view, so the key is that
             ' of the first matching group, not of the row selected before.

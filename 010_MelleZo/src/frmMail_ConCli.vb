@@ -382,7 +382,7 @@ Public Class frmMail_ConCli
         grdCli.DataSource = davCli
 
         ' Si los datos del grid son validos
-        If grdCli.CurrentRowIndex <> -1 Then
+        If grdCli.CurrentRowIndex <> -1 AndAlso davCli.Count > 0 Then
             ' selecciona el registro actual
             grdCli.Select(grdCli.CurrentRowIndex)
         End If

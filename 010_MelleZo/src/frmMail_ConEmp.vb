@@ -283,8 +283,9 @@ Partial Public Class frmMail_ConEmp
 
         '   Para el grid de la izqierda
         grdCli.DataSource = davCli
-        ' CurrentRowIndex is -1 when the filter leaves no rows, and Select would then fail.
-        If grdCli.CurrentRowIndex <> -1 Then
+        ' CurrentRowIndex is -1 when the filter leaves no rows (Mono keeps 0: the count tells), and
+        ' Select would then fail.
+        If grdCli.CurrentRowIndex <> -1 AndAlso davCli.Count > 0 Then
             grdCli.Select(grdCli.CurrentRowIndex)
         End If
 

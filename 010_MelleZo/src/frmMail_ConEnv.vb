@@ -238,7 +238,7 @@ Partial Public Class frmMail_ConEnv
         Ejecuta_Proceso()
         grdPrv.DataSource = davPrv
         lblTotEnv.Text = davPrv.Count.ToString
-        If grdPrv.CurrentRowIndex <> -1 Then
+        If grdPrv.CurrentRowIndex <> -1 AndAlso davPrv.Count > 0 Then
             grdPrv.Select(grdPrv.CurrentRowIndex)
         End If
     End Sub

@@ -94,8 +94,9 @@ Public Class frmMail_ConGpo
         Ejecuta_Proceso()
         grdGpo.DataSource = davGpo
         lblTotGpo.Text = davGpo.Count.ToString
-        ' CurrentRowIndex is -1 when the view has no rows, and selecting row 0 then would fail.
-        If grdGpo.CurrentRowIndex <> -1 Then
+        ' CurrentRowIndex is -1 when the view has no rows (Mono keeps 0: the count tells), and
+        ' selecting row 0 then would fail.
+        If grdGpo.CurrentRowIndex <> -1 AndAlso davGpo.Count > 0 Then
             grdGpo.Select(0)
         End If
     End Sub

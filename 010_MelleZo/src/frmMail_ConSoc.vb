@@ -252,7 +252,7 @@ Public Class frmMail_ConSoc
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
         Me.grdCli.DataSource = davCli
-        If grdCli.CurrentRowIndex <> -1 Then
+        If grdCli.CurrentRowIndex <> -1 AndAlso davCli.Count > 0 Then
             grdCli.Select(grdCli.CurrentRowIndex)
         End If
 

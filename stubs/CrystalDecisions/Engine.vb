@@ -10,7 +10,7 @@ Imports CrystalDecisions.Shared
 
 Namespace CrystalDecisions.CrystalReports.Engine
 
-    Public Class LoadSaveReportException
+    Friend Class LoadSaveReportException
         Inherits Exception
         Public Sub New(ByVal message As String)
             MyBase.New(message)
@@ -124,7 +124,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         End Sub
 
         ''' <summary>The printer's spool folder: CRYSTAL_SPOOL if set, else CrystalSpool in the temp folder.</summary>
-        Public Shared Function CarpetaSpool() As String
+        Private Shared Function CarpetaSpool() As String
             Dim strCarpeta As String = Environment.GetEnvironmentVariable("CRYSTAL_SPOOL")
             If String.IsNullOrEmpty(strCarpeta) Then strCarpeta = Path.Combine(Path.GetTempPath(), "CrystalSpool")
             Return strCarpeta
@@ -238,7 +238,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Friend Sub New(ByVal nombre As String)
             strNombre = nombre
         End Sub
-        Public ReadOnly Property Name As String
+        Friend ReadOnly Property Name As String
             Get
                 Return strNombre
             End Get
@@ -278,7 +278,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Friend Sub New(ByVal nombre As String)
             strNombre = nombre
         End Sub
-        Public ReadOnly Property Name As String Implements IParameterField.Name
+        Friend ReadOnly Property Name As String
             Get
                 Return strNombre
             End Get

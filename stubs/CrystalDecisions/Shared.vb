@@ -29,7 +29,6 @@ Namespace CrystalDecisions.Shared
     End Class
 
     Public Interface IParameterField
-        ReadOnly Property Name As String
     End Interface
 
     ''' <summary>The web request a cached report is made for (only named by ICachedReport).</summary>

@@ -190,6 +190,18 @@ Public Class IxvoRixTests
     End Sub
 
     <Fact>
+    Public Sub ElTimerRespaldaALaHoraDeBakPrm()
+        ' en-US, as the README starts it: the hour label of BakPrm's index 24 is the timer's hour.
+        Threading.Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
+        Dim frm As New IxvoRix.Form1()
+        Ui.Call(frm, "Define_conexion")
+        Ui.Call(frm, "Validar_FormatoFecha")
+        Ui.Call(frm, "Carga_Anos")
+        Ui.Call(frm, "Leer_Parametros")
+        Assert.Equal("6:00 AM", CDate(Ui.Field(frm, "datHor")).ToShortTimeString)
+    End Sub
+
+    <Fact>
     Public Sub UnaCopiaFallidaVuelveAAdjuntarLaBase()
         Colocar("BDAut", "Aut")
         File.Delete(e.Unidad & "/SierraBD/Aut/BDAut_Log.LDF")

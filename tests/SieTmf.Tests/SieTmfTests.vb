@@ -15,8 +15,10 @@ Public Class SieTmfTests
 
     Public Class Entorno
         Implements IDisposable
-        Public ReadOnly Sql As SqlStandIn = SqlStandIn.Start("BDSeg=011_IxvoRix/sql/BDSeg.sql", "BDBak=011_IxvoRix/sql/BDBak.sql")
+        Public ReadOnly Sql As SqlStandIn = SqlStandIn.Start(1433, "BDAut=002_CreVer/sql/BDAut.sql",
+                                                             "BDSeg=011_IxvoRix/sql/BDSeg.sql", "BDBak=011_IxvoRix/sql/BDBak.sql")
         Public ReadOnly Unidad As String
+        Public ReadOnly SsDat As String
         Public ReadOnly Host As String          ' the backup host's web folder
         Public ReadOnly Svr As String           ' its address as vwTrf keeps it
         Private ReadOnly web As Process
@@ -25,6 +27,7 @@ Public Class SieTmfTests
             Dim work = Path.Combine(Path.GetTempPath(), "sietmf" & Guid.NewGuid().ToString("N"))
             Dim pf = Path.Combine(work, "PF")
             Directory.CreateDirectory(Path.Combine(pf, "Utilerias SIERRA", "Utilerias de Base de Datos SQL"))
+            SsDat = Path.Combine(pf, "Utilerias SIERRA", "Utilerias de Base de Datos SQL", "ss.dat")
             Directory.SetCurrentDirectory(work)
             Unidad = work.Substring(0, 2)
             Environment.SetEnvironmentVariable("processor_architecture", Nothing)
@@ -33,6 +36,10 @@ Public Class SieTmfTests
             Directory.CreateDirectory(Unidad & "/SierraDocs")
             File.WriteAllText(Unidad & "/SierraDocs/sierra.txt", "")
             CultureInfo.DefaultThreadCurrentCulture = New CultureInfo("es-MX")
+            ' 002's "SS" (behind its staff password) keeps the ss.dat line in BDAut.AutLic2.
+            Directory.CreateDirectory("/sqlserver.example/c/File Server")
+            Ui.WatchMessages()
+            Ui.Call(New CreVer.Form1(), "Crear_ssDat")
             Host = Path.Combine(work, "host")
             Directory.CreateDirectory(Host)
             Dim l As New TcpListener(IPAddress.Loopback, 0)
@@ -108,6 +115,8 @@ Public Class SieTmfTests
 
     <Fact>
     Public Sub SinSsDatNoArranca()
+        File.Delete(e.Unidad & "/SierraDocs/SqlServer.txt")   ' no server to install it from
+        File.Delete(e.SsDat)
         Ui.Messages.Clear()
         Dim frm As New SieTmf.Form1()
         Try
@@ -118,6 +127,25 @@ Public Class SieTmfTests
         Assert.True(frm.IsDisposed)
         Assert.Equal(1, Ui.Messages.Count)
         Assert.Contains("No localizó el archivo ss.dat", Ui.Messages(0))
+    End Sub
+
+    <Fact>
+    Public Sub ConSsDatDelServidorMuestraLasLicenciasYQuedaEnLaBandeja()
+        ' en-US, as the README starts it (under es-MX here the timer would run at once).
+        Threading.Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
+        File.WriteAllText(e.Unidad & "/SierraDocs/SqlServer.txt", sql.Server & vbCrLf)
+        File.Delete(e.SsDat)    ' the start installs it from the server of SqlServer.txt
+        Ui.Messages.Clear()
+        Dim frm = Ui.Open(New SieTmf.Form1())
+        ' Its licence results are shown and, as its code has it, not acted on.
+        Assert.False(frm.IsDisposed)
+        Assert.True(File.Exists(e.SsDat))
+        Assert.Contains(Ui.Messages, Function(m) m.Contains("LicPc.key"))
+        Assert.Contains(Ui.Messages, Function(m) m.Contains("no está autorizado"))
+        Assert.DoesNotContain(Ui.Messages, Function(m) m.Contains("No localizó el archivo ss.dat"))
+        Assert.True(CType(Ui.Field(frm, "Timer1"), Timer).Enabled)
+        Ui.Click(frm, "mnuCerrar")
+        Assert.True(frm.IsDisposed)
     End Sub
 
     <Fact>

@@ -135,6 +135,7 @@ Public Class ConsultarNotaTests
                                                            DirectCast(Ui.Field(ve, "txtLoc"), TextBox).Text = "9"
                                                            loc9("lblImp") = Lbl(ve, "lblImp")
                                                            loc9("lblCob") = Lbl(ve, "lblCob")
+                                                           loc9("lblIva") = Lbl(ve, "lblIva")
                                                            ve.Close()
                                                        End Sub)
         Ambiente.Boton(cn, 8)
@@ -150,6 +151,7 @@ Public Class ConsultarNotaTests
         Assert.Equal("8", todas("lblCli"))
         Assert.Equal(Format(270D, "#,##0.00"), loc9("lblImp"))
         Assert.Equal(Format(344D, "#,##0.00"), loc9("lblCob"))
+        Assert.Equal(Format(43.2D, "#,##0.00"), loc9("lblIva"))
         Assert.Equal(25, Ambiente.Modulo("modRep"))
     End Sub
 
