@@ -304,11 +304,13 @@ Partial Public Class chkUno
     Private Sub grdCdx_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.DoubleClick
         If davCdx.Count = 0 Then Exit Sub
         grdCdx.UnSelect(grdCdx.CurrentRowIndex)
-        intCRI = grdCdx.CurrentRowIndex
+        ' The row under the cursor: Mono's grid may not move CurrentRowIndex on the click.
+        intCRI = grdCdx.HitTest(grdCdx.PointToClient(Control.MousePosition)).Row
+        If intCRI = -1 Then intCRI = grdCdx.CurrentRowIndex
         grdCdx.CurrentRowIndex = intCRI
-        If grdCdx.CurrentRowIndex <> -1 Then
+        If intCRI <> -1 Then
             ' Deleting through the view also deletes the row from the underlying table.
-            davCdx.Delete(grdCdx.CurrentRowIndex)
+            davCdx.Delete(intCRI)
             If grdCdx.CurrentRowIndex <> -1 Then grdCdx.Select(grdCdx.CurrentRowIndex)
             lblTotCor.Text = davCdx.Count.ToString
             btnAgr.Focus()
@@ -332,8 +334,10 @@ Partial Public Class chkUno
     Private Sub grdCdx2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx2.DoubleClick
         If davCdx2.Count = 0 Then Exit Sub
         grdCdx2.UnSelect(grdCdx2.CurrentRowIndex)
-        If grdCdx2.CurrentRowIndex = -1 Then Exit Sub
-        davCdx2.Delete(grdCdx2.CurrentRowIndex)
+        intCRI2 = grdCdx2.HitTest(grdCdx2.PointToClient(Control.MousePosition)).Row
+        If intCRI2 = -1 Then intCRI2 = grdCdx2.CurrentRowIndex
+        If intCRI2 = -1 Then Exit Sub
+        davCdx2.Delete(intCRI2)
         If grdCdx2.CurrentRowIndex <> -1 Then grdCdx2.Select(grdCdx2.CurrentRowIndex)
         lblTotAdj.Text = davCdx2.Count.ToString
         btnAdj.Focus()

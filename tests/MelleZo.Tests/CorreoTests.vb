@@ -96,6 +96,24 @@ Public Class CorreoTests
     End Sub
 
     <Fact>
+    Public Sub DobleClicQuitaElDestinatarioSenalado()
+        Dim frm = AbrirChkUno()
+        Try
+            Using EligeGrupo("Revision")
+                Ui.Click(frm, "btnAgr")
+            End Using
+            Dim grd = DirectCast(Ui.Field(frm, "grdCdx"), DataGrid)
+            Dim celda = grd.GetCellBounds(1, 4)
+            Cursor.Position = grd.PointToScreen(New Drawing.Point(celda.X + 5, celda.Y + 5))
+            Ui.Call(frm, "grdCdx_DoubleClick", grd, EventArgs.Empty)
+            Assert.Equal({"otro@correo.example"}, Destinatarios(frm))
+            Assert.Equal("1", Texto(frm, "lblTotCor"))
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub RevisarCorreosSenalaElDominioQueNoEstaAutorizado()
         Dim frm = AbrirChkUno()
         Try
