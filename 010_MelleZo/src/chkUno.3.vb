@@ -219,41 +219,27 @@ Partial Public Class chkUno
         modClaveEmp = ""
         Dim frmMail_ConEmp As New frmMail_ConEmp
         frmMail_ConEmp.ShowDialog()
-        If modClaveEmp = "" Then
-            txtAsunto.Focus()
-        Else
-            intSel = 3
-            Leer_Cve()
-            If bolExisteCve Then
-                If Len(strEmaX) > 0 Then
-                    If Valida_ExisteEnGrid() Then
-                    Else
-                        Registra_EnGrid()
-                    End If
-                End If
-            End If
-            btnAgr.Focus()
-        End If
-        Habilita_btnEnviar()
+        Agrega_Contacto(modClaveEmp, 3)
     End Sub
 
     Private Sub SociosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SociosToolStripMenuItem.Click
         modClaveSoc = ""
         Dim frmMail_ConSoc As New frmMail_ConSoc
         frmMail_ConSoc.ShowDialog()
-        If modClaveSoc = "" Then
+        Agrega_Contacto(modClaveSoc, 4)
+    End Sub
+
+    ''' <summary>
+    ''' Adds the employee or partner chosen in its lookup (strClave empty: none chosen); intSelX
+    ''' tells Leer_Cve which catalog to read. They have no CC address.
+    ''' </summary>
+    Private Sub Agrega_Contacto(ByVal strClave As String, ByVal intSelX As Integer)
+        If strClave = "" Then
             txtAsunto.Focus()
         Else
-            intSel = 4
+            intSel = intSelX
             Leer_Cve()
-            If bolExisteCve Then
-                If Len(strEmaX) > 0 Then
-                    If Valida_ExisteEnGrid() Then
-                    Else
-                        Registra_EnGrid()
-                    End If
-                End If
-            End If
+            If bolExisteCve AndAlso Len(strEmaX) > 0 AndAlso Not Valida_ExisteEnGrid() Then Registra_EnGrid()
             btnAgr.Focus()
         End If
         Habilita_btnEnviar()
