@@ -85,91 +85,90 @@ Partial Public Class Form1
         For intI = 0 To davCdx.Count - 1
             pBar1.PerformStep()
             strLinea = ""
-            grdCdx.UnSelect(grdCdx.CurrentRowIndex)
-            ' Every field below is read through CurrentRowIndex, so the grid row must stay aligned
-            ' with view row intI.
-            grdCdx.CurrentRowIndex = intI
+            ' Every field below is read from view row intI, not through the grid: under Mono the
+            ' grid can hold no rows after a filter that matched nothing was cleared, and its
+            ' current row need not follow CurrentRowIndex.
             ' CInt followed by ToString drops leading zeros from the folio. A missing or
             ' non-numeric folio becomes an empty string.
-            Try : strFac5 = CInt(davCdx(grdCdx.CurrentRowIndex)("aFol")).ToString.Trim
+            Try : strFac5 = CInt(davCdx(intI)("aFol")).ToString.Trim
             Catch ex As Exception : strFac5 = ""
             End Try
             ' This per-document date overwrites the header date in strFec5, so the summary
             ' descriptions written after the loop show the date of the last document in the view.
-            Try : strFec5 = CDate(davCdx(grdCdx.CurrentRowIndex)("aFec")).ToShortDateString
+            Try : strFec5 = CDate(davCdx(intI)("aFec")).ToShortDateString
             Catch ex As Exception : strFec5 = Now.ToShortDateString
             End Try
-            Try : strRfc5 = davCdx(grdCdx.CurrentRowIndex)("aRfc").Trim
+            Try : strRfc5 = davCdx(intI)("aRfc").Trim
             Catch ex As Exception : strRfc5 = ""
             End Try
             Call Leer_Cre()
-            Try : strNom5 = davCdx(grdCdx.CurrentRowIndex)("aNom").Trim
+            Try : strNom5 = davCdx(intI)("aNom").Trim
             Catch ex As Exception : strNom5 = ""
             End Try
-            Try : strTipComp = davCdx(grdCdx.CurrentRowIndex)("aTipComp").Trim
+            Try : strTipComp = davCdx(intI)("aTipComp").Trim
             Catch ex As Exception : strTipComp = ""
             End Try
-            Try : decSubT = davCdx(grdCdx.CurrentRowIndex)("aSub")
+            Try : decSubT = davCdx(intI)("aSub")
             Catch ex As Exception : decSubT = 0
             End Try
-            Try : decIvaT = davCdx(grdCdx.CurrentRowIndex)("aIva")
+            Try : decIvaT = davCdx(intI)("aIva")
             Catch ex As Exception : decIvaT = 0
             End Try
-            Try : decTotal = davCdx(grdCdx.CurrentRowIndex)("aTot")
+            Try : decTotal = davCdx(intI)("aTot")
             Catch ex As Exception : decTotal = 0
             End Try
-            Try : decSubNieps(1) = davCdx(grdCdx.CurrentRowIndex)("aSub1")
+            Try : decSubNieps(1) = davCdx(intI)("aSub1")
             Catch ex As Exception : decSubNieps(1) = 0
             End Try
             decTotNieps(1) = decTotNieps(1) + decSubNieps(1)
-            Try : decSubNieps(2) = davCdx(grdCdx.CurrentRowIndex)("aSub2")
+            Try : decSubNieps(2) = davCdx(intI)("aSub2")
             Catch ex As Exception : decSubNieps(2) = 0
             End Try
             decTotNieps(2) = decTotNieps(2) + decSubNieps(2)
-            Try : decSubNieps(3) = davCdx(grdCdx.CurrentRowIndex)("aSub3")
+            Try : decSubNieps(3) = davCdx(intI)("aSub3")
             Catch ex As Exception : decSubNieps(3) = 0
             End Try
             decTotNieps(3) = decTotNieps(3) + decSubNieps(3)
-            Try : decSubNieps(4) = davCdx(grdCdx.CurrentRowIndex)("aSub4")
+            Try : decSubNieps(4) = davCdx(intI)("aSub4")
             Catch ex As Exception : decSubNieps(4) = 0
             End Try
             decTotNieps(4) = decTotNieps(4) + decSubNieps(4)
-            Try : decSubNieps(5) = davCdx(grdCdx.CurrentRowIndex)("aSub5")
+            Try : decSubNieps(5) = davCdx(intI)("aSub5")
             Catch ex As Exception : decSubNieps(5) = 0
             End Try
             decTotNieps(5) = decTotNieps(5) + decSubNieps(5)
-            Try : decSubNieps(6) = davCdx(grdCdx.CurrentRowIndex)("aSub6")
+            Try : decSubNieps(6) = davCdx(intI)("aSub6")
             Catch ex As Exception : decSubNieps(6) = 0
             End Try
             decTotNieps(6) = decTotNieps(6) + decSubNieps(6)
-            Try : decSubNieps(7) = davCdx(grdCdx.CurrentRowIndex)("aSub7")
+            Try : decSubNieps(7) = davCdx(intI)("aSub7")
             Catch ex As Exception : decSubNieps(7) = 0
             End Try
             decTotNieps(7) = decTotNieps(7) + decSubNieps(7)
-            Try : decSubNieps(8) = davCdx(grdCdx.CurrentRowIndex)("aSub8")
+            Try : decSubNieps(8) = davCdx(intI)("aSub8")
             Catch ex As Exception : decSubNieps(8) = 0
             End Try
             decTotNieps(8) = decTotNieps(8) + decSubNieps(8)
-            Try : decSubNieps(9) = davCdx(grdCdx.CurrentRowIndex)("aSub9")
+            Try : decSubNieps(9) = davCdx(intI)("aSub9")
             Catch ex As Exception : decSubNieps(9) = 0
             End Try
             decTotNieps(9) = decTotNieps(9) + decSubNieps(9)
-            Try : decSubNieps(10) = davCdx(grdCdx.CurrentRowIndex)("aSub10")
+            Try : decSubNieps(10) = davCdx(intI)("aSub10")
             Catch ex As Exception : decSubNieps(10) = 0
             End Try
             decTotNieps(10) = decTotNieps(10) + decSubNieps(10)
-            Try : decSubNieps(11) = davCdx(grdCdx.CurrentRowIndex)("aSub11")
+            Try : decSubNieps(11) = davCdx(intI)("aSub11")
             Catch ex As Exception : decSubNieps(11) = 0
             End Try
             decTotNieps(11) = decTotNieps(11) + decSubNieps(11)
-            Try : decSubNieps(12) = davCdx(grdCdx.CurrentRowIndex)("aSub12")
+            Try : decSubNieps(12) = davCdx(intI)("aSub12")
             Catch ex As Exception : decSubNieps(12) = 0
             End Try
             decTotNieps(12) = decTotNieps(12) + decSubNieps(12)
-            Try : decTem1 = davCdx(grdCdx.CurrentRowIndex)("aIeps1")
+            Try : decTem1 = davCdx(intI)("aIeps1")
             Catch ex As Exception : decTem1 = 0
             End Try
-            Try : decTem2 = davCdx(grdCdx.CurrentRowIndex)("aIeps2")
+            Try : decTem2 = davCdx(intI)("aIeps2")
             Catch ex As Exception : decTem2 = 0
             End Try
             ' Only "ingreso"/"I" and "egreso"/"E" add to any total. A document of any other type
@@ -182,20 +181,20 @@ Partial Public Class Form1
                     decGIeps1 += decTem1
                     decGIeps2 += decTem2
             End Select
-            Try : strUuid5 = davCdx(grdCdx.CurrentRowIndex)("aUuid").Trim
+            Try : strUuid5 = davCdx(intI)("aUuid").Trim
             Catch ex As Exception : strUuid5 = ""
             End Try
             ' A missing exchange rate defaults to 1, not 0.
-            Try : decTc = davCdx(grdCdx.CurrentRowIndex)("aTca")
+            Try : decTc = davCdx(intI)("aTca")
             Catch ex As Exception : decTc = 1
             End Try
-            Try : strFp = davCdx(grdCdx.CurrentRowIndex)("aFp").Trim
+            Try : strFp = davCdx(intI)("aFp").Trim
             Catch ex As Exception : strFp = ""
             End Try
-            Try : strCon = davCdx(grdCdx.CurrentRowIndex)("aCon").Trim
+            Try : strCon = davCdx(intI)("aCon").Trim
             Catch ex As Exception : strCon = ""
             End Try
-            Try : decIeps = davCdx(grdCdx.CurrentRowIndex)("aIeps")
+            Try : decIeps = davCdx(intI)("aIeps")
             Catch ex As Exception : decIeps = 0
             End Try
             Select Case strTipComp

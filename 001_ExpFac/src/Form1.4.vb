@@ -159,6 +159,9 @@ Partial Public Class Form1
         If txtRfc.Text <> "" Then strFiltro += " AND (aRfc LIKE " & PreparaStr(txtRfc.Text & "*") & ")"
         If txtNom.Text <> "" Then strFiltro += " AND (aNom LIKE " & PreparaStr(txtNom.Text & "*") & ")"
         davCdx.RowFilter = strFiltro
+        ' Under Mono the grid keeps no rows once a filter has matched nothing, even when a later
+        ' filter brings them back; Refresh lays them out again.
+        DirectCast(grdCdx.BindingContext(davCdx), CurrencyManager).Refresh()
         lblReg.Text = davCdx.Count.ToString
     End Sub
 
@@ -184,7 +187,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub grdCdx_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.Click
-        If grdCdx.CurrentRowIndex = -1 Then Exit Sub
+        ' CurrentRowIndex is -1 when the view has no rows (Mono keeps 0: the count tells).
+        If grdCdx.CurrentRowIndex = -1 OrElse davCdx.Count = 0 Then Exit Sub
         grdCdx.Select(grdCdx.CurrentRowIndex)
         strNom = davCdx(grdCdx.CurrentRowIndex)("aXml")
         Leer_Xml()
@@ -238,7 +242,7 @@ Partial Public Class Form1
     Private Sub Validar_Sat()
         Dim xmlDocumento As New XmlDocument
         Dim strRe, strRr, strTt, strId As String
-        If grdCdx.CurrentRowIndex = -1 Then Exit Sub
+        If grdCdx.CurrentRowIndex = -1 OrElse davCdx.Count = 0 Then Exit Sub
         strTxt = strPathCfd & "\" & davCdx(grdCdx.CurrentRowIndex)("aXml")
         Try : xmlDocumento.Load(strTxt) : Catch Ex As Exception : End Try
         strRe = Leer_Atributo(xmlDocumento, "cfdi:Emisor", "Rfc", "rfc")

@@ -378,7 +378,7 @@ Public Class frmXml_AltaCredito
                 davCta = dasCta.Tables("grdCta").DefaultView
                 grdCta.DataSource = davCta
 
-                If Not grdCta.CurrentRowIndex = -1 Then
+                If Not grdCta.CurrentRowIndex = -1 AndAlso davCta.Count > 0 Then
                     grdCta.Select(0)
                 End If
             End If
@@ -395,7 +395,8 @@ Public Class frmXml_AltaCredito
     End Sub
 
     Private Sub grdCta_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCta.Click
-        If Not grdCta.CurrentRowIndex = -1 Then
+        ' CurrentRowIndex is -1 when the view has no rows (Mono keeps 0: the count tells).
+        If Not grdCta.CurrentRowIndex = -1 AndAlso davCta.Count > 0 Then
             grdCta.Select(grdCta.CurrentRowIndex)
             txtCve.Text = davCta.Item(grdCta.CurrentRowIndex).Item("aCve").ToString().Trim
             txtCta.Text = davCta.Item(grdCta.CurrentRowIndex).Item("aCta").ToString().Trim

@@ -654,7 +654,7 @@ Public Class frmXml_AltaCuentas
                 ' Asigna la vista al grid
                 grdCta.DataSource = davCta
                 'total de registros
-                If grdCta.CurrentRowIndex <> -1 Then
+                If grdCta.CurrentRowIndex <> -1 AndAlso davCta.Count > 0 Then
                     'posiciona cursor en el datagrid
                     grdCta.CurrentRowIndex = intPtr
                     grdCta.Select(intPtr)
@@ -722,8 +722,9 @@ Public Class frmXml_AltaCuentas
     Private Sub grdCta_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles grdCta.Click
 
-        ' -1 means the grid has no current row, for example when it is empty.
-        If grdCta.CurrentRowIndex = -1 Then
+        ' -1 means the grid has no current row, for example when it is empty (Mono keeps 0 there:
+        ' the count tells).
+        If grdCta.CurrentRowIndex = -1 OrElse davCta.Count = 0 Then
             Exit Sub
         End If
 

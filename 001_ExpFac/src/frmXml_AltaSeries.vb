@@ -143,7 +143,8 @@ Public Class frmXml_AltaSeries
     End Sub
 
     Private Sub grdLoc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdLoc.DoubleClick, grdLoc.Click
-        If grdLoc.CurrentRowIndex <> -1 Then
+        ' CurrentRowIndex is -1 when the view has no rows (Mono keeps 0: the count tells).
+        If grdLoc.CurrentRowIndex <> -1 AndAlso davLoc.Count > 0 Then
             grdLoc.Select(grdLoc.CurrentRowIndex)
             ' Setting the code first runs Leer_Serie through TextChanged, which clears txtDes. The
             ' next line then writes the grid description back.
@@ -174,7 +175,7 @@ Public Class frmXml_AltaSeries
                 davLoc = New DataView
                 davLoc = dasLoc.Tables("tabSer").DefaultView
                 grdLoc.DataSource = davLoc
-                If grdLoc.CurrentRowIndex <> -1 Then
+                If grdLoc.CurrentRowIndex <> -1 AndAlso davLoc.Count > 0 Then
                     grdLoc.Select(0)
                 End If
             End If

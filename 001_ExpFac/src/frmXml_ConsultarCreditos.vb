@@ -65,11 +65,11 @@ Public Class frmXml_ConsultarCreditos
 
     Private Sub grdCta_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCta.CurrentCellChanged, grdCta.Click
         ' Highlights the whole row on a click or when the current cell moves.
-        If grdCta.CurrentRowIndex <> -1 Then grdCta.Select(grdCta.CurrentRowIndex)
+        If grdCta.CurrentRowIndex <> -1 AndAlso davCta.Count > 0 Then grdCta.Select(grdCta.CurrentRowIndex)
     End Sub
 
     Private Sub grdCta_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCta.DoubleClick
-        If grdCta.CurrentRowIndex <> -1 Then
+        If grdCta.CurrentRowIndex <> -1 AndAlso davCta.Count > 0 Then
             Asigna_campos()
             Me.Close()
         End If
@@ -80,7 +80,11 @@ Public Class frmXml_ConsultarCreditos
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
         grdCta.DataSource = davCta
-        If grdCta.CurrentRowIndex <> -1 Then grdCta.Select(0)
+        ' Under Mono the grid keeps no rows once a filter has matched nothing, even when a later
+        ' filter brings them back; Refresh lays them out again. CurrentRowIndex is -1 when the
+        ' view has no rows (Mono keeps 0: the count tells).
+        DirectCast(grdCta.BindingContext(davCta), CurrencyManager).Refresh()
+        If grdCta.CurrentRowIndex <> -1 AndAlso davCta.Count > 0 Then grdCta.Select(0)
         lblReg.Text = davCta.Count.ToString
     End Sub
     ''' <summary>
@@ -133,7 +137,7 @@ Public Class frmXml_ConsultarCreditos
                 davCta = New DataView
                 davCta = dasCta.Tables("grdCta").DefaultView
                 grdCta.DataSource = davCta
-                If grdCta.CurrentRowIndex <> -1 Then grdCta.Select(0)
+                If grdCta.CurrentRowIndex <> -1 AndAlso davCta.Count > 0 Then grdCta.Select(0)
             End If
 
         Catch ex As Exception

@@ -49,14 +49,14 @@ Public Class frmXml_ConsultarCuentas
     End Sub
 
     Private Sub grdCta_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCta.Click, grdCta.CurrentCellChanged
-        If Me.grdCta.CurrentRowIndex = -1 Then Exit Sub
+        If Me.grdCta.CurrentRowIndex = -1 OrElse davCta.Count = 0 Then Exit Sub
         grdCta.Select(grdCta.CurrentRowIndex)
     End Sub
 
     Private Sub grdCta_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCta.DoubleClick
 
         'Hacemos el click en la tool bar (Insertar)
-        If Me.grdCta.CurrentRowIndex = -1 Then Exit Sub
+        If Me.grdCta.CurrentRowIndex = -1 OrElse davCta.Count = 0 Then Exit Sub
         Asigna_campos()
         Me.Close()
     End Sub
@@ -65,7 +65,11 @@ Public Class frmXml_ConsultarCuentas
         Ejecuta_Proceso()                     'Generamos los filtros
 
         Me.grdCta.DataSource = davCta
-        If Me.grdCta.CurrentRowIndex <> -1 Then Me.grdCta.Select(0)
+        ' Under Mono the grid keeps no rows once a filter has matched nothing, even when a later
+        ' filter brings them back; Refresh lays them out again. CurrentRowIndex is -1 when the
+        ' view has no rows (Mono keeps 0: the count tells).
+        DirectCast(Me.grdCta.BindingContext(davCta), CurrencyManager).Refresh()
+        If Me.grdCta.CurrentRowIndex <> -1 AndAlso davCta.Count > 0 Then Me.grdCta.Select(0)
 
         lblReg.Text = Me.davCta.Count.ToString   'Cálculo de registros
 
@@ -125,7 +129,7 @@ Public Class frmXml_ConsultarCuentas
                 davCta = dasCta.Tables("grdCta").DefaultView
 
                 Me.grdCta.DataSource = Me.davCta
-                If Me.grdCta.CurrentRowIndex <> -1 Then Me.grdCta.Select(0)
+                If Me.grdCta.CurrentRowIndex <> -1 AndAlso davCta.Count > 0 Then Me.grdCta.Select(0)
 
             End If
 

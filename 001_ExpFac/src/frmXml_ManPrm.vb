@@ -138,9 +138,10 @@ Public Class frmXml_ManPrm
     End Sub
 
     Private Sub Proceso_grabar()
-        ' mTipPol takes the untrimmed text before the update runs, so it changes even when the
-        ' update fails.
+        ' mTipPol takes the untrimmed text and mCtaFil the trimmed account (as Leer_Prm reads it)
+        ' before the update runs, so both change even when the update fails.
         mTipPol = txtCve.Text
+        mCtaFil = txtFil.Text.Trim
 
         Try
             strPrm = "UPDATE XmlPrm SET " & _

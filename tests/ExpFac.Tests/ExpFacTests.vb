@@ -127,6 +127,26 @@ Public Class ExpFacTests
     End Sub
 
     <Fact>
+    Public Sub ExportaIgualTrasUnFiltroQueNoHalloNada()
+        Ambiente.Ejecuta(
+            Sub()
+                Dim frm = Ui.Open(New ExpFac.Form1())
+                DirectCast(Ui.Field(frm, "dtpFec"), DateTimePicker).Value = New Date(2024, 3, 5)
+                Application.DoEvents()
+                Dim archivo = Ambiente.Docs & "/Contabilidad/F03052024.txt"
+                Boton(frm, "ToolBar1", 6)
+                Dim sinFiltro = File.ReadAllText(archivo)
+                Texto(frm, "txtSer").Text = "XYZ"
+                Texto(frm, "txtSer").Text = ""
+                Ui.Click(frm, "grdCdx")
+                Assert.Equal("FAC101.xml", Texto(frm, "lblXml").Text)
+                Boton(frm, "ToolBar1", 6)
+                Assert.Equal(sinFiltro, File.ReadAllText(archivo))
+                frm.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ConsultaLaCarpetaDeXml()
         Ambiente.Ejecuta(
             Sub()
@@ -254,6 +274,13 @@ Public Class ExpFacTests
                 End Using
                 Assert.Equal("1105 0003", Texto(frm, "txtCta").Text)
                 Assert.Equal("CLIENTE NUEVO", Texto(frm, "txtDes").Text)
+                ' el selector tras un nombre que no halla nada y borrado
+                Dim sel = Ui.Open(New ExpFac.frmXml_ConsultarCreditos())
+                Texto(sel, "txtNombre").Text = "ZZZ"
+                Texto(sel, "txtNombre").Text = ""
+                Ui.Click(sel, "grdCta")
+                Assert.Equal(CStr(amb.Valor("SELECT COUNT(*) FROM XmlCre")), Texto(sel, "lblReg").Text)
+                sel.Close()
                 Boton(frm, "tbaPrincipal", 6)
                 Assert.Equal(0, CInt(amb.Valor("SELECT COUNT(*) FROM XmlCre WHERE XmlCre_Cve = 'AAA010101AA1'")))
                 frm.Close()
@@ -293,6 +320,7 @@ Public Class ExpFacTests
                 Texto(frm, "txtCve").Text = "PD"
                 Texto(frm, "txtFil").Text = "2110 0002 0002"
                 Boton(frm, "tbaPrincipal", 2)
+                Assert.Equal("2110 0002 0002", GetType(ExpFac.Form1).Assembly.GetType("ExpFac.modXml").GetField("mCtaFil").GetValue(Nothing))
                 Dim frm2 = Ui.Open(New ExpFac.frmXml_ManPrm())
                 Assert.Equal("PD", Texto(frm2, "txtCve").Text)
                 Assert.Equal("2110 0002 0002", Texto(frm2, "txtFil").Text)
