@@ -162,6 +162,9 @@ Partial Public Class frmMan_ConsultarNota
     End Sub
 
     Private Sub Procesa_grid()
+        ' Unbound while the filter changes: Mono's grid bound to a view the filter emptied fails
+        ' (and stays stuck) when the next filter brings rows back; the binding below rebuilds it.
+        grdCta.DataSource = Nothing
         'Escoger proceso
         Ejecuta_Proceso()
         'Si hay registros asignamos datasource

@@ -7,6 +7,7 @@ Partial Public Class frmMan_ConsultarNota
     Inherits System.Windows.Forms.Form
 
     Private claServidor As New claseServidor
+    Private strCliCta As String
 
     Public Sub New()
         MyBase.New()
@@ -251,6 +252,7 @@ Partial Public Class frmMan_ConsultarNota
         decCamb = drCta.Item("aCam")
         decProp = drCta.Item("aPro")
         strHor1 = drCta.Item("aHor").ToString.Trim
+        strCliCta = drCta.Item("aCli").ToString.Trim
 
         Try
             cnnBDPlu.ConnectionString = modstrcnnBDAvt
@@ -319,6 +321,7 @@ Partial Public Class frmMan_ConsultarNota
         strRcdA = dr2.Item("aRcd").ToString.Trim
         txtPlu.Text = strPluX
         txtDes.Text = strNocX
+        txtCli.Text = strCliCta
         txtPlu.Enabled = True
         txtDes.Enabled = True
         txtCli.Enabled = True
@@ -337,8 +340,8 @@ Partial Public Class frmMan_ConsultarNota
             cnnBDAvt.ConnectionString = modstrcnnBDAvt
             cnnBDAvt.Open()
             For Each strDatos In New String() { _
-                "UPDATE AvtPlus SET AvtPlus_Plu = @Plu, AvtPlus_Noc = @Noc WHERE AvtPlus_Rcd = @Rcd AND AvtPlus_Ptr = @Ptr", _
-                "UPDATE AvtPlu SET AvtPlu_Plu = @Plu, AvtPlu_Noc = @Noc WHERE AvtPlu_Rcd = @Rcd AND AvtPlu_Ptr = @Ptr", _
+                "UPDATE AvtPlus SET AvtPlus_Plu = @Plu, AvtPlus_Noc = @Noc, AvtPlus_Nol = @Noc WHERE AvtPlus_Rcd = @Rcd AND AvtPlus_Ptr = @Ptr", _
+                "UPDATE AvtPlu SET AvtPlu_Plu = @Plu, AvtPlu_Noc = @Noc, AvtPlu_Nol = @Noc WHERE AvtPlu_Rcd = @Rcd AND AvtPlu_Ptr = @Ptr", _
                 "UPDATE AvtCta SET AvtCta_Cli = @Cli WHERE AvtCta_Ptr = @Ptr"}
                 cmdDatos = New SqlCommand(strDatos, cnnBDAvt)
                 cmdDatos.Parameters.AddWithValue("@Plu", strPluK)
@@ -367,9 +370,10 @@ Partial Public Class frmMan_ConsultarNota
         strActividad = "Modificar Plu de cobro " & strPluX & " a " & strPluK & " cuenta " & strClave
         Registra_seguridad()
 
-        intR = grdCta.CurrentRowIndex
+        ' The row is kept apart: Carga_Venta's Cargar_Grid uses intR
+        Dim intFila As Integer = grdCta.CurrentRowIndex
         Carga_Venta()
-        If intR <> -1 And intR < davCta.Count Then grdCta.CurrentRowIndex = intR
+        If intFila <> -1 And intFila < davCta.Count Then grdCta.CurrentRowIndex = intFila
         grdCta_Click(Nothing, Nothing)
     End Sub
 

@@ -257,9 +257,9 @@ Partial Public Class frmMan_ConsultarVtasEmp
     End Sub
     Private Sub Cargar_Grid()
         Inicializa_Tipos()
+        ' The loop below divides by decTotVta for each row's share.
+        Calcular_Totales()
         If davPlu.Count > 0 Then
-            ' The loop below divides by decTotVta for each row's share.
-            Calcular_Totales()
             cnnBDAvtMro.ConnectionString = modstrcnnBDAvt
             cnnBDAvtMro.Open()
             cnnBDAvtHor.ConnectionString = modstrcnnBDAvt
@@ -313,6 +313,9 @@ Partial Public Class frmMan_ConsultarVtasEmp
                 ' amounts.
                 Reasigna_Horas()
             End If
+        Else
+            ' A location without sales: its totals (zeros) reach the labels too.
+            Calcular_Ajustes()
         End If
     End Sub
     Private Sub Reasigna_Horas() 'Para pasar la Vta Real de cada Producto

@@ -432,7 +432,6 @@ Partial Public Class frmMan_InstVta
             Close()
         Else
             Restaurar_archivos()
-            Restaurar_PosB()
 
             MessageBox.Show("Error al instalar dia " & dtpFecha.Value.ToShortDateString & "." & Chr(13) & "No existe la venta, o " & Chr(13) & "El servidor está apagado, o " & Chr(13) & "No hay internet.", "Venta no instalada...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If

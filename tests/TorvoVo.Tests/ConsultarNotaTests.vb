@@ -60,6 +60,34 @@ Public Class ConsultarNotaTests
     End Sub
 
     <Fact>
+    Public Sub FiltraDeUnaLocalizacionSinCuentasAUnaConCuentas()
+        Dim cn = AbreCN()
+        For Each l In {"5", "9"}
+            DirectCast(Ui.Field(cn, "txtLoc"), TextBox).Text = l
+            Application.DoEvents()
+        Next
+        Assert.Equal("2", Lbl(cn, "lblReg"))
+        Assert.Equal(Format(270D, "#,##0.00"), Lbl(cn, "lblSub"))
+        DirectCast(Ui.Field(cn, "grdCta"), DataGrid).CurrentRowIndex = 1
+        Assert.Equal(Format(174D, "#,##0.00"), Lbl(cn, "lblTotNot"))
+    End Sub
+
+    <Fact>
+    Public Sub ElCambioDeUnPagoConservaElClienteYLaCuenta()
+        Dim cn = AbreCN()
+        Dim grdCta = DirectCast(Ui.Field(cn, "grdCta"), DataGrid)
+        grdCta.CurrentRowIndex = 2 ' 000201, a crédito del cliente 00000123
+        Application.DoEvents()
+        Ui.Click(cn, "grdPag")
+        DirectCast(Ui.Field(cn, "txtPlu"), TextBox).Text = "91001"
+        DirectCast(Ui.Field(cn, "txtDes"), TextBox).Text = "EFECTIVO"
+        Ui.Click(cn, "btnGrabar")
+        Assert.Equal("00000123", amb.Valor("SELECT AvtCta_Cli FROM AvtCta WHERE AvtCta_Ptr = '10009'").ToString.Trim)
+        Assert.Equal("EFECTIVO", amb.Valor("SELECT AvtPlus_Nol FROM AvtPlus WHERE AvtPlus_Rcd = '10011'").ToString.Trim)
+        Assert.Equal("000201", DirectCast(Ui.Field(cn, "davCta"), DataView)(grdCta.CurrentRowIndex)("aCta").ToString.Trim)
+    End Sub
+
+    <Fact>
     Public Sub GrabaElPluDeCobroModificadoYActualizaElBK()
         Dim cn = AbreCN()
         Dim dav = DirectCast(Ui.Field(cn, "davCta"), DataView)
@@ -127,7 +155,7 @@ Public Class ConsultarNotaTests
     <Fact>
     Public Sub ReporteDeVentasDelDiaPorLocalizacion()
         Dim cn = AbreCN()
-        Dim todas As New Dictionary(Of String, String), loc9 As New Dictionary(Of String, String)
+        Dim todas As New Dictionary(Of String, String), loc9 As New Dictionary(Of String, String), loc5 = ""
         Ambiente.AlAbrir(Of frmMan_ConsultarVtasEmp)(Sub(ve)
                                                            For Each n In {"lblImp", "lblIva", "lblTotVta", "lblAbierto", "txtCla1", "txtCla2", "lblCanc", "lbl91", "lblCli"}
                                                                todas(n) = Lbl(ve, n)
@@ -136,6 +164,8 @@ Public Class ConsultarNotaTests
                                                            loc9("lblImp") = Lbl(ve, "lblImp")
                                                            loc9("lblCob") = Lbl(ve, "lblCob")
                                                            loc9("lblIva") = Lbl(ve, "lblIva")
+                                                           DirectCast(Ui.Field(ve, "txtLoc"), TextBox).Text = "5"
+                                                           loc5 = Lbl(ve, "lblImp") & " " & Lbl(ve, "lblTotVta")
                                                            ve.Close()
                                                        End Sub)
         Ambiente.Boton(cn, 8)
@@ -152,6 +182,7 @@ Public Class ConsultarNotaTests
         Assert.Equal(Format(270D, "#,##0.00"), loc9("lblImp"))
         Assert.Equal(Format(344D, "#,##0.00"), loc9("lblCob"))
         Assert.Equal(Format(43.2D, "#,##0.00"), loc9("lblIva"))
+        Assert.Equal(Format(0D, "#,##0.00") & " " & Format(0D, "#,##0.00"), loc5)
         Assert.Equal(25, Ambiente.Modulo("modRep"))
     End Sub
 

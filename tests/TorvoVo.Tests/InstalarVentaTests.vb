@@ -53,11 +53,13 @@ Public Class InstalarVentaTests
     <Fact>
     Public Sub SinBKOSinLocalizacionNoInstalaYQuedaLaVentaAnterior()
         Using amb As New Ambiente()
+            File.WriteAllText(amb.Unidad & "/POS/POS-B", "POS-B del punto de venta")
             Dim cn = Ui.Open(New frmMan_ConsultarNota())
             Instala(cn, New Date(2009, 3, 27), cerrar:=True)
             Assert.Contains(Ui.Messages, Function(m) m.Contains("Error al instalar dia " & New Date(2009, 3, 27).ToShortDateString))
             Assert.Equal(4, CInt(amb.Valor("SELECT COUNT(*) FROM AvtCta")))
             Assert.True(File.Exists(amb.Unidad & "/TrfAvt/ORDER1.QUE"))
+            Assert.True(File.Exists(amb.Unidad & "/POS/POS-B"))
 
             amb.Ejecuta("UPDATE AvtPrm SET AvtPrm_Loc = '' WHERE AvtPrm_Cve = '0001'")
             Dim cn2 = Ui.Open(New frmMan_ConsultarNota())
