@@ -182,7 +182,7 @@ Public Class frmBak_ConsultarStatus
             ' keeps its stored values.
             Try
                 dr1 = dasCdx.Tables("tabCdx").Rows(intI)
-                ' aSis is zero-based while Asigna_Bdd uses 1 to 17, e.g. aSis 0 gives 1,
+                ' aSis is zero-based while Asigna_Bdd uses 1 to 18, e.g. aSis 0 gives 1,
                 ' "Seguridad".
                 intSis = CInt(dr1("aSis")) + 1 'Obtiene el número del sistema
                 strSta = CStr(dr1("aSta"))
@@ -261,7 +261,7 @@ Public Class frmBak_ConsultarStatus
 
     ''' <summary>
     ''' Maps the 1-based system number to the database to back up and its display name; outside 1 to
-    ''' 17 both fields keep their previous values.
+    ''' 18 both fields keep their previous values.
     ''' </summary>
     Private Sub Asigna_Bdd()
 
@@ -318,6 +318,9 @@ Public Class frmBak_ConsultarStatus
             Case 17
                 strBdd = "BDDot" 'Base de datos el cual se respaldara
                 strBDsis = "Diot"
+            Case 18
+                strBdd = "BDAud" 'Base de datos el cual se respaldara
+                strBDsis = "Auditoría de Operación"
         End Select
 
     End Sub

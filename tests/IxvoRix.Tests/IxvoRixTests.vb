@@ -247,12 +247,13 @@ Public Class IxvoRixTests
         Assert.Equal({"Bkz. Respaldo programado de Base de Datos BDBak", "Bkz. Respaldo programado de Base de Datos BDSeg"},
                      Consulta("BDSeg", "SELECT SegBitacora_Act FROM SegBitacora WHERE SegBitacora_Tip = 'P' ORDER BY SegBitacora_Act").Select(Function(f) CStr(f(0))))
 
-        ' The tray menu's status form lists them.
+        ' The tray menu's status form lists them (and a row of system 18 that no run backed up).
+        Consulta("BDBak", "INSERT INTO BakBak VALUES ('03', 17, 'BDAud', '000001', 24, 'SERVIDOR', '0')")
         Dim st = Ui.Open(New IxvoRix.frmBak_ConsultarStatus())
-        Assert.Equal("2", Ui.Field(st, "lblReg").Text)
+        Assert.Equal("3", Ui.Field(st, "lblReg").Text)
         Dim vista = CType(CType(Ui.Field(st, "GrdCdx"), DataGrid).DataSource, DataView)
-        Assert.Equal({"SI", "SI"}, vista.Cast(Of DataRowView).Select(Function(r) CStr(r("aSt2"))))
-        Assert.Equal("Seguridad", CStr(vista(0)("aDsis")))
+        Assert.Equal({"SI", "SI", "NO"}, vista.Cast(Of DataRowView).Select(Function(r) CStr(r("aSt2"))))
+        Assert.Equal({"Seguridad", "Respaldos", "Auditoría de Operación"}, vista.Cast(Of DataRowView).Select(Function(r) CStr(r("aDsis"))))
         Assert.Equal(Today.ToShortDateString, Ui.Field(st, "lblUltFec").Text)
         st.Close()
     End Sub
