@@ -431,7 +431,7 @@ Public Class Form1
         Finally
             cmdPrm.Dispose()
             dapPrm.Dispose()
-            darPrm.Close()
+            If darPrm IsNot Nothing Then darPrm.Close()
             cnnBDPrm.Close()
             cnnBDPrm.Dispose()
         End Try
@@ -1534,7 +1534,7 @@ Public Class Form1
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
-            darTemp.Close()
+            If darTemp IsNot Nothing Then darTemp.Close()
             cnnBDSeg.Close()
             cnnBDSeg.Dispose()
         End Try

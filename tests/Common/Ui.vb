@@ -15,6 +15,18 @@ Public Module Ui
         Return frm
     End Function
 
+    ''' <summary>Starts a program's main form as its start does, with no message kept yet; a check
+    ''' that ends the program leaves the form disposed.</summary>
+    Public Function Start(Of T As Form)(frm As T) As T
+        Messages.Clear()
+        Try
+            Open(frm)
+        Catch ex As ObjectDisposedException
+            ' Mono's Show goes on with the form the Load has closed.
+        End Try
+        Return frm
+    End Function
+
     ''' <summary>A control, menu item or component of the form by its field name.</summary>
     Public Function Field(owner As Object, name As String) As Object
         Dim t As Type = owner.GetType()

@@ -70,18 +70,6 @@ Public Class IxvoRixTests
         Modulo.GetField(nombre, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).SetValue(Nothing, valor)
     End Sub
 
-    ''' <summary>Starts the program as its start does; a check that ends it leaves the form disposed.</summary>
-    Private Function Arrancar() As IxvoRix.Form1
-        Ui.Messages.Clear()
-        Dim frm As New IxvoRix.Form1()
-        Try
-            Ui.Open(frm)
-        Catch ex As ObjectDisposedException
-            ' Mono's Show goes on with the form the Load has closed.
-        End Try
-        Return frm
-    End Function
-
     Private Function Consulta(catalogo As String, query As String) As List(Of Object())
         Dim filas As New List(Of Object())
         Using cnn As New SqlConnection(sql.ConnectionString(catalogo))
@@ -101,7 +89,7 @@ Public Class IxvoRixTests
     Public Sub SinSsDatNoArranca()
         File.Delete(e.Unidad & "/SierraDocs/SqlServer.txt")   ' no server to install it from
         File.Delete(e.SsDat)
-        Dim frm = Arrancar()
+        Dim frm = Ui.Start(New IxvoRix.Form1())
         Assert.True(frm.IsDisposed)
         Assert.Equal(1, Ui.Messages.Count)
         Assert.Contains("No localizó el archivo ss.dat", Ui.Messages(0))
@@ -110,7 +98,7 @@ Public Class IxvoRixTests
     <Fact>
     Public Sub SsDatDelServidorYSinLicenciaDeLaPcNoArranca()
         File.Delete(e.SsDat)    ' the start installs it from the server of SqlServer.txt
-        Dim frm = Arrancar()
+        Dim frm = Ui.Start(New IxvoRix.Form1())
         Assert.True(frm.IsDisposed)
         Assert.True(File.Exists(e.SsDat))
         ' 002's fields as its form proposes them, and its date, as Leer_SsDat reads them

@@ -117,16 +117,18 @@ Public Class SieTmfTests
     Public Sub SinSsDatNoArranca()
         File.Delete(e.Unidad & "/SierraDocs/SqlServer.txt")   ' no server to install it from
         File.Delete(e.SsDat)
-        Ui.Messages.Clear()
-        Dim frm As New SieTmf.Form1()
-        Try
-            Ui.Open(frm)
-        Catch ex As ObjectDisposedException
-            ' Mono's Show goes on with the form the Load has closed.
-        End Try
-        Assert.True(frm.IsDisposed)
+        Assert.True(Ui.Start(New SieTmf.Form1()).IsDisposed)
         Assert.Equal(1, Ui.Messages.Count)
         Assert.Contains("No localizó el archivo ss.dat", Ui.Messages(0))
+    End Sub
+
+    <Fact>
+    Public Sub UnServidorQueNoContestaTerminaConSusMensajes()
+        File.WriteAllText(e.Unidad & "/SierraDocs/SqlServer.txt", sql.Server & vbCrLf)
+        dllActualizaSsDat.claActSsDat.Instalar_SsDat()      ' the ss.dat of an earlier start
+        File.WriteAllText(e.Unidad & "/SierraDocs/SqlServer.txt", "127.0.0.1,1" & vbCrLf)
+        Assert.True(Ui.Start(New SieTmf.Form1()).IsDisposed)
+        Assert.Contains("No está autorizado", Ui.Messages.Last())
     End Sub
 
     <Fact>
