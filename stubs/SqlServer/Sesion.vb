@@ -14,7 +14,7 @@ Public Class Sesion
     Public PidCliente As Integer
     Public Base As String = "master", BaseLogin As String = "master"
     Public Inicio As DateTime = DateTime.Now, Ultimo As DateTime = DateTime.Now
-    Private canal As CanalTds
+    Private canal As CanalTds, socketCliente As Socket
     Private cn As SqliteConnection, archivoAbierto As String
     Private sinCuenta As Boolean
     Private ReadOnly adjuntos As New List(Of String)
@@ -34,6 +34,7 @@ Public Class Sesion
             siguienteSpid += 1
         End SyncLock
         canal = New CanalTds(cliente.GetStream()) With {.Spid = Spid}
+        socketCliente = cliente.Client
         Try
             Do
                 Dim tipo As Byte = 0, estado As Byte = 0
@@ -151,6 +152,13 @@ Public Class Sesion
         End If
         Return cn
     End Function
+
+    ''' <summary>Its client has closed the connection; its own thread has yet to end the session.</summary>
+    Public ReadOnly Property Cerrada As Boolean
+        Get
+            Return socketCliente.Poll(0, SelectMode.SelectRead) AndAlso socketCliente.Available = 0
+        End Get
+    End Property
 
     Public Sub CerrarSiUsa(archivo As String)
         If cn IsNot Nothing AndAlso archivoAbierto = archivo Then cn.Dispose() : cn = Nothing : archivoAbierto = Nothing
@@ -687,6 +695,11 @@ Public Class Sesion
             Case "sp_detach_db"
                 Dim cat = Buscar(CStr(valores(0)))
                 If cat Is Nothing Then Throw New SqlError(15010, "The database '" & CStr(valores(0)) & "' does not exist. Supply a valid database name. To see available databases, use sys.databases.")
+                ' A session whose client has just closed ends on its own thread: wait (briefly) for it.
+                Dim limite = DateTime.Now.AddSeconds(2)
+                While DateTime.Now < limite AndAlso Sesiones.Any(Function(x) x.Cerrada AndAlso x.Base.Equals(cat.Nombre, StringComparison.OrdinalIgnoreCase))
+                    Threading.Monitor.Wait(Cerrojo, 10)
+                End While
                 If EnUso(cat.Nombre, True) Then Throw New SqlError(3703, "Cannot detach the database '" & cat.Nombre & "' because it is currently in use.")
                 For Each x In Sesiones
                     x.CerrarSiUsa(cat.Archivo)
