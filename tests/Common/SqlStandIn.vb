@@ -32,6 +32,27 @@ Public Class SqlStandIn
         Return "Data Source=" & Server & ";Initial Catalog=" & catalogo & ";User ID=sa;Password=x;Pooling=false"
     End Function
 
+    ''' <summary>Runs a batch in a catalog and gives the rows it returns; valores are @P0, @P1, ...</summary>
+    Public Function Consulta(catalogo As String, query As String, ParamArray valores() As Object) As List(Of Object())
+        Dim filas As New List(Of Object())
+        Using cnn As New SqlClient.SqlConnection(ConnectionString(catalogo))
+            cnn.Open()
+            Using cmd As New SqlClient.SqlCommand(query, cnn)
+                For i = 0 To valores.Length - 1
+                    cmd.Parameters.AddWithValue("@P" & i, valores(i))
+                Next
+                Using rd = cmd.ExecuteReader()
+                    While rd.Read()
+                        Dim v(rd.FieldCount - 1) As Object
+                        rd.GetValues(v)
+                        filas.Add(v)
+                    End While
+                End Using
+            End Using
+        End Using
+        Return filas
+    End Function
+
     Public Shared Function Start(ParamArray inits() As String) As SqlStandIn
         Return New SqlStandIn(0, inits)
     End Function

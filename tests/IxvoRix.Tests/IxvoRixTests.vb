@@ -70,21 +70,6 @@ Public Class IxvoRixTests
         Modulo.GetField(nombre, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).SetValue(Nothing, valor)
     End Sub
 
-    Private Function Consulta(catalogo As String, query As String) As List(Of Object())
-        Dim filas As New List(Of Object())
-        Using cnn As New SqlConnection(sql.ConnectionString(catalogo))
-            cnn.Open()
-            Using cmd As New SqlCommand(query, cnn), rd = cmd.ExecuteReader()
-                While rd.Read()
-                    Dim v(rd.FieldCount - 1) As Object
-                    rd.GetValues(v)
-                    filas.Add(v)
-                End While
-            End Using
-        End Using
-        Return filas
-    End Function
-
     <Fact>
     Public Sub SinSsDatNoArranca()
         File.Delete(e.Unidad & "/SierraDocs/SqlServer.txt")   ' no server to install it from
@@ -126,7 +111,7 @@ Public Class IxvoRixTests
 
     <Fact>
     Public Sub OpcionesDelUsuarioHabilitanElMenu()
-        Consulta("BDSeg", "UPDATE SegOpciones SET SegOpciones_Opciones = '101' WHERE SegOpciones_ClaveUsuarioSistema = '911134'")
+        sql.Consulta("BDSeg", "UPDATE SegOpciones SET SegOpciones_Opciones = '101' WHERE SegOpciones_ClaveUsuarioSistema = '911134'")
         Try
             ' Behind the start's checks, as its Load goes on after them.
             Dim frm As New IxvoRix.Form1()
@@ -137,7 +122,7 @@ Public Class IxvoRixTests
             Ui.Call(frm, "Autoriza_Opciones")
             Assert.Equal({True, False, True}, {"mnuExhibir", "mnuStatus", "mnuCerrar"}.Select(Function(m) CType(Ui.Field(frm, m), MenuItem).Enabled))
         Finally
-            Consulta("BDSeg", "UPDATE SegOpciones SET SegOpciones_Opciones = '111' WHERE SegOpciones_ClaveUsuarioSistema = '911134'")
+            sql.Consulta("BDSeg", "UPDATE SegOpciones SET SegOpciones_Opciones = '111' WHERE SegOpciones_ClaveUsuarioSistema = '911134'")
         End Try
     End Sub
 
@@ -193,24 +178,24 @@ Public Class IxvoRixTests
     Public Sub UnaCopiaFallidaVuelveAAdjuntarLaBase()
         Colocar("BDAut", "Aut")
         File.Delete(e.Unidad & "/SierraBD/Aut/BDAut_Log.LDF")
-        Consulta("BDSeg", "DELETE FROM SegBitacora")
-        Consulta("BDBak", "DELETE FROM BakBak INSERT INTO BakBak VALUES ('03', 9, 'BDAut', '000001', 24, 'SERVIDOR', '1')")
+        sql.Consulta("BDSeg", "DELETE FROM SegBitacora")
+        sql.Consulta("BDBak", "DELETE FROM BakBak INSERT INTO BakBak VALUES ('03', 9, 'BDAut', '000001', 24, 'SERVIDOR', '1')")
         Respaldar()
 
         Assert.Contains(Ui.Messages, Function(m) m.Contains("BDAut_Log.LDF"))
-        Assert.Equal(2, Consulta("BDAut", "SELECT AutLic2_Cve FROM AutLic2").Count)
-        Assert.Equal("0", CStr(Consulta("BDBak", "SELECT BakBak_Sta FROM BakBak")(0)(0)))
+        Assert.Equal(2, sql.Consulta("BDAut", "SELECT AutLic2_Cve FROM AutLic2").Count)
+        Assert.Equal("0", CStr(sql.Consulta("BDBak", "SELECT BakBak_Sta FROM BakBak")(0)(0)))
         Assert.Equal("Bkz. NO se realizó respaldo programado de Base de Datos BDAut",
-                     CStr(Consulta("BDSeg", "SELECT SegBitacora_Act FROM SegBitacora")(0)(0)))
+                     CStr(sql.Consulta("BDSeg", "SELECT SegBitacora_Act FROM SegBitacora")(0)(0)))
     End Sub
 
     <Fact>
     Public Sub RespaldoDeDosBasesDeDatos()
         Colocar("BDSeg", "Seg")
         Colocar("BDBak", "Bak")
-        Consulta("BDSeg", "DELETE FROM SegBitacora")
-        Consulta("BDBak", "DELETE FROM BakBak INSERT INTO BakBak VALUES ('01', 0, 'BDSeg', '000001', 24, 'SERVIDOR', '0') " &
-                          "INSERT INTO BakBak VALUES ('02', 8, 'BDBak', '000001', 24, 'SERVIDOR', '0')")
+        sql.Consulta("BDSeg", "DELETE FROM SegBitacora")
+        sql.Consulta("BDBak", "DELETE FROM BakBak INSERT INTO BakBak VALUES ('01', 0, 'BDSeg', '000001', 24, 'SERVIDOR', '0') " &
+                              "INSERT INTO BakBak VALUES ('02', 8, 'BDBak', '000001', 24, 'SERVIDOR', '0')")
         Dim bak = e.Unidad & "/SierraBDBak/Seg/Bak/"
         Directory.CreateDirectory(bak)
         File.WriteAllText(bak & "BDSeg_01012000.zip", "")
@@ -230,13 +215,13 @@ Public Class IxvoRixTests
         Assert.False(File.Exists(bak & "BDSeg_01012000.zip"))
         Assert.True(File.Exists(bak & "BDSeg_02012000.zip"))
         ' Both catalogs are attached again and say what the run did.
-        Assert.Equal({"1", "1"}, Consulta("BDBak", "SELECT BakBak_Sta FROM BakBak ORDER BY BakBak_Cve").Select(Function(f) CStr(f(0))))
-        Assert.Equal(Today, CDate(Consulta("BDBak", "SELECT BakPrm_Fec FROM BakPrm")(0)(0)))
+        Assert.Equal({"1", "1"}, sql.Consulta("BDBak", "SELECT BakBak_Sta FROM BakBak ORDER BY BakBak_Cve").Select(Function(f) CStr(f(0))))
+        Assert.Equal(Today, CDate(sql.Consulta("BDBak", "SELECT BakPrm_Fec FROM BakPrm")(0)(0)))
         Assert.Equal({"Bkz. Respaldo programado de Base de Datos BDBak", "Bkz. Respaldo programado de Base de Datos BDSeg"},
-                     Consulta("BDSeg", "SELECT SegBitacora_Act FROM SegBitacora WHERE SegBitacora_Tip = 'P' ORDER BY SegBitacora_Act").Select(Function(f) CStr(f(0))))
+                     sql.Consulta("BDSeg", "SELECT SegBitacora_Act FROM SegBitacora WHERE SegBitacora_Tip = 'P' ORDER BY SegBitacora_Act").Select(Function(f) CStr(f(0))))
 
         ' The tray menu's status form lists them (and a row of system 18 that no run backed up).
-        Consulta("BDBak", "INSERT INTO BakBak VALUES ('03', 17, 'BDAud', '000001', 24, 'SERVIDOR', '0')")
+        sql.Consulta("BDBak", "INSERT INTO BakBak VALUES ('03', 17, 'BDAud', '000001', 24, 'SERVIDOR', '0')")
         Dim st = Ui.Open(New IxvoRix.frmBak_ConsultarStatus())
         Assert.Equal("3", Ui.Field(st, "lblReg").Text)
         Dim vista = CType(CType(Ui.Field(st, "GrdCdx"), DataGrid).DataSource, DataView)

@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports System.Globalization
 Imports System.Net
 Imports System.Net.Sockets
@@ -95,24 +94,6 @@ Public Class SieTmfTests
         Modulo.GetField(nombre, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).SetValue(Nothing, valor)
     End Sub
 
-    Private Function Consulta(catalogo As String, query As String, Optional svr As String = Nothing) As List(Of Object())
-        Dim filas As New List(Of Object())
-        Using cnn As New SqlConnection(sql.ConnectionString(catalogo))
-            cnn.Open()
-            Using cmd As New SqlCommand(query, cnn)
-                If svr IsNot Nothing Then cmd.Parameters.AddWithValue("@Svr", svr)
-                Using rd = cmd.ExecuteReader()
-                    While rd.Read()
-                        Dim v(rd.FieldCount - 1) As Object
-                        rd.GetValues(v)
-                        filas.Add(v)
-                    End While
-                End Using
-            End Using
-        End Using
-        Return filas
-    End Function
-
     <Fact>
     Public Sub SinSsDatNoArranca()
         File.Delete(e.Unidad & "/SierraDocs/SqlServer.txt")   ' no server to install it from
@@ -159,9 +140,9 @@ Public Class SieTmfTests
             Directory.CreateDirectory(Path.Combine(e.Host, "SierraBDBak", x(0), "Bak"))
             File.WriteAllText(Path.Combine(e.Host, "SierraBDBak", x(0), "Bak", x(1) & "_" & fecha & ".zip"), x(1))
         Next
-        Consulta("BDBak", "INSERT INTO BakTrf VALUES ('01', 0, 'BDSeg', '000001', 24, @Svr, '1') " &
-                          "INSERT INTO BakTrf VALUES ('02', 8, 'BDBak', '000001', 24, @Svr, '1') " &
-                          "INSERT INTO BakTrf VALUES ('03', 6, 'BDCnt_000001', '000001', 24, @Svr, '1')", e.Svr)
+        sql.Consulta("BDBak", "INSERT INTO BakTrf VALUES ('01', 0, 'BDSeg', '000001', 24, @P0, '1') " &
+                              "INSERT INTO BakTrf VALUES ('02', 8, 'BDBak', '000001', 24, @P0, '1') " &
+                              "INSERT INTO BakTrf VALUES ('03', 6, 'BDCnt_000001', '000001', 24, @P0, '1')", e.Svr)
         Dim local = e.Unidad & "/SierraBDBak/Seg/Bak/"
         Directory.CreateDirectory(local)
         File.WriteAllText(local & "BDSeg_01012000.zip", "")
@@ -187,12 +168,12 @@ Public Class SieTmfTests
         Assert.False(File.Exists(e.Unidad & "/SierraBDBak/Cnt/Bak/BDCnt_000001_" & fecha & ".zip"))
         Assert.False(File.Exists(local & "BDSeg_01012000.zip"))
         Assert.True(File.Exists(local & "BDSeg_02012000.zip"))
-        Assert.Equal({"1", "1", "0"}, Consulta("BDBak", "SELECT BakTrf_Sta FROM BakTrf ORDER BY BakTrf_Cve").Select(Function(f) CStr(f(0))))
-        Assert.Equal(Today, CDate(Consulta("BDBak", "SELECT BakPrm_Fec2 FROM BakPrm")(0)(0)))
+        Assert.Equal({"1", "1", "0"}, sql.Consulta("BDBak", "SELECT BakTrf_Sta FROM BakTrf ORDER BY BakTrf_Cve").Select(Function(f) CStr(f(0))))
+        Assert.Equal(Today, CDate(sql.Consulta("BDBak", "SELECT BakPrm_Fec2 FROM BakPrm")(0)(0)))
         Assert.Equal({"Bkt. NO se realizó respaldo programado de Base de Datos BDCnt_000001",
                       "Bkt. Respaldo programado de Base de Datos BDBak",
                       "Bkt. Respaldo programado de Base de Datos BDSeg"},
-                     Consulta("BDSeg", "SELECT SegBitacora_Act FROM SegBitacora WHERE SegBitacora_Tip = 'P' ORDER BY SegBitacora_Act").Select(Function(f) CStr(f(0))))
+                     sql.Consulta("BDSeg", "SELECT SegBitacora_Act FROM SegBitacora WHERE SegBitacora_Tip = 'P' ORDER BY SegBitacora_Act").Select(Function(f) CStr(f(0))))
 
         ' The tray menu's status form lists the transfers and the last one.
         Dim st = Ui.Open(New SieTmf.frmBak_ConsultaStatus())
