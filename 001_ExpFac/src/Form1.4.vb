@@ -158,10 +158,11 @@ Partial Public Class Form1
         If txtFol.Text <> "" Then strFiltro += " AND (aFol LIKE " & PreparaStr(txtFol.Text & "*") & ")"
         If txtRfc.Text <> "" Then strFiltro += " AND (aRfc LIKE " & PreparaStr(txtRfc.Text & "*") & ")"
         If txtNom.Text <> "" Then strFiltro += " AND (aNom LIKE " & PreparaStr(txtNom.Text & "*") & ")"
+        ' Unbound while the filter changes: under Mono a grid bound to a view that a filter emptied
+        ' keeps row 0 as current when later filters bring rows back.
+        grdCdx.DataSource = Nothing
         davCdx.RowFilter = strFiltro
-        ' Under Mono the grid keeps no rows once a filter has matched nothing, even when a later
-        ' filter brings them back; Refresh lays them out again.
-        DirectCast(grdCdx.BindingContext(davCdx), CurrencyManager).Refresh()
+        grdCdx.DataSource = davCdx
         lblReg.Text = davCdx.Count.ToString
     End Sub
 

@@ -78,12 +78,12 @@ Public Class frmXml_ConsultarCreditos
 #Region "Programacion tablas dinamicas"
 
     Private Sub Procesa_grid()
+        ' Unbound while the filter changes: under Mono a grid bound to a view that a filter emptied
+        ' keeps row 0 as current when later filters bring rows back.
+        grdCta.DataSource = Nothing
         Ejecuta_Proceso()
         grdCta.DataSource = davCta
-        ' Under Mono the grid keeps no rows once a filter has matched nothing, even when a later
-        ' filter brings them back; Refresh lays them out again. CurrentRowIndex is -1 when the
-        ' view has no rows (Mono keeps 0: the count tells).
-        DirectCast(grdCta.BindingContext(davCta), CurrencyManager).Refresh()
+        ' CurrentRowIndex is -1 when the view has no rows (Mono keeps 0: the count tells).
         If grdCta.CurrentRowIndex <> -1 AndAlso davCta.Count > 0 Then grdCta.Select(0)
         lblReg.Text = davCta.Count.ToString
     End Sub

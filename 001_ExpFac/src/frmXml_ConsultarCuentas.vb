@@ -62,13 +62,13 @@ Public Class frmXml_ConsultarCuentas
     End Sub
 
     Private Sub Procesa_grid()
+        ' Unbound while the filter changes: under Mono a grid bound to a view that a filter emptied
+        ' keeps row 0 as current when later filters bring rows back.
+        Me.grdCta.DataSource = Nothing
         Ejecuta_Proceso()                     'Generamos los filtros
 
         Me.grdCta.DataSource = davCta
-        ' Under Mono the grid keeps no rows once a filter has matched nothing, even when a later
-        ' filter brings them back; Refresh lays them out again. CurrentRowIndex is -1 when the
-        ' view has no rows (Mono keeps 0: the count tells).
-        DirectCast(Me.grdCta.BindingContext(davCta), CurrencyManager).Refresh()
+        ' CurrentRowIndex is -1 when the view has no rows (Mono keeps 0: the count tells).
         If Me.grdCta.CurrentRowIndex <> -1 AndAlso davCta.Count > 0 Then Me.grdCta.Select(0)
 
         lblReg.Text = Me.davCta.Count.ToString   'Cálculo de registros

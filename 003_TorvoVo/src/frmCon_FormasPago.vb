@@ -132,7 +132,11 @@ Public Class frmCon_FormasPago
     End Sub
 
     Private Sub txtNombre_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
+        ' Unbound while the filter changes: under Mono a grid bound to a view that a filter emptied
+        ' keeps row 0 as current when later filters bring rows back.
+        grdCon.DataSource = Nothing
         davCon.RowFilter = "aDes LIKE '%" & Replace(txtNombre.Text, "'", "''") & "%'"
+        grdCon.DataSource = davCon
     End Sub
 
     Private Sub grdCon_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCon.DoubleClick

@@ -818,6 +818,9 @@ Public Class frmMail_ConAgr
     Private Sub Procesa_grid()
 
         'Cargamos el datasource del grid
+        ' Unbound while the filter changes: under Mono a grid bound to a view that a filter emptied
+        ' keeps row 0 as current (and throws) when later filters bring rows back.
+        grdGpo.DataSource = Nothing
         Ejecuta_Filtro()
         grdGpo.DataSource = davGpo
         If Not grdGpo.CurrentRowIndex = -1 AndAlso davGpo.Count > 0 Then

@@ -375,6 +375,9 @@ Public Class frmMail_ConCli
     '-----------------------------------------------------------------------------------------------------------------'
     Private Sub Procesa_grid()
 
+        ' Unbound while the filter changes: under Mono a grid bound to a view that a filter emptied
+        ' keeps row 0 as current (and throws) when later filters bring rows back.
+        grdCli.DataSource = Nothing
         ' Ejecuta el proceso de filtrar
         Ejecuta_Proceso()
 

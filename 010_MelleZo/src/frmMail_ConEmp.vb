@@ -278,6 +278,9 @@ Partial Public Class frmMail_ConEmp
 
     Private Sub Procesa_grid()
 
+        ' Unbound while the filter changes: under Mono a grid bound to a view that a filter emptied
+        ' keeps row 0 as current (and throws) when later filters bring rows back.
+        grdCli.DataSource = Nothing
         '   Ejecuta query
         Ejecuta_Proceso()
 

@@ -235,6 +235,9 @@ Partial Public Class frmMail_ConEnv
     End Sub
 
     Private Sub Procesa_grid()
+        ' Unbound while the filter changes: under Mono a grid bound to a view that a filter emptied
+        ' keeps row 0 as current (and throws) when later filters bring rows back.
+        grdPrv.DataSource = Nothing
         Ejecuta_Proceso()
         grdPrv.DataSource = davPrv
         lblTotEnv.Text = davPrv.Count.ToString

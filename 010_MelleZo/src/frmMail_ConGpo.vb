@@ -91,6 +91,9 @@ Public Class frmMail_ConGpo
     End Sub
 
     Private Sub Procesa_grid()
+        ' Unbound while the filter changes: under Mono a grid bound to a view that a filter emptied
+        ' keeps row 0 as current (and throws) when later filters bring rows back.
+        grdGpo.DataSource = Nothing
         Ejecuta_Proceso()
         grdGpo.DataSource = davGpo
         lblTotGpo.Text = davGpo.Count.ToString

@@ -250,6 +250,9 @@ Public Class frmMail_ConSoc
         modClaveSoc = davCli.Item(grdCli.CurrentRowIndex).Item("aCve").ToString.Trim
     End Sub
     Private Sub Procesa_grid()
+        ' Unbound while the filter changes: under Mono a grid bound to a view that a filter emptied
+        ' keeps row 0 as current (and throws) when later filters bring rows back.
+        Me.grdCli.DataSource = Nothing
         Ejecuta_Proceso()
         Me.grdCli.DataSource = davCli
         If grdCli.CurrentRowIndex <> -1 AndAlso davCli.Count > 0 Then

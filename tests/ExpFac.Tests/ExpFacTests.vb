@@ -140,6 +140,9 @@ Public Class ExpFacTests
                 Texto(frm, "txtSer").Text = ""
                 Ui.Click(frm, "grdCdx")
                 Assert.Equal("FAC101.xml", Texto(frm, "lblXml").Text)
+                DirectCast(Ui.Field(frm, "grdCdx"), DataGrid).CurrentRowIndex = 1
+                Ui.Click(frm, "grdCdx")
+                Assert.Equal("FAC102.xml", Texto(frm, "lblXml").Text)
                 Boton(frm, "ToolBar1", 6)
                 Assert.Equal(sinFiltro, File.ReadAllText(archivo))
                 frm.Close()
@@ -280,7 +283,9 @@ Public Class ExpFacTests
                 Texto(sel, "txtNombre").Text = ""
                 Ui.Click(sel, "grdCta")
                 Assert.Equal(CStr(amb.Valor("SELECT COUNT(*) FROM XmlCre")), Texto(sel, "lblReg").Text)
-                sel.Close()
+                DirectCast(Ui.Field(sel, "grdCta"), DataGrid).CurrentRowIndex = 1
+                Boton(sel, "tbaPrincipal", 4)
+                Assert.Equal(CStr(DirectCast(Ui.Field(sel, "davCta"), DataView)(1)("aCve")).Trim, GetType(ExpFac.Form1).Assembly.GetType("ExpFac.modXml").GetField("mCve").GetValue(Nothing))
                 Boton(frm, "tbaPrincipal", 6)
                 Assert.Equal(0, CInt(amb.Valor("SELECT COUNT(*) FROM XmlCre WHERE XmlCre_Cve = 'AAA010101AA1'")))
                 frm.Close()

@@ -83,6 +83,7 @@ Public Class FormasTests
                 Ui.Click(frm, "mnuAltAgr")
             End Using
             Using AlAbrir("frmMail_ConAgr", Sub(f)
+                                                Pon(f, "txtNombre", "Zzz")
                                                 Pon(f, "txtNombre", "Agregados")
                                                 DirectCast(Ui.Field(f, "grdGpo"), DataGrid).CurrentRowIndex = 0
                                                 Ui.Call(f, "grdGpo_DoubleClick", f, EventArgs.Empty)
@@ -97,16 +98,19 @@ Public Class FormasTests
     End Sub
 
     <Theory>
-    <InlineData("cmsInsprv", "frmMail_ConPrv", "Proveedor Uno", "prv@correo.example")>
-    <InlineData("cmsInsOtr", "frmMail_ConOtr", "Otro Uno", "otro@correo.example")>
-    <InlineData("EmpleadosToolStripMenuItem", "frmMail_ConEmp", "Ana", "ana@correo.example")>
-    <InlineData("SociosToolStripMenuItem", "frmMail_ConSoc", "Socio Uno", "socio@correo.example")>
-    Public Sub LaConsultaRegresaLaClaveYSuCorreoEntraALosDestinatarios(menu As String, forma As String, nombre As String, correo As String)
+    <InlineData("cmsInsprv", "frmMail_ConPrv", "Proveedor Uno", 0, "prv@correo.example")>
+    <InlineData("cmsInsOtr", "frmMail_ConOtr", "Otro Uno", 0, "otro@correo.example")>
+    <InlineData("EmpleadosToolStripMenuItem", "frmMail_ConEmp", "Ana", 0, "ana@correo.example")>
+    <InlineData("SociosToolStripMenuItem", "frmMail_ConSoc", "Socio Uno", 0, "socio@correo.example")>
+    <InlineData("cmsInsCli", "frmMail_ConCli", "", 1, "dos@correo.example")>
+    Public Sub LaConsultaRegresaLaClaveYSuCorreoEntraALosDestinatarios(menu As String, forma As String, nombre As String, renglon As Integer, correo As String)
         Dim frm = AbrirChkUno()
         Try
+            ' tras un nombre que no halla nada
             Using AlAbrir(forma, Sub(f)
+                                     Pon(f, "txtNombre", "Zzz")
                                      Pon(f, "txtNombre", nombre)
-                                     DirectCast(Ui.Field(f, "grdCli"), DataGrid).CurrentRowIndex = 0
+                                     DirectCast(Ui.Field(f, "grdCli"), DataGrid).CurrentRowIndex = renglon
                                      Ui.Call(f, "grdCli_DoubleClick", f, EventArgs.Empty)
                                  End Sub)
                 Ui.Click(frm, menu)
@@ -126,6 +130,7 @@ Public Class FormasTests
             Using AlAbrir("frmMail_AltOtr", Sub(f)
                                                 Pon(f, "txtCve", "00007")
                                                 Using AlAbrir("frmMail_ConZon", Sub(z)
+                                                                                    Pon(z, "txtNombre", "Zzz")
                                                                                     Pon(z, "txtNombre", "Zona")
                                                                                     DirectCast(Ui.Field(z, "grdGpo"), DataGrid).CurrentRowIndex = 0
                                                                                     Ui.Call(z, "grdGpo_DoubleClick", z, EventArgs.Empty)
@@ -177,6 +182,8 @@ Public Class FormasTests
         Dim renglones As Integer = -1
         Try
             Using AlAbrir("frmMail_ConEnv", Sub(f)
+                                                Pon(f, "txtNombre", "Zzz")
+                                                Pon(f, "txtNombre", "")
                                                 DirectCast(Ui.Field(f, "chkBor"), CheckBox).Checked = True
                                                 Ui.Click(f, "tsbBorrar")
                                                 renglones = Ui.Field(f, "davPrv").Count

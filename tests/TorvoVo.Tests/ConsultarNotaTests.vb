@@ -99,6 +99,9 @@ Public Class ConsultarNotaTests
         Ambiente.AlAbrir(Of frmCon_FormasPago)(Sub(con)
                                                     Dim grd = DirectCast(Ui.Field(con, "grdCon"), DataGrid)
                                                     Dim davCon = DirectCast(Ui.Field(con, "davCon"), DataView)
+                                                    ' un nombre que no halla nada, borrado: se toma el renglón 1
+                                                    DirectCast(Ui.Field(con, "txtNombre"), TextBox).Text = "ZZZ"
+                                                    DirectCast(Ui.Field(con, "txtNombre"), TextBox).Text = ""
                                                     grd.CurrentRowIndex = Enumerable.Range(0, davCon.Count).First(Function(i) davCon(i)("aCve").ToString = "92001")
                                                     Ui.Call(con, "grdCon_DoubleClick", grd, EventArgs.Empty)
                                                 End Sub)
