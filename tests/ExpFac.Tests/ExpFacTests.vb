@@ -20,6 +20,19 @@ Public Class ExpFacTests
         Return DirectCast(Ui.Field(frm, nombre), Control)
     End Function
 
+    ''' <summary>Opens Form1 as the program does and chooses the day.</summary>
+    Private Shared Function AbreDia(fecha As Date) As ExpFac.Form1
+        Dim frm = Ui.Open(New ExpFac.Form1())
+        DirectCast(Ui.Field(frm, "dtpFec"), DateTimePicker).Value = fecha
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    ''' <summary>A field of ExpFac's module modXml (mCve, mCtaFil…).</summary>
+    Private Shared Function Modulo(campo As String) As Object
+        Return GetType(ExpFac.Form1).Assembly.GetType("ExpFac.modXml").GetField(campo).GetValue(Nothing)
+    End Function
+
     ''' <summary>The póliza's M lines as (account, debit, credit).</summary>
     Private Shared Function Partidas(lineas As String()) As List(Of String)
         Return lineas.Where(Function(l) l.StartsWith("M ")).Select(Function(l) l.Substring(2, 19).Trim & "|" & l.Substring(22, 15).Trim & "|" & l.Substring(38, 15).Trim).ToList()
@@ -105,9 +118,7 @@ Public Class ExpFacTests
     Public Sub FiltraYMuestraElXml()
         Ambiente.Ejecuta(
             Sub()
-                Dim frm = Ui.Open(New ExpFac.Form1())
-                DirectCast(Ui.Field(frm, "dtpFec"), DateTimePicker).Value = New Date(2024, 3, 5)
-                Application.DoEvents()
+                Dim frm = AbreDia(New Date(2024, 3, 5))
                 Texto(frm, "txtRfc").Text = "CACX"
                 Dim dav = DirectCast(Ui.Field(frm, "davCdx"), DataView)
                 Assert.Equal(1, dav.Count)
@@ -130,9 +141,7 @@ Public Class ExpFacTests
     Public Sub ExportaIgualTrasUnFiltroQueNoHalloNada()
         Ambiente.Ejecuta(
             Sub()
-                Dim frm = Ui.Open(New ExpFac.Form1())
-                DirectCast(Ui.Field(frm, "dtpFec"), DateTimePicker).Value = New Date(2024, 3, 5)
-                Application.DoEvents()
+                Dim frm = AbreDia(New Date(2024, 3, 5))
                 Dim archivo = Ambiente.Docs & "/Contabilidad/F03052024.txt"
                 Boton(frm, "ToolBar1", 6)
                 Dim sinFiltro = File.ReadAllText(archivo)
@@ -153,9 +162,7 @@ Public Class ExpFacTests
     Public Sub ConsultaLaCarpetaDeXml()
         Ambiente.Ejecuta(
             Sub()
-                Dim frm = Ui.Open(New ExpFac.Form1())
-                DirectCast(Ui.Field(frm, "dtpFec"), DateTimePicker).Value = New Date(2024, 3, 6)
-                Application.DoEvents()
+                Dim frm = AbreDia(New Date(2024, 3, 6))
                 Dim otra = Ambiente.Trabajo & "/OtraXml"
                 Directory.CreateDirectory(otra)
                 File.Copy(Ambiente.Docs & "/Xml/FAC104.xml", otra & "/FAC104.xml", True)
@@ -210,9 +217,7 @@ Public Class ExpFacTests
                 Sub()
                     Dim ajustes = DirectCast(Type.GetType("ExpFac.My.MySettings, ExpFac").GetProperty("Default").GetValue(Nothing), Configuration.SettingsBase)
                     ajustes("UrlSat") = "http://127.0.0.1:" & puerto & "/ConsultaCFDIService.svc"
-                    Dim frm = Ui.Open(New ExpFac.Form1())
-                    DirectCast(Ui.Field(frm, "dtpFec"), DateTimePicker).Value = New Date(2024, 3, 5)
-                    Application.DoEvents()
+                    Dim frm = AbreDia(New Date(2024, 3, 5))
                     Ui.Messages.Clear()
                     Boton(frm, "ToolBar1", 4)
                     Assert.Contains(Ui.Messages, Function(m) m.Contains("Estado: Vigente") AndAlso m.Contains("6F1C2B3A-0001-4A5B-8C7D-000000000101"))
@@ -285,7 +290,7 @@ Public Class ExpFacTests
                 Assert.Equal(CStr(amb.Valor("SELECT COUNT(*) FROM XmlCre")), Texto(sel, "lblReg").Text)
                 DirectCast(Ui.Field(sel, "grdCta"), DataGrid).CurrentRowIndex = 1
                 Boton(sel, "tbaPrincipal", 4)
-                Assert.Equal(CStr(DirectCast(Ui.Field(sel, "davCta"), DataView)(1)("aCve")).Trim, GetType(ExpFac.Form1).Assembly.GetType("ExpFac.modXml").GetField("mCve").GetValue(Nothing))
+                Assert.Equal(CStr(DirectCast(Ui.Field(sel, "davCta"), DataView)(1)("aCve")).Trim, Modulo("mCve"))
                 Boton(frm, "tbaPrincipal", 6)
                 Assert.Equal(0, CInt(amb.Valor("SELECT COUNT(*) FROM XmlCre WHERE XmlCre_Cve = 'AAA010101AA1'")))
                 frm.Close()
@@ -325,7 +330,7 @@ Public Class ExpFacTests
                 Texto(frm, "txtCve").Text = "PD"
                 Texto(frm, "txtFil").Text = "2110 0002 0002"
                 Boton(frm, "tbaPrincipal", 2)
-                Assert.Equal("2110 0002 0002", GetType(ExpFac.Form1).Assembly.GetType("ExpFac.modXml").GetField("mCtaFil").GetValue(Nothing))
+                Assert.Equal("2110 0002 0002", Modulo("mCtaFil"))
                 Dim frm2 = Ui.Open(New ExpFac.frmXml_ManPrm())
                 Assert.Equal("PD", Texto(frm2, "txtCve").Text)
                 Assert.Equal("2110 0002 0002", Texto(frm2, "txtFil").Text)
