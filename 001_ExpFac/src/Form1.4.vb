@@ -129,8 +129,7 @@ Partial Public Class Form1
             Next
         End If
         davCdx = datCdx.DefaultView
-        grdCdx.DataSource = davCdx
-        Ejecuta_Proceso()
+        Ejecuta_Proceso()                     'Filtra y enlaza el grid
         Cursor.Current = Cursors.Default
     End Sub
 
