@@ -157,7 +157,9 @@
         '
         'txtCve
         '
+        ' Under Mono a TextBox has an edit menu of its own that hides its ContextMenuStrip; on .NET it has none
         Me.txtCve.ContextMenuStrip = Me.ContextMenuStrip1
+        Me.txtCve.ContextMenu = Nothing
         Me.txtCve.Location = New System.Drawing.Point(104, 15)
         Me.txtCve.MaxLength = 13
         Me.txtCve.Name = "txtCve"

@@ -419,7 +419,9 @@ Partial Class frmXml_AltaCuentas
         '
         'txtCve
         '
+        ' Under Mono a TextBox has an edit menu of its own that hides its ContextMenuStrip; on .NET it has none
         Me.txtCve.ContextMenuStrip = Me.ContextMenuStrip1
+        Me.txtCve.ContextMenu = Nothing
         Me.txtCve.Location = New System.Drawing.Point(145, 15)
         Me.txtCve.MaxLength = 2
         Me.txtCve.Name = "txtCve"

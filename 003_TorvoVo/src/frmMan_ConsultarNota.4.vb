@@ -105,6 +105,8 @@ Partial Public Class frmMan_ConsultarNota
         Cargar_Grid()
         strFilLoc = "(aLoc = " & PreparaStr(txtLoc.Text) & ")"
         Procesa_grid()
+        ' Cargar_Grid leaves davPag on the last check: the shown check's detail is read again
+        grdCta_Click(Nothing, Nothing)
         Exhibe_Totales()
         lblVta.Text = modDatVenta.ToShortDateString
     End Sub

@@ -94,7 +94,9 @@ Partial Class frmMail_AltPrv
         '
         'txtGpo
         '
+        ' Under Mono a TextBox has an edit menu of its own that hides its ContextMenuStrip; on .NET it has none
         Me.txtGpo.ContextMenuStrip = Me.cmsConGpo
+        Me.txtGpo.ContextMenu = Nothing
         Me.txtGpo.Location = New System.Drawing.Point(72, 136)
         Me.txtGpo.MaxLength = 3
         Me.txtGpo.Name = "txtGpo"
@@ -197,6 +199,7 @@ Partial Class frmMail_AltPrv
         '
         Me.txtPrv.BackColor = System.Drawing.SystemColors.Window
         Me.txtPrv.ContextMenuStrip = Me.cmsConPrv
+        Me.txtPrv.ContextMenu = Nothing
         Me.txtPrv.Location = New System.Drawing.Point(72, 16)
         Me.txtPrv.MaxLength = 5
         Me.txtPrv.Name = "txtPrv"

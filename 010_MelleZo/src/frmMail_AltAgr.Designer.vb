@@ -94,7 +94,9 @@ Partial Class frmMail_AltAgr
         Me.txtGpo.Size = New System.Drawing.Size(40, 20)
         Me.txtGpo.TabIndex = 0
         Me.txtGpo.MaxLength = 3
+        ' Under Mono a TextBox has an edit menu of its own that hides its ContextMenuStrip; on .NET it has none
         Me.txtGpo.ContextMenuStrip = Me.cmsConGpo
+        Me.txtGpo.ContextMenu = Nothing
         Me.txtGpo.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'lblGpo
@@ -143,6 +145,7 @@ Partial Class frmMail_AltAgr
         Me.txtCve.TabIndex = 2
         Me.txtCve.MaxLength = 5
         Me.txtCve.ContextMenuStrip = Me.cmsConCve
+        Me.txtCve.ContextMenu = Nothing
         Me.txtCve.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'Label4

@@ -86,7 +86,9 @@ Partial Class frmMail_AltEmp
         '
         'txtGpo
         '
+        ' Under Mono a TextBox has an edit menu of its own that hides its ContextMenuStrip; on .NET it has none
         Me.txtGpo.ContextMenuStrip = Me.cmsConGpo
+        Me.txtGpo.ContextMenu = Nothing
         Me.txtGpo.Location = New System.Drawing.Point(72, 88)
         Me.txtGpo.MaxLength = 3
         Me.txtGpo.Name = "txtGpo"
@@ -157,6 +159,7 @@ Partial Class frmMail_AltEmp
         '
         Me.txtEmp.BackColor = System.Drawing.SystemColors.Window
         Me.txtEmp.ContextMenuStrip = Me.cmsConEmp
+        Me.txtEmp.ContextMenu = Nothing
         Me.txtEmp.Location = New System.Drawing.Point(72, 16)
         Me.txtEmp.MaxLength = 5
         Me.txtEmp.Name = "txtEmp"

@@ -142,7 +142,9 @@ Partial Class frmMail_AltOtr
         '
         'txtZon
         '
+        ' Under Mono a TextBox has an edit menu of its own that hides its ContextMenuStrip; on .NET it has none
         Me.txtZon.ContextMenuStrip = Me.cmsConZon
+        Me.txtZon.ContextMenu = Nothing
         Me.txtZon.Location = New System.Drawing.Point(70, 159)
         Me.txtZon.MaxLength = 3
         Me.txtZon.Name = "txtZon"
@@ -176,6 +178,7 @@ Partial Class frmMail_AltOtr
         'txtGpo
         '
         Me.txtGpo.ContextMenuStrip = Me.cmsConGpo
+        Me.txtGpo.ContextMenu = Nothing
         Me.txtGpo.Location = New System.Drawing.Point(72, 136)
         Me.txtGpo.MaxLength = 3
         Me.txtGpo.Name = "txtGpo"
@@ -293,6 +296,7 @@ Partial Class frmMail_AltOtr
         '
         Me.txtCve.BackColor = System.Drawing.SystemColors.Window
         Me.txtCve.ContextMenuStrip = Me.cmsConOtr
+        Me.txtCve.ContextMenu = Nothing
         Me.txtCve.Location = New System.Drawing.Point(72, 16)
         Me.txtCve.MaxLength = 5
         Me.txtCve.Name = "txtCve"

@@ -123,7 +123,9 @@ Me.ToolTip1.SetToolTip(Me.lblGpo, "Descripción de grupo")
 '
 'txtGpo
 '
+' Under Mono a TextBox has an edit menu of its own that hides its ContextMenuStrip; on .NET it has none
 Me.txtGpo.ContextMenuStrip = Me.cmsConGpo
+Me.txtGpo.ContextMenu = Nothing
 Me.txtGpo.Location = New System.Drawing.Point(72, 136)
 Me.txtGpo.MaxLength = 3
 Me.txtGpo.Name = "txtGpo"
@@ -224,6 +226,7 @@ Me.ToolTip1.SetToolTip(Me.Label5, "Clic derecho para consultar clientes")
 '
 Me.txtCli.BackColor = System.Drawing.SystemColors.Window
 Me.txtCli.ContextMenuStrip = Me.cmsConCli
+Me.txtCli.ContextMenu = Nothing
 Me.txtCli.Location = New System.Drawing.Point(72, 16)
 Me.txtCli.MaxLength = 5
 Me.txtCli.Name = "txtCli"

@@ -572,8 +572,8 @@ Public Class frmMail_ConAgr
                 davCdx = New DataView
                 davCdx = dasCdx.Tables("tblCdx").DefaultView
                 grdCdx.DataSource = davCdx
-                ' CurrentRowIndex is -1 on an empty result. Selecting row 0 then would fail.
-                If Not grdCdx.CurrentRowIndex = -1 Then
+                ' CurrentRowIndex is -1 on an empty result (0 under Mono, hence the count). Selecting row 0 then would fail.
+                If Not grdCdx.CurrentRowIndex = -1 AndAlso davCdx.Count > 0 Then
                     grdCdx.CurrentRowIndex = 0
                     grdCdx.Select(0)
                 End If
@@ -624,7 +624,7 @@ Public Class frmMail_ConAgr
                 davGpo = New DataView
                 davGpo = dasGpo.Tables("grdGpo").DefaultView
                 grdGpo.DataSource = davGpo
-                If Not grdGpo.CurrentRowIndex = -1 Then
+                If Not grdGpo.CurrentRowIndex = -1 AndAlso davGpo.Count > 0 Then
                     grdGpo.Select(0)
                 End If
             End If

@@ -84,7 +84,9 @@ Partial Class frmMail_ConSoc
         '
         'txtGpo
         '
+        ' Under Mono a TextBox has an edit menu of its own that hides its ContextMenuStrip; on .NET it has none
         Me.txtGpo.ContextMenuStrip = Me.cmsGpo
+        Me.txtGpo.ContextMenu = Nothing
         Me.txtGpo.Location = New System.Drawing.Point(8, 24)
         Me.txtGpo.MaxLength = 3
         Me.txtGpo.Name = "txtGpo"

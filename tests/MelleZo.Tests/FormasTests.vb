@@ -72,6 +72,13 @@ Public Class FormasTests
     Public Sub LaAgrupacionAgregaAlMiembroConSuCorreoYElEnvioPorGrupoLoToma()
         Dim frm = AbrirChkUno()
         Try
+            Using AlAbrir("frmMail_ConAgr", Sub(f)
+                                                Pon(f, "txtNombre", "Agregados") ' aun sin miembros
+                                                f.Close()
+                                            End Sub)
+                Ui.Click(frm, "btnAgr")
+            End Using
+            Assert.Empty(Ui.Messages)
             Using AlAbrir("frmMail_AltAgr", Sub(f)
                                                 Pon(f, "txtGpo", "009")
                                                 DirectCast(Ui.Field(f, "cmbTip"), ComboBox).SelectedIndex = 3

@@ -46,6 +46,8 @@ Public Class ConsultarNotaTests
         Assert.Equal(0D, CDec(r("aAbi")))
         Assert.Equal("LUIS PEREZ", r("aNom").ToString.Trim)
         Assert.Equal(0D, CDec(Renglon(cn, "000101")("aAbi")))
+        Ui.Click(cn, "grdPag") ' before any check is clicked: the shown check's first payment
+        Assert.Equal("91001", DirectCast(Ui.Field(cn, "txtPlu"), TextBox).Text)
         Assert.Empty(Ui.Messages)
     End Sub
 
