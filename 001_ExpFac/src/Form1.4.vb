@@ -129,6 +129,8 @@ Partial Public Class Form1
             Next
         End If
         davCdx = datCdx.DefaultView
+        ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+        davCdx.AllowNew = False
         Ejecuta_Proceso()                     'Filtra y enlaza el grid
         Cursor.Current = Cursors.Default
     End Sub

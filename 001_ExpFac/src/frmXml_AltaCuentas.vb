@@ -651,6 +651,8 @@ Public Class frmXml_AltaCuentas
                 ' Obtiene la vista de la tabla
                 davCta = New DataView
                 davCta = dasCta.Tables("grdCta").DefaultView
+                ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+                davCta.AllowNew = False
                 ' Asigna la vista al grid
                 grdCta.DataSource = davCta
                 'total de registros

@@ -174,6 +174,8 @@ Public Class frmXml_AltaSeries
             If Not dasLoc Is Nothing Then
                 davLoc = New DataView
                 davLoc = dasLoc.Tables("tabSer").DefaultView
+                ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+                davLoc.AllowNew = False
                 grdLoc.DataSource = davLoc
                 If grdLoc.CurrentRowIndex <> -1 AndAlso davLoc.Count > 0 Then
                     grdLoc.Select(0)

@@ -136,6 +136,8 @@ Public Class frmXml_ConsultarCreditos
             If Not dasCta Is Nothing Then
                 davCta = New DataView
                 davCta = dasCta.Tables("grdCta").DefaultView
+                ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+                davCta.AllowNew = False
                 grdCta.DataSource = davCta
                 If grdCta.CurrentRowIndex <> -1 AndAlso davCta.Count > 0 Then grdCta.Select(0)
             End If

@@ -127,6 +127,8 @@ Public Class frmXml_ConsultarCuentas
                 ' Ejecuta_Proceso filters this DefaultView, so the grid must be bound to it and
                 ' not to a separate view.
                 davCta = dasCta.Tables("grdCta").DefaultView
+                ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+                davCta.AllowNew = False
 
                 Me.grdCta.DataSource = Me.davCta
                 If Me.grdCta.CurrentRowIndex <> -1 AndAlso davCta.Count > 0 Then Me.grdCta.Select(0)

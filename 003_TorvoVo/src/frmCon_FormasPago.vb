@@ -121,6 +121,8 @@ Public Class frmCon_FormasPago
             dasCon = New DataSet
             dapCon.Fill(dasCon, DataGridTableStyle1.MappingName)
             davCon = dasCon.Tables(DataGridTableStyle1.MappingName).DefaultView
+            ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+            davCon.AllowNew = False
             grdCon.DataSource = davCon
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -109,6 +109,8 @@ Partial Public Class frmMan_ConsultarNota
             If dasPag IsNot Nothing Then ' Existen registros  ==================================
                 davPag = New DataView
                 davPag = dasPag.Tables("tblPag").DefaultView
+                ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+                davPag.AllowNew = False
                 grdPag.DataSource = davPag
                 ' CurrentRowIndex is -1 when the grid has no rows, and then nothing is selected.
                 If grdPag.CurrentRowIndex <> -1 AndAlso davPag.Count > 0 Then
@@ -247,6 +249,7 @@ Partial Public Class frmMan_ConsultarNota
             If dasCta IsNot Nothing Then ' Existen registros  ==================================
                 davCta = New DataView
                 davCta = dasCta.Tables("tabCta").DefaultView
+                davCta.AllowNew = False
                 grdCta.DataSource = davCta
                 If grdCta.CurrentRowIndex <> -1 AndAlso davCta.Count > 0 Then
                     grdCta.CurrentRowIndex = 0

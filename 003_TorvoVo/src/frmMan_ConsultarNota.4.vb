@@ -266,6 +266,8 @@ Partial Public Class frmMan_ConsultarNota
             dapPlu.Fill(dasPlu, "tblPlu")
             datPlu = dasPlu.Tables("tblPlu")
             davPlu = dasPlu.Tables("tblPlu").DefaultView
+            ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+            davPlu.AllowNew = False
             grdPlu.DataSource = davPlu
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)

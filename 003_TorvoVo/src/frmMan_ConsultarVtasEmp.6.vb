@@ -101,6 +101,8 @@ Partial Public Class frmMan_ConsultarVtasEmp
             If Not dasPlu Is Nothing Then
                 davPlu = New DataView
                 davPlu = dasPlu.Tables("tabPlu").DefaultView
+                ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+                davPlu.AllowNew = False
                 grdPlu.DataSource = davPlu
                 ' The first row is selected only when the grid has a current row, which avoids
                 ' selecting in an empty grid.
@@ -169,6 +171,7 @@ Partial Public Class frmMan_ConsultarVtasEmp
             If Not dasPag Is Nothing Then
                 davPag = New DataView
                 davPag = dasPag.Tables("tabPag").DefaultView
+                davPag.AllowNew = False
                 grdPag.DataSource = davPag
                 If grdPag.CurrentRowIndex <> -1 AndAlso davPag.Count > 0 Then
                     grdPag.Select(0)

@@ -297,7 +297,7 @@ Partial Public Class chkUno
         If intCRI <> -1 Then
             ' Deleting through the view also deletes the row from the underlying table.
             davCdx.Delete(intCRI)
-            If grdCdx.CurrentRowIndex <> -1 Then grdCdx.Select(grdCdx.CurrentRowIndex)
+            If davCdx.Count > 0 AndAlso grdCdx.CurrentRowIndex <> -1 Then grdCdx.Select(grdCdx.CurrentRowIndex)
             lblTotCor.Text = davCdx.Count.ToString
             btnAgr.Focus()
         End If
@@ -324,7 +324,7 @@ Partial Public Class chkUno
         If intCRI2 = -1 Then intCRI2 = grdCdx2.CurrentRowIndex
         If intCRI2 = -1 Then Exit Sub
         davCdx2.Delete(intCRI2)
-        If grdCdx2.CurrentRowIndex <> -1 Then grdCdx2.Select(grdCdx2.CurrentRowIndex)
+        If davCdx2.Count > 0 AndAlso grdCdx2.CurrentRowIndex <> -1 Then grdCdx2.Select(grdCdx2.CurrentRowIndex)
         lblTotAdj.Text = davCdx2.Count.ToString
         btnAdj.Focus()
     End Sub

@@ -22,6 +22,7 @@ Partial Public Class chkUno
             'Registro nuevo
             Try
                 ' Adds one recipient row from the values Leer_Cve filled in.
+                davCdx.AllowNew = True
                 cdxROW = davCdx.AddNew
                 cdxROW.BeginEdit()
                 cdxROW("aGpo") = strGpoX
@@ -30,6 +31,7 @@ Partial Public Class chkUno
                 cdxROW("aNom") = strNomX
                 cdxROW("aEma") = strEmaX
                 cdxROW.EndEdit()
+                davCdx.AllowNew = False
             Catch exc As Exception
                 MessageBox.Show(exc.Message.ToString)
             End Try
@@ -116,10 +118,12 @@ Partial Public Class chkUno
             'Registro nuevo
             Try
                 ' Adds the chosen file path as a new attachment row.
+                davCdx2.AllowNew = True
                 cdxROW = davCdx2.AddNew
                 cdxROW.BeginEdit()
                 cdxROW("aRut") = strRut
                 cdxROW.EndEdit()
+                davCdx2.AllowNew = False
             Catch exc As Exception
                 MessageBox.Show(exc.Message.ToString)
             End Try
@@ -314,6 +318,8 @@ Partial Public Class chkUno
             'y que funcione como tabla
             davCdx = New DataView
             davCdx = dasCdx.Tables("tblCdx").DefaultView
+            ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+            davCdx.AllowNew = False
             grdCdx.DataSource = davCdx
 
         Catch ex As Exception
@@ -343,6 +349,7 @@ Partial Public Class chkUno
             'y que funcione como tabla
             davCdx2 = New DataView
             davCdx2 = dasCdx2.Tables("tblCdx2").DefaultView
+            davCdx2.AllowNew = False
             grdCdx2.DataSource = davCdx2
 
         Catch ex As Exception

@@ -266,6 +266,8 @@ Public Class frmMail_AltAgr
             dasAgr = New DataSet
             dapAgr.Fill(dasAgr, "tblAgr")
             davAgr = dasAgr.Tables("tblAgr").DefaultView
+            ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+            davAgr.AllowNew = False
             grdAgr.DataSource = davAgr
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)

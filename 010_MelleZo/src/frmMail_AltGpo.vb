@@ -147,6 +147,8 @@ Public Class frmMail_AltGpo
             dasGpo = New DataSet
             dapGpo.Fill(dasGpo, "tblGpo")
             davGpo = dasGpo.Tables("tblGpo").DefaultView
+            ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+            davGpo.AllowNew = False
             grdGpo.DataSource = davGpo
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)

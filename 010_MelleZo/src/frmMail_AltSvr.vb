@@ -199,6 +199,8 @@ Public Class frmMail_AltSvr
             If Not dasCdx Is Nothing Then
                 davCdx = New DataView
                 davCdx = dasCdx.Tables("tblCdx").DefaultView
+                ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+                davCdx.AllowNew = False
                 grdCdx.DataSource = davCdx
                 ' CurrentRowIndex is -1 when the table is empty, so the first row is selected only
                 ' when rows exist.

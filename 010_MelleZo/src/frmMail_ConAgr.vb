@@ -571,6 +571,8 @@ Public Class frmMail_ConAgr
             If Not dasCdx Is Nothing Then
                 davCdx = New DataView
                 davCdx = dasCdx.Tables("tblCdx").DefaultView
+                ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+                davCdx.AllowNew = False
                 grdCdx.DataSource = davCdx
                 ' CurrentRowIndex is -1 on an empty result (0 under Mono, hence the count). Selecting row 0 then would fail.
                 If Not grdCdx.CurrentRowIndex = -1 AndAlso davCdx.Count > 0 Then
@@ -623,6 +625,7 @@ Public Class frmMail_ConAgr
             If Not dasGpo Is Nothing Then
                 davGpo = New DataView
                 davGpo = dasGpo.Tables("grdGpo").DefaultView
+                davGpo.AllowNew = False
                 grdGpo.DataSource = davGpo
                 If Not grdGpo.CurrentRowIndex = -1 AndAlso davGpo.Count > 0 Then
                     grdGpo.Select(0)
@@ -666,6 +669,7 @@ Public Class frmMail_ConAgr
             If Not dasCdx Is Nothing Then
                 davCdx = New DataView
                 davCdx = dasCdx.Tables("tblCdx").DefaultView
+                davCdx.AllowNew = False
                 grdCdx.DataSource = davCdx
                 If Not grdCdx.CurrentRowIndex = -1 Then
                     grdCdx.CurrentRowIndex = 0
@@ -712,6 +716,7 @@ Public Class frmMail_ConAgr
             dapCdx.Fill(dasCdx, "tblCdx")
             davCdx = New DataView
             davCdx = dasCdx.Tables("tblCdx").DefaultView
+            davCdx.AllowNew = False
             grdCdx.DataSource = davCdx
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)

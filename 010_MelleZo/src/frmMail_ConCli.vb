@@ -474,6 +474,8 @@ Public Class frmMail_ConCli
                 ' davCli becomes the table's DefaultView, and RowFilter is later set on that view.
                 ' The DataView created on the line above is discarded.
                 davCli = dasCli.Tables("tblCli").DefaultView
+                ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+                davCli.AllowNew = False
 
                 ' Hace referencia al default view
                 grdCli.DataSource = davCli

@@ -349,6 +349,8 @@ Partial Public Class frmMail_ConEmp
             If dasCli IsNot Nothing Then
                 davCli = New DataView
                 davCli = dasCli.Tables("tblCli").DefaultView
+                ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+                davCli.AllowNew = False
                 grdCli.DataSource = davCli
 
                 If grdCli.CurrentRowIndex <> -1 Then

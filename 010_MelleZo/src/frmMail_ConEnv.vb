@@ -273,6 +273,8 @@ Partial Public Class frmMail_ConEnv
             If dasPrv IsNot Nothing Then
                 davPrv = New DataView
                 davPrv = dasPrv.Tables("tblPrv").DefaultView
+                ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+                davPrv.AllowNew = False
                 grdPrv.DataSource = davPrv
                 If grdPrv.CurrentRowIndex <> -1 Then
                     grdPrv.Select(0)

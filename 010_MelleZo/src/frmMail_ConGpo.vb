@@ -147,6 +147,8 @@ Public Class frmMail_ConGpo
             If Not dasGpo Is Nothing Then
                 davGpo = New DataView
                 davGpo = dasGpo.Tables("grdGpo").DefaultView
+                ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+                davGpo.AllowNew = False
                 grdGpo.DataSource = davGpo
                 If grdGpo.CurrentRowIndex <> -1 Then
                     grdGpo.Select(0)

@@ -322,6 +322,8 @@ Public Class frmMail_ConSoc
                 ' davCli becomes the table's DefaultView, so RowFilter changes on davCli act on
                 ' that shared default view.
                 davCli = dasCli.Tables("tblCli").DefaultView
+                ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+                davCli.AllowNew = False
                 ''Llenado del grid
                 grdCli.DataSource = davCli
                 If grdCli.CurrentRowIndex <> -1 Then

@@ -148,6 +148,8 @@ Public Class frmBak_ConsultarStatus
                 'Establece los valores a la vista
                 davCdx = New DataView
                 davCdx = dasCdx.Tables("tabCdx").DefaultView
+                ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
+                davCdx.AllowNew = False
                 'Liga la vista al Datagrid
                 GrdCdx.DataSource = davCdx
                 ' CurrentRowIndex is -1 when the view has no rows, so the first-row selection is

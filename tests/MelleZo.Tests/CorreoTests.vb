@@ -108,6 +108,10 @@ Public Class CorreoTests
             Ui.Call(frm, "grdCdx_DoubleClick", grd, EventArgs.Empty)
             Assert.Equal({"otro@correo.example"}, Destinatarios(frm))
             Assert.Equal("1", Texto(frm, "lblTotCor"))
+            celda = grd.GetCellBounds(0, 4) ' the last one: the list is left empty
+            Cursor.Position = grd.PointToScreen(New Drawing.Point(celda.X + 5, celda.Y + 5))
+            Ui.Call(frm, "grdCdx_DoubleClick", grd, EventArgs.Empty)
+            Assert.Empty(Destinatarios(frm))
         Finally
             frm.Dispose()
         End Try

@@ -67,6 +67,8 @@ Public Class ConsultarNotaTests
         For Each l In {"5", "9"}
             DirectCast(Ui.Field(cn, "txtLoc"), TextBox).Text = l
             Application.DoEvents()
+            DirectCast(Ui.Field(cn, "grdCta"), DataGrid).Focus() ' as a click enters it; empty at 5
+            Application.DoEvents()
         Next
         Assert.Equal("2", Lbl(cn, "lblReg"))
         Assert.Equal(Format(270D, "#,##0.00"), Lbl(cn, "lblSub"))
