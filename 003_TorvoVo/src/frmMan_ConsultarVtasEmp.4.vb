@@ -207,15 +207,15 @@ Partial Public Class frmMan_ConsultarVtasEmp
     End Sub
 
     Private Sub grdPlu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdPlu.Click, grdPlu.CurrentCellChanged
-        ' CurrentRowIndex is -1 when the grid has no current row, so the whole-row selection is
-        ' skipped.
-        If grdPlu.CurrentRowIndex <> -1 Then grdPlu.Select(grdPlu.CurrentRowIndex)
+        ' CurrentRowIndex is -1 when the grid has no current row (Mono keeps 0 on an empty view), so
+        ' the whole-row selection is skipped.
+        If grdPlu.CurrentRowIndex <> -1 AndAlso davPlu.Count > 0 Then grdPlu.Select(grdPlu.CurrentRowIndex)
     End Sub
 
     Private Sub grdPlu_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdPlu.DoubleClick
         ' A double-click copies the current row into module values and closes the form, so nothing
         ' after Close should depend on this form.
-        If grdPlu.CurrentRowIndex <> -1 Then
+        If grdPlu.CurrentRowIndex <> -1 AndAlso davPlu.Count > 0 Then
             With Me
                 Asigna_campos()
                 .Close()

@@ -417,9 +417,9 @@ Public Class frmMail_ConAgr
     'Evento DoubleClick del grid de grupos
     Private Sub grdGpo_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdGpo.DoubleClick
 
-        ' CurrentRowIndex is -1 when the grid has no rows. Without this check the lookup in davGpo
-        ' would throw.
-        If Not grdGpo.CurrentRowIndex = -1 Then
+        ' CurrentRowIndex is -1 when the grid has no rows (Mono keeps 0, hence the count). Without
+        ' this check the lookup in davGpo would throw.
+        If Not grdGpo.CurrentRowIndex = -1 AndAlso davGpo.Count > 0 Then
             ' Row positions in grdGpo match davGpo because the grid is bound to that same filtered
             ' view.
             modClaveGpo = davGpo.Item(grdGpo.CurrentRowIndex).Item("aCve").ToString.Trim

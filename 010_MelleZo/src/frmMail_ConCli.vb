@@ -310,7 +310,7 @@ Public Class frmMail_ConCli
     Private Sub grdCli_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCli.Click
 
         ' Si los datos del grid son validos
-        If grdCli.CurrentRowIndex <> -1 Then
+        If grdCli.CurrentRowIndex <> -1 AndAlso davCli.Count > 0 Then
             ' selecciona el registro actual
             grdCli.Select(grdCli.CurrentRowIndex)
         End If
@@ -321,7 +321,7 @@ Public Class frmMail_ConCli
     ' Doble Click sobre el grid                                              '
     '-------------------------------------------------------------------'
     Private Sub grdCli_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCli.DoubleClick
-        If grdCli.CurrentRowIndex <> -1 Then
+        If grdCli.CurrentRowIndex <> -1 AndAlso davCli.Count > 0 Then
 
             '----------------------------'
             '   Asigna los campos        '

@@ -241,14 +241,14 @@ Partial Public Class frmMail_ConEmp
 
     Private Sub grdCli_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCli.Click
 
-        If grdCli.CurrentRowIndex <> -1 Then
+        If grdCli.CurrentRowIndex <> -1 AndAlso davCli.Count > 0 Then
             grdCli.Select(grdCli.CurrentRowIndex)
         End If
 
     End Sub
 
     Private Sub grdCli_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCli.DoubleClick
-        If grdCli.CurrentRowIndex = -1 Then
+        If grdCli.CurrentRowIndex = -1 OrElse davCli.Count = 0 Then
         Else
             '   Asigna el renglo que recibió foco
             Asigna_Campos()

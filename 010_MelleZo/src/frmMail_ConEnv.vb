@@ -215,14 +215,14 @@ Partial Public Class frmMail_ConEnv
     End Sub
 
     Private Sub grdPrv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdPrv.Click
-        ' CurrentRowIndex is -1 when the grid has no current row.
-        If grdPrv.CurrentRowIndex <> -1 Then
+        ' CurrentRowIndex is -1 when the grid has no current row (Mono keeps 0 on an empty view).
+        If grdPrv.CurrentRowIndex <> -1 AndAlso davPrv.Count > 0 Then
             grdPrv.Select(grdPrv.CurrentRowIndex)
         End If
     End Sub
 
     Private Sub grdPrv_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPrv.DoubleClick
-        If grdPrv.CurrentRowIndex <> -1 Then
+        If grdPrv.CurrentRowIndex <> -1 AndAlso davPrv.Count > 0 Then
             Asigna_Campos()
             Me.Close()
         End If

@@ -77,13 +77,13 @@ Public Class frmMail_ConGpo
     End Sub
 
     Private Sub grdGpo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdGpo.Click, grdGpo.CurrentCellChanged
-        If grdGpo.CurrentRowIndex <> -1 Then
+        If grdGpo.CurrentRowIndex <> -1 AndAlso davGpo.Count > 0 Then
             grdGpo.Select(grdGpo.CurrentRowIndex)
         End If
     End Sub
 
     Private Sub grdGpo_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdGpo.DoubleClick
-        If grdGpo.CurrentRowIndex <> -1 Then
+        If grdGpo.CurrentRowIndex <> -1 AndAlso davGpo.Count > 0 Then
             Asigna_campos()
             bolClose = True
             Me.Close()

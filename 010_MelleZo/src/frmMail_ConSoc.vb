@@ -218,13 +218,13 @@ Public Class frmMail_ConSoc
     ''' Selects the whole current row, not just the cell that was clicked.
     ''' </summary>
     Private Sub grdCli_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCli.Click
-        If grdCli.CurrentRowIndex <> -1 Then
+        If grdCli.CurrentRowIndex <> -1 AndAlso davCli.Count > 0 Then
             grdCli.Select(grdCli.CurrentRowIndex)
         End If
     End Sub
     'DOUBLE CLICK GRID
     Private Sub grdCli_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCli.DoubleClick
-        If grdCli.CurrentRowIndex <> -1 Then
+        If grdCli.CurrentRowIndex <> -1 AndAlso davCli.Count > 0 Then
             Call Asigna_Campos()
             bolClose = True
             Me.Close()

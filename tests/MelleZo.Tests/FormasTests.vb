@@ -91,6 +91,7 @@ Public Class FormasTests
             End Using
             Using AlAbrir("frmMail_ConAgr", Sub(f)
                                                 Pon(f, "txtNombre", "Zzz")
+                                                Ui.Call(f, "grdGpo_DoubleClick", f, EventArgs.Empty)
                                                 Pon(f, "txtNombre", "Agregados")
                                                 DirectCast(Ui.Field(f, "grdGpo"), DataGrid).CurrentRowIndex = 0
                                                 Ui.Call(f, "grdGpo_DoubleClick", f, EventArgs.Empty)
@@ -116,6 +117,8 @@ Public Class FormasTests
             ' tras un nombre que no halla nada
             Using AlAbrir(forma, Sub(f)
                                      Pon(f, "txtNombre", "Zzz")
+                                     Ui.Click(f, "grdCli") ' the emptied grid: a click and a double click do nothing
+                                     Ui.Call(f, "grdCli_DoubleClick", f, EventArgs.Empty)
                                      Pon(f, "txtNombre", nombre)
                                      DirectCast(Ui.Field(f, "grdCli"), DataGrid).CurrentRowIndex = renglon
                                      Ui.Call(f, "grdCli_DoubleClick", f, EventArgs.Empty)
@@ -138,6 +141,7 @@ Public Class FormasTests
                                                 Pon(f, "txtCve", "00007")
                                                 Using AlAbrir("frmMail_ConZon", Sub(z)
                                                                                     Pon(z, "txtNombre", "Zzz")
+                                                                                    Ui.Click(z, "grdGpo")
                                                                                     Pon(z, "txtNombre", "Zona")
                                                                                     DirectCast(Ui.Field(z, "grdGpo"), DataGrid).CurrentRowIndex = 0
                                                                                     Ui.Call(z, "grdGpo_DoubleClick", z, EventArgs.Empty)
@@ -190,6 +194,7 @@ Public Class FormasTests
         Try
             Using AlAbrir("frmMail_ConEnv", Sub(f)
                                                 Pon(f, "txtNombre", "Zzz")
+                                                Ui.Click(f, "grdPrv")
                                                 Pon(f, "txtNombre", "")
                                                 DirectCast(Ui.Field(f, "chkBor"), CheckBox).Checked = True
                                                 Ui.Click(f, "tsbBorrar")

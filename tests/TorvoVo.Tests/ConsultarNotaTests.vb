@@ -173,6 +173,7 @@ Public Class ConsultarNotaTests
                                                            loc9("lblIva") = Lbl(ve, "lblIva")
                                                            DirectCast(Ui.Field(ve, "txtLoc"), TextBox).Text = "5"
                                                            loc5 = Lbl(ve, "lblImp") & " " & Lbl(ve, "lblTotVta")
+                                                           Ui.Click(ve, "grdPlu") ' a location without sales: its grid is empty
                                                            ve.Close()
                                                        End Sub)
         Ambiente.Boton(cn, 8)
