@@ -450,7 +450,7 @@ Partial Public Class Form1
         Catch Ex As Exception
             MessageBox.Show(Ex.Message.ToString)
         Finally
-            cmdCre.Dispose() : dapCre.Dispose() : darCre.Close() 'Cerrar tabla
+            cmdCre.Dispose() : dapCre.Dispose() : If darCre IsNot Nothing Then darCre.Close() 'Cerrar tabla
         End Try
     End Sub
 
@@ -480,7 +480,7 @@ Partial Public Class Form1
         Catch Ex As Exception
             MessageBox.Show(Ex.Message.ToString)
         Finally
-            cmdCre.Dispose() : dapCre.Dispose() : darCre.Close() 'Cerrar tabla
+            cmdCre.Dispose() : dapCre.Dispose() : If darCre IsNot Nothing Then darCre.Close() 'Cerrar tabla
         End Try
     End Sub
 
@@ -514,7 +514,8 @@ Partial Public Class Form1
         Catch Ex As Exception
             MessageBox.Show(Ex.Message.ToString)
         Finally
-            cmdPrm.Dispose() : dapPrm.Dispose() : darPrm.Close() 'Cerrar tabla
+            If cmdPrm IsNot Nothing Then cmdPrm.Dispose()
+            dapPrm.Dispose() : If darPrm IsNot Nothing Then darPrm.Close() 'Cerrar tabla
             cnnBDXml.Close() : cnnBDXml.Dispose() 'Cerrar la fuente de datos de Bancos
         End Try
     End Sub
@@ -714,7 +715,7 @@ Partial Public Class Form1
         Catch Ex As Exception
             bolError = True
         Finally
-            cmdVersion.Dispose() 'Limpia el comando
+            If cmdVersion IsNot Nothing Then cmdVersion.Dispose() 'Limpia el comando
             cnnBDXml.Close() : cnnBDXml.Dispose() 'Cerrar la fuente de datos de Bancos
         End Try
     End Sub
@@ -778,7 +779,8 @@ Partial Public Class Form1
         Catch Ex As Exception
             MessageBox.Show(Ex.Message.ToString)
         Finally
-            cmdSer.Dispose() : dapSer.Dispose() : darSer.Close() 'Cerrar tabla
+            If cmdSer IsNot Nothing Then cmdSer.Dispose()
+            dapSer.Dispose() : If darSer IsNot Nothing Then darSer.Close() 'Cerrar tabla
             cnnBDSer.Close() : cnnBDSer.Dispose()
         End Try
     End Sub
