@@ -199,7 +199,7 @@ Public Class frmXml_AltaCredito
         Finally
             cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If darCta IsNot Nothing Then darCta.Close()
             cnnBDXml.Close()
             cnnBDXml.Dispose()
         End Try
