@@ -178,6 +178,16 @@ Public Class frmXml_AltaCuentas
 
         If Not e.KeyCode = Keys.Enter And Not e.KeyCode = Keys.Down Then Exit Sub
 
+        ' Verifica que la serie exista
+        Leer_Serie()
+        If Not bolExisteSer Then
+            Beep()
+            ErrorProv.SetError(txtSer, "No existe la serie")
+            txtSer.Focus()
+            Exit Sub
+        End If
+        txtCve.Enabled = True
+
         ' Desctiva la caja de texto
         txtSer.Enabled = False
 
@@ -318,7 +328,7 @@ Public Class frmXml_AltaCuentas
 
         ' Activa la caja de texto
         txtCta.Enabled = True
-        txtFil.Enabled = True
+        txtFil.Enabled = Not (txtCve.Text = "01" Or txtCve.Text = "02")
 
         Call Leer_Cta()
 
@@ -405,6 +415,8 @@ Public Class frmXml_AltaCuentas
 
         Catch ex As Exception
 
+            If darCta IsNot Nothing Then darCta.Close()
+            cnnBDXml.Close()
             MessageBox.Show(ex.Message.ToString)
 
         End Try
@@ -482,13 +494,14 @@ Public Class frmXml_AltaCuentas
         Call Inicializar_camposTxt()
 
         ' Activa la caja de texto
-        txtCve.Enabled = True
+        txtSer.Enabled = True
+        txtCve.Enabled = False
         txtCta.Enabled = False
         txtFil.Enabled = False
         txtFacIeps.Enabled = False
 
         ' Posiciona el cursor en el objeto
-        txtCve.Focus()
+        txtSer.Focus()
 
     End Sub
 
@@ -714,7 +727,7 @@ Public Class frmXml_AltaCuentas
         Finally
             cmdSer.Dispose()
             dapSer.Dispose()
-            darSer.Close()
+            If darSer IsNot Nothing Then darSer.Close()
             cnnBDSer.Close()
             cnnBDSer.Dispose()
         End Try
