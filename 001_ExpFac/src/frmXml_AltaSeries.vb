@@ -33,6 +33,7 @@ Public Class frmXml_AltaSeries
     Dim cmdDatos As New SqlCommand
     Dim Respuesta
     Dim bolExiste As Boolean
+    Dim bolFallo As Boolean
 
     Dim intI As Integer
     Dim intK As Integer
@@ -225,7 +226,7 @@ Public Class frmXml_AltaSeries
         Finally
             cmdXml.Dispose()
             dapXml.Dispose()
-            darXml.Close()
+            If darXml IsNot Nothing Then darXml.Close()
             cnnBDXml.Close()
             cnnBDXml.Dispose()
         End Try
@@ -259,6 +260,7 @@ Public Class frmXml_AltaSeries
                 dapLoc.InsertCommand() = New SqlCommand(strLoc, cnnBDXml)
                 strDatos = strLoc
                 Actualiza_datos(PreparaPar("@Cve", txtCve.Text), PreparaPar("@Des", strDes))
+                If bolFallo Then Exit Try
                 ' Actualiza_datos2 neither opens nor closes the connection, so it is opened once
                 ' here for all nine inserts.
                 cnnBDLoc.ConnectionString = mstrcnnBDXml
@@ -315,16 +317,18 @@ Public Class frmXml_AltaSeries
     End Sub
 
     ''' <summary>
-    ''' Runs strDatos, so callers set it first. Errors are shown and not rethrown, so the caller
-    ''' keeps going after a failure.
+    ''' Runs strDatos, so callers set it first. Errors are shown and not rethrown; bolFallo tells
+    ''' the caller that the statement failed.
     ''' </summary>
     Private Sub Actualiza_datos(ByVal ParamArray parDatos() As SqlParameter)
         Try
+            bolFallo = True
             cnnBDLoc.ConnectionString = mstrcnnBDXml
             cnnBDLoc.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDLoc)
             cmdDatos.Parameters.AddRange(parDatos)
             cmdDatos.ExecuteNonQuery()
+            bolFallo = False
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
