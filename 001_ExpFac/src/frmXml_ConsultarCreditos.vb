@@ -93,7 +93,7 @@ Public Class frmXml_ConsultarCreditos
     ''' </summary>
     Private Sub Ejecuta_Proceso()
         ' PREPARAR FILTROS
-        strFilNombre = "(aDes LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aDes LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
 
         ' APLICAR EL FILTRO
         strFiltro = ""
