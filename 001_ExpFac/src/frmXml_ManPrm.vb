@@ -47,8 +47,8 @@ Public Class frmXml_ManPrm
             Case 2 'Grabar
                 Try
                     Proceso_grabar()
-                    ' Save errors are shown inside Proceso_grabar and not rethrown, so the form
-                    ' closes after any save attempt.
+                    ' Save errors are shown inside Proceso_grabar and rethrown, so the form
+                    ' closes only after a successful save.
                     Me.Close()
                 Catch exc As Exception
 
@@ -163,6 +163,7 @@ Public Class frmXml_ManPrm
 
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             dapPrm.Dispose()
         End Try
@@ -184,7 +185,7 @@ Public Class frmXml_ManPrm
             cmdDatos.Parameters.AddRange(parametros)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDXml.Close()
