@@ -150,9 +150,13 @@ Public Class Form1
     End Sub
 
     Private Sub Leer_VerSft()
-        ' The executable must exist under strPathSis(intSis), because GetVersionInfo throws when
-        ' it is missing. FileVersion is Nothing when the file has no version resource.
+        ' A missing executable under strPathSis(intSis) is reported and nothing is read.
+        ' FileVersion is Nothing when the file has no version resource.
         strPath = strPathSis(intSis) & strSis
+        If Not IO.File.Exists(strPath) Then
+            MessageBox.Show(strPath, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         ' Leer fecha y hora de Ejecutable
         Dim fileInfo As New System.IO.FileInfo(strPath)
         ' The stamped date is the file's last write time, not a build date.
@@ -168,6 +172,7 @@ Public Class Form1
     End Sub
 
     Private Sub Crear_Vsft()
+        If Not IO.File.Exists(strPathSis(intSis) & strSis) Then Exit Sub
         ' Path de vSft.dat
         strvSft = strPathSis(intSis) & "vSft.dat"
         Try
@@ -179,7 +184,7 @@ Public Class Form1
         ' Slot layout is a 2-digit intSis, a 10-character date, then the version right-aligned in
         ' 20 characters. "1.0.0.00000" has 11 characters, so it gets 9 leading spaces. A version
         ' longer than 20 characters makes StrDup throw.
-        strVec = StrDup(2 - Len(intSis.ToString.Trim), "0") & intSis.ToString.Trim & strVerFec & StrDup(20 - Len(strVerNum.Trim), " ") & strVerNum.Trim
+        strVec = StrDup(2 - Len(intSis.ToString.Trim), "0") & intSis.ToString.Trim & strVerFec.Trim & StrDup(10 - Len(strVerFec.Trim), " ") & StrDup(20 - Len(strVerNum.Trim), " ") & strVerNum.Trim
         ' Actualizar vector
         Mid$(strVector, (32 * (intSis - 1)) + 1, 32) = strVec
         ' Steps run in this order: rewrite vvSft.dat, upload the key, record the version in
@@ -204,6 +209,8 @@ Public Class Form1
             objStreamWriter.Close()
         Catch ex As Exception
             objStreamWriter.Close()
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
         Beep()
         MessageBox.Show("         " & strSis, "vSft.dat Creado  ")
