@@ -83,10 +83,10 @@ Partial Public Class frmMan_ConsultarVtasEmp
         lblComp.Text = Format(decTotComp, "#,##0.00")
         'VENTAS TOTALES --> VENTAS NETAS + IMPUESTOS
         decVtaTot = decTotVta + decTotIva
-        lblVentas.Text = Format(decVentaTotal, "#,##0.00")
+        lblVentas.Text = Format(decVtaTot, "#,##0.00")
         lblComprobado.Text = Format(decTotComp, "#,##0.00")
         'ABIERTO --> VENTA TOTAL - TOTAL COMPROBADO
-        decAbi = decVentaTotal - decTotComp
+        decAbi = decVtaTot - decTotComp
         lblAbierto.Text = Format(decAbi, "#,##0.00")
         ' A negative open balance means more was verified than sold, and it is shown in red.
         If decAbi < 0 Then
@@ -528,7 +528,7 @@ Partial Public Class frmMan_ConsultarVtasEmp
         If intCli = 0 Then
             decPrmCli = 0
         Else
-            decPrmCli = decTotalVenta / intCli
+            decPrmCli = decTotVenta / intCli
         End If
 
         lblPrmCli.Text = Format(decPrmCli, "#,##0.00")
@@ -621,8 +621,7 @@ Partial Public Class frmMan_ConsultarVtasEmp
 
                     Catch exc As Exception
 
-                        ' A row whose aAju can't be read adds nothing, not even its sales amount.
-                        decImpCat = 0
+                        ' A row whose aAju can't be read adds no courtesy, but its sales amount still counts.
                         decCort = 0
 
                     End Try
