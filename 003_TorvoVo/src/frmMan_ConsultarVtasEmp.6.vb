@@ -409,12 +409,17 @@ Partial Public Class frmMan_ConsultarVtasEmp
                                     ' The adjustment is split in proportion to each ticket's
                                     ' amount, e.g. a ticket of 30 out of 120 with an adjustment of
                                     ' 20 gets 5.
-                                    decAjuCta = (decImpCta / decTotCta) * decAju
+                                    If decTotCta <> 0 Then
+                                        decAjuCta = (decImpCta / decTotCta) * decAju
+                                    Else
+                                        decAjuCta = 0
+                                    End If
                                     For intI = 0 To davPlu.Count - 1  'Para leer varios registros 
                                         dr1 = dasPlu.Tables("tabPlu").Rows(intI)
                                         ' Only the first row with a matching key receives the
                                         ' share.
                                         If dr1.Item("aCve") = strCve Then
+                                            If IsDBNull(dr1.Item("aAju")) Then dr1.Item("aAju") = 0
                                             dr1.Item("aAju") = dr1.Item("aAju") + decAjuCta 'Acumula
                                             Exit For
                                         End If
@@ -430,6 +435,7 @@ Partial Public Class frmMan_ConsultarVtasEmp
                                     ' the adjustments accumulated so far.
                                     dr1.Item("aTot") = dr1.Item("aImp") - dr1.Item("aAju")
                                 Catch exc3 As Exception
+                                    MessageBox.Show(exc3.Message.ToString())
                                 End Try
                             Catch exc2 As Exception
                             End Try
