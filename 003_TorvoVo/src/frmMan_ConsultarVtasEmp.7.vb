@@ -412,10 +412,12 @@ Partial Public Class frmMan_ConsultarVtasEmp
             ' The PDF named mRep & ".pdf" must already exist. The Attachment constructor opens the
             ' file and throws if it is missing.
             Dim Adj As New System.Net.Mail.Attachment(strPath)
+            Dim SmtpMail As System.Net.Mail.SmtpClient = Nothing
+            Dim MessageMail As System.Net.Mail.MailMessage = Nothing
 
             Try
-                Dim SmtpMail As New System.Net.Mail.SmtpClient()
-                Dim MessageMail As New System.Net.Mail.MailMessage()
+                SmtpMail = New System.Net.Mail.SmtpClient()
+                MessageMail = New System.Net.Mail.MailMessage()
                 SmtpMail.Credentials = New System.Net.NetworkCredential(mDeEmi, mPswEmi)
                 SmtpMail.Port = CInt(mPtoSmtp)
                 SmtpMail.Host = mSvrSmtp
@@ -435,8 +437,8 @@ Partial Public Class frmMan_ConsultarVtasEmp
                 End With
                 Try
                     SmtpMail.Send(MessageMail)
-                    ' bolInter becomes True only after Send succeeds. Only on that path are the
-                    ' attachments disposed, which releases the PDF file.
+                    ' bolInter becomes True only after Send succeeds. The attachment, message and
+                    ' client are disposed on every path below, which releases the PDF file.
                     bolInter = True
                     MessageMail.Attachments.Dispose()
                 Catch a As Exception
@@ -444,6 +446,10 @@ Partial Public Class frmMan_ConsultarVtasEmp
                 End Try
             Catch e As Exception
                 MessageBox.Show(e.Message.ToString)
+            Finally
+                If MessageMail IsNot Nothing Then MessageMail.Dispose()
+                If SmtpMail IsNot Nothing Then SmtpMail.Dispose()
+                Adj.Dispose()
             End Try
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
