@@ -54,6 +54,17 @@ Partial Public Class frmMan_ImpReportes
     End Sub
 
     ''' <summary>
+    ''' The form may be shown again after it closes, so the reports are released only when it is
+    ''' disposed.
+    ''' </summary>
+    Private Sub frmCnt_ImpReportes_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        cyrReporte25.Close()
+        cyrReporte25.Dispose()
+        cyrReporte27.Close()
+        cyrReporte27.Dispose()
+    End Sub
+
+    ''' <summary>
     ''' Binds the selected report to its data and parameters, then shows it in the viewer.
     ''' </summary>
     Private Sub ExhibeReporte()

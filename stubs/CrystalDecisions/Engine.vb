@@ -52,6 +52,12 @@ Namespace CrystalDecisions.CrystalReports.Engine
             datTablas.Clear()
         End Sub
 
+        ''' <summary>Unloads the report: its values and data are dropped until it is loaded again.</summary>
+        Public Sub Close()
+            Carga("")
+            bolCargado = False
+        End Sub
+
         Friend Overridable Sub AseguraCarga()
             If Not bolCargado Then Throw New LoadSaveReportException("Load report failed: no report loaded.")
         End Sub
