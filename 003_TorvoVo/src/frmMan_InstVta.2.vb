@@ -288,7 +288,11 @@ Partial Public Class frmMan_InstVta
         End Try
     End Sub
     Private Sub frmEys_RegEntSal_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
-        modFechaVta = lblVta.Text
+        If modDatVenta = Today.Date Then
+            modFechaVta = ""
+        Else
+            modFechaVta = modDatVenta.ToShortDateString
+        End If
     End Sub
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
         Dim Archivo As Int32
@@ -299,6 +303,7 @@ Partial Public Class frmMan_InstVta
         ' Buttons 0 and 1 are separators, and index 2 is Grabar.
         If Archivo = 2 Then
             intDia = dtpFecha.Value.DayOfYear
+            tbaPrincipal.Buttons(2).Enabled = False
             INSTVTATHREAD = New System.Threading.Thread(AddressOf Instalar_Venta)
             INSTVTATHREAD.Start()
 
@@ -437,6 +442,7 @@ Partial Public Class frmMan_InstVta
         End If
 
         Cursor.Current = Cursors.Default
+        tbaPrincipal.Buttons(2).Enabled = True
 
     End Sub
 
@@ -462,6 +468,7 @@ Partial Public Class frmMan_InstVta
             strDes = Mid(CurDir, 1, 2) & "\POS\BakPOS-B"
             FileCopy(strFue, strDes)
         Catch ex As Exception
+            If System.IO.File.Exists("POS-B") Then Exit Sub
         End Try
         ' ****** Copiar POS-B.xxx a BakPOS-B.xxx
         Try
@@ -469,6 +476,7 @@ Partial Public Class frmMan_InstVta
             strDes = Mid(CurDir, 1, 2) & "\POS\BakPOS-B.xxx"
             FileCopy(strFue, strDes)
         Catch ex As Exception
+            If System.IO.File.Exists("POS-B.XXX") Then Exit Sub
         End Try
         ' ****** Eliminar POS-B actual
         Try
@@ -498,17 +506,17 @@ Partial Public Class frmMan_InstVta
         End Try
     End Sub
     ''' <summary>
-    ''' Reverses Respaldar_PosB. If BakPOS-B is missing, POS-B stays deleted, because the live files
-    ''' are removed before the copy is tried.
+    ''' Reverses Respaldar_PosB. If BakPOS-B is missing, POS-B is left as it is, because the live
+    ''' files are removed only when their backup exists.
     ''' </summary>
     Private Sub Restaurar_PosB()
         ChDir(strPathPos)
         Try
-            Kill("POS-B")
+            If System.IO.File.Exists(Mid(CurDir, 1, 2) & "\POS\BakPOS-B") Then Kill("POS-B")
         Catch ex As Exception
         End Try
         Try
-            Kill("POS-B.XXX")
+            If System.IO.File.Exists(Mid(CurDir, 1, 2) & "\POS\BakPOS-B.xxx") Then Kill("POS-B.XXX")
         Catch ex As Exception
         End Try
         ' ****** Copiar BakPOS-B a POS-B
