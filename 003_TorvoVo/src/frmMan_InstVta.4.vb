@@ -87,7 +87,7 @@ Partial Public Class frmMan_InstVta
             dapImp.Dispose()
             ' Without MARS a connection allows only one open reader, so this reader has to be
             ' closed before cnnBDImp runs another command.
-            DarImp.Close()
+            If DarImp IsNot Nothing Then DarImp.Close()
         End Try
     End Sub
 
@@ -164,9 +164,9 @@ Partial Public Class frmMan_InstVta
         cnnBDImp.ConnectionString = modstrcnnBDAvt
         cnnBDImp.Open()
 
-        ChDir(strPathTrfAvt)
-        FileOpen(5, strPathTrfAvt & "\" & strOrder1, OpenMode.Input)
         Try
+            ChDir(strPathTrfAvt)
+            FileOpen(5, strPathTrfAvt & "\" & strOrder1, OpenMode.Input)
             intI = 0
             While Not EOF(5)
                 ' The bar's Maximum comes from Calcula_registros, so that method and
@@ -324,40 +324,47 @@ Partial Public Class frmMan_InstVta
 
     Private Sub Restaura_ventaAnterior()
 
+        Dim bolRestaurado As Boolean = True
         ChDir(mstrPathAvt)
         Try
             FileCopy("VA" & strPosb, strPosb)
         Catch ex As Exception
+            If System.IO.File.Exists("VA" & strPosb) Then bolRestaurado = False
         End Try
 
         Try
             FileCopy("VA" & strPosbxxx, strPosbxxx)
         Catch ex As Exception
+            If System.IO.File.Exists("VA" & strPosbxxx) Then bolRestaurado = False
         End Try
 
         Try
             FileCopy("VA" & strSales, strSales)
         Catch ex As Exception
+            If System.IO.File.Exists("VA" & strSales) Then bolRestaurado = False
         End Try
 
         Try
             FileCopy("VA" & strSalesxxx, strSalesxxx)
         Catch ex As Exception
+            If System.IO.File.Exists("VA" & strSalesxxx) Then bolRestaurado = False
         End Try
 
         Try
             FileCopy("VA" & strOrder1, strOrder1)
         Catch ex As Exception
+            If System.IO.File.Exists("VA" & strOrder1) Then bolRestaurado = False
         End Try
 
         Try
             FileCopy("VA" & strPluToCsv, strPluToCsv)
         Catch ex As Exception
+            If System.IO.File.Exists("VA" & strPluToCsv) Then bolRestaurado = False
         End Try
 
         ' The "VA" copies are deleted once restored, so calling this a second time restores
         ' nothing.
-        Borra_archivosVentaAnterior()
+        If bolRestaurado Then Borra_archivosVentaAnterior()
 
     End Sub
     Private Sub Borra_archivosVentaAnterior()
