@@ -158,7 +158,11 @@ Partial Public Class frmMan_InstVta
         End Try
         intMax = intReg
         Try
-            datFecVta = DateSerial(CInt(Val(Mid(strFecVta, 5, 2))), CInt(Val(Mid(strFecVta, 1, 2))), CInt(Val(Mid(strFecVta, 3, 2))))
+            If Len(strFecVta.Trim) = 0 Then
+                datFecVta = Today()
+            Else
+                datFecVta = DateSerial(CInt(Val(Mid(strFecVta, 5, 2))), CInt(Val(Mid(strFecVta, 1, 2))), CInt(Val(Mid(strFecVta, 3, 2))))
+            End If
         Catch eErr As Exception
             datFecVta = Today()
         End Try
