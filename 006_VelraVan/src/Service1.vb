@@ -56,6 +56,7 @@ Public Class Service1
             'rutina para detectar si esta instalado XPUTIL en caso de detectar que no esta instavado no correr este servicio para versiones viejas
             If File.Exists(binpath) = False Then
                 Me.Stop()
+                Return
             End If
         End If
         LANEnable = True
@@ -89,6 +90,10 @@ Public Class Service1
                 Return
             End If
             Dim adapter As NetworkInterface
+            If adapters.Length > adaps.Length Then
+                ReDim adaps(adapters.Length - 1)
+                ReDim lans(adapters.Length - 1)
+            End If
             For Each adapter In adapters
                 lans(n1) = adapter.Name
                 adaps(n1) = adapter.Description
@@ -149,6 +154,7 @@ Public Class Service1
             Catch ex As Exception
 
             End Try
+            If sKey IsNot Nothing Then sKey.Close()
         Next x
 
     End Sub
@@ -327,6 +333,8 @@ Public Class Service1
             Next 'objMO
         End If
 
+        objMOC.Dispose()
+        objMgmt.Dispose()
         Macs &= ";OK"
         st2 = Macs
     End Sub ''readmac

@@ -8,6 +8,8 @@ Imports System.Net.NetworkInformation
 Namespace System.Management
 
     Public Class ManagementBaseObject
+        Inherits System.ComponentModel.Component
+
         Protected ReadOnly Propiedades As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
 
         Default Public ReadOnly Property Item(ByVal propertyName As String) As Object
@@ -57,7 +59,7 @@ Namespace System.Management
     End Class
 
     Public Class ManagementObjectCollection
-        Implements IEnumerable
+        Implements IEnumerable, IDisposable
 
         Private ReadOnly lista As List(Of ManagementObject)
 
@@ -68,6 +70,10 @@ Namespace System.Management
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return lista.GetEnumerator()
         End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            lista.Clear()
+        End Sub
     End Class
 
     Public Class ManagementException
