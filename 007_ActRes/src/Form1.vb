@@ -53,10 +53,13 @@ Public Class Form1
                 MessageBox.Show(ex.Message.ToString)
             End Try
         Catch ex As System.Exception
+            FileClose(1)
+            MessageBox.Show(ex.Message.ToString)
+            Exit Sub
         End Try
         FileClose(1)
-        ' Runs even when the file could not be opened, because the outer Catch swallows that
-        ' failure silently.
+        ' Runs only when the file could be opened; an open failure is reported above and
+        ' returns early.
         Label1.Text = strMsg2
         Beep()
         MessageBox.Show(strMsg2, "Resolución modificada...", MessageBoxButtons.OK, MessageBoxIcon.Information)
