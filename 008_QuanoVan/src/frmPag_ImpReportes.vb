@@ -47,6 +47,17 @@ Partial Public Class frmPag_ImpReportes
     End Sub
 
     ''' <summary>
+    ''' The form is shown again after it closes, so the reports are released only when it is
+    ''' disposed.
+    ''' </summary>
+    Private Sub frmCnt_ImpReportes_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        cyrReporte2.Close()
+        cyrReporte2.Dispose()
+        cyrReporte3.Close()
+        cyrReporte3.Dispose()
+    End Sub
+
+    ''' <summary>
     ''' Loads the template chosen by modRep (2 is the note, 3 the guarantors), fills its parameters,
     ''' then shows or prints it. Other modRep values leave the viewer empty.
     ''' </summary>
