@@ -36,6 +36,7 @@ Public Class frmPag_ManPar
     Dim objDesencriptado, objEncriptado As Object
     Dim objStreamWriter As StreamWriter
     Dim strEmpresa, strDlls, strMoneda, strInteres, strLugarExp, strMetodo, strPagares, strImp, strForPag As String
+    Dim bolGrabado As Boolean
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' When the reported architecture is AMD64, the utilities path is built under the x86
@@ -60,7 +61,7 @@ Public Class frmPag_ManPar
             Case 2
                 Beep()
                 Call Grabar_Prm()
-                Me.Close()
+                If bolGrabado Then Me.Close()
         End Select
     End Sub
 
@@ -251,6 +252,7 @@ Public Class frmPag_ManPar
         End Try
     End Sub
     Private Sub Grabar_Prm()
+        bolGrabado = False
         ChDir(strPath)
         Try
             ' Passing False overwrites the file rather than appending, so it always holds a single
@@ -297,8 +299,10 @@ Public Class frmPag_ManPar
             ' Leer_Prm.
             objStreamWriter.WriteLine(objEncriptado.ToString)
             objStreamWriter.Close()
+            bolGrabado = True
         Catch ex As Exception
             If objStreamWriter IsNot Nothing Then objStreamWriter.Close()
+            MessageBox.Show("No se pudieron grabar los parámetros: " & ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
