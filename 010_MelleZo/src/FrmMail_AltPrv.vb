@@ -165,6 +165,12 @@ Public Class frmMail_AltPrv
     Private Sub Grabar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Grabar.Click
         ' The form is reset whether or not the update succeeded. Proceso_Grabar swallows its own
         ' errors.
+        If txtGpo.Text.Trim <> "" And bolExisteGpo = False Then
+            Beep()
+            ErrorProv.SetError(txtGpo, "No Existe el grupo")
+            txtGpo.Focus()
+            Return
+        End If
         Proceso_Grabar()
         Inicializar_Campos()
         Activar_Controles(False)
@@ -252,7 +258,7 @@ Public Class frmMail_AltPrv
         Finally
             cmdPrv.Dispose()
             dapPrv.Dispose()
-            darPrv.Close()
+            If darPrv IsNot Nothing Then darPrv.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -284,7 +290,7 @@ Public Class frmMail_AltPrv
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
