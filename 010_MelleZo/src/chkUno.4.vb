@@ -294,9 +294,9 @@ Partial Public Class chkUno
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCve.Dispose()
+            If cmdCve IsNot Nothing Then cmdCve.Dispose()
             dapCve.Dispose()
-            darCve.Close()
+            If darCve IsNot Nothing Then darCve.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -489,12 +489,11 @@ Partial Public Class chkUno
     End Sub
 
     Public Sub Espera_intSegundos()
-        ' DateAndTime.Timer counts seconds since midnight, so the start and end marks are on that
-        ' scale. The loop keeps the form's thread busy for the whole pause.
-        dblInicio = DateAndTime.Timer
-        dblFin = dblInicio + intSegundos
+        ' A stopwatch, not DateAndTime.Timer (seconds since midnight), so a pause that spans
+        ' midnight still ends. The loop keeps the form's thread busy for the whole pause.
+        Dim swEspera As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
         Do
-        Loop While DateAndTime.Timer < dblFin
+        Loop While swEspera.Elapsed.TotalSeconds < intSegundos
     End Sub
 
     Private Sub Grabar_Mail()
@@ -593,6 +592,7 @@ Partial Public Class chkUno
                     Dim attachment1 As New System.Net.Mail.Attachment(strPath0)
                     Dim attachment2 As New System.Net.Mail.Attachment(strPath1)
                     Dim attachment3 As New System.Net.Mail.Attachment(strPath2)
+                    attachment1.Dispose() : attachment2.Dispose() : attachment3.Dispose()
                 Case 4
                     'Definir el attachment
                     grdCdx2.CurrentRowIndex = 0
@@ -607,6 +607,7 @@ Partial Public Class chkUno
                     Dim attachment2 As New System.Net.Mail.Attachment(strPath1)
                     Dim attachment3 As New System.Net.Mail.Attachment(strPath2)
                     Dim attachment4 As New System.Net.Mail.Attachment(strPath3)
+                    attachment1.Dispose() : attachment2.Dispose() : attachment3.Dispose() : attachment4.Dispose()
                 Case 5
                     'Definir el attachment
                     grdCdx2.CurrentRowIndex = 0
@@ -624,6 +625,7 @@ Partial Public Class chkUno
                     Dim attachment3 As New System.Net.Mail.Attachment(strPath2)
                     Dim attachment4 As New System.Net.Mail.Attachment(strPath3)
                     Dim attachment5 As New System.Net.Mail.Attachment(strPath4)
+                    attachment1.Dispose() : attachment2.Dispose() : attachment3.Dispose() : attachment4.Dispose() : attachment5.Dispose()
             End Select
 
             'envío seguro
@@ -715,6 +717,9 @@ Partial Public Class chkUno
                     bolInter = True
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString)
+                Finally
+                    correo.Dispose()
+                    smtp.Dispose()
                 End Try
 
             Catch exc As Exception
@@ -722,7 +727,7 @@ Partial Public Class chkUno
             End Try
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString)
         End Try
 
     End Sub
