@@ -388,8 +388,10 @@ Partial Public Class chkUno
         Try
             ' The logo file name is the combo item text. If the file is missing, the picture box
             ' keeps its previous image and imgLogo is cleared.
-            imgLogo = Image.FromFile(strPF + modPathDirUti & "\Logos\" & cmbSvr.SelectedItem)
-            picSvr.Image = imgLogo
+            Dim imgNuevo = Image.FromFile(strPF + modPathDirUti & "\Logos\" & cmbSvr.SelectedItem)
+            picSvr.Image = imgNuevo
+            If imgLogo IsNot Nothing Then imgLogo.Dispose()
+            imgLogo = imgNuevo
         Catch
             imgLogo = Nothing
         End Try
