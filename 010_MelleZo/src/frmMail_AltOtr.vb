@@ -44,6 +44,7 @@ Public Class frmMail_AltOtr
     Dim bolExisteGpo As Boolean
     Dim bolExisteCli As Boolean
     Dim bolExisteZon As Boolean
+    Dim bolErrorCli As Boolean
 
     Dim strEmail As String
     Dim strClave As String
@@ -226,7 +227,7 @@ Public Class frmMail_AltOtr
         Finally
             cmdZon.Dispose()
             dapZon.Dispose()
-            darZon.Close()
+            If darZon IsNot Nothing Then darZon.Close()
             cnnBDOpeZon.Close()
             cnnBDOpeZon.Dispose()
         End Try
@@ -248,6 +249,7 @@ Public Class frmMail_AltOtr
         If modClaveOtr = "" Then
             txtCve.Focus()
         Else
+            Inicializar_Campos()
             txtCve.Text = modClaveOtr
         End If
     End Sub
@@ -261,9 +263,16 @@ Public Class frmMail_AltOtr
         For i As Integer = 1 To 99999
             strClave = StrDup(5 - Len(i.ToString.Trim), "0") + i.ToString.Trim
             Existe_Cli()
+            If bolErrorCli Then
+                txtCve.Focus()
+                cnnBDOpeCli.Close()
+                cnnBDOpeCli.Dispose()
+                Exit Sub
+            End If
             If bolExisteCli = False Then
                 ' A five-digit value fires txtCve_TextChanged, which loads nothing for a free key
                 ' and enables the fields for a new record.
+                Inicializar_Campos()
                 txtCve.Text = strClave
                 txtCve.Focus()
                 cnnBDOpeCli.Close()
@@ -310,6 +319,7 @@ Public Class frmMail_AltOtr
     Private Sub Existe_Cli()
         Try
             bolExisteCli = False
+            bolErrorCli = False
             ' Checks OpeOtr, the same table Leer_Otr reads, so an assigned key is free in that
             ' table.
             strCli = "SELECT * FROM OpeOtr WHERE OpeOtr_Cve = " + PreparaStr(strClave)
@@ -324,11 +334,12 @@ Public Class frmMail_AltOtr
             End If
 
         Catch ex As Exception
+            bolErrorCli = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
         End Try
     End Sub
 
@@ -425,7 +436,7 @@ Public Class frmMail_AltOtr
         Finally
             cmdOtr.Dispose()
             dapOtr.Dispose()
-            darOtr.Close()
+            If darOtr IsNot Nothing Then darOtr.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
 
@@ -436,6 +447,7 @@ Public Class frmMail_AltOtr
     Private Sub Leer_Gpo()
         Try
             bolExisteGpo = False
+            lblGpo.Text = ""
             cnnBDOpeGpo.ConnectionString = modstrcnnBDOpe
             cnnBDOpeGpo.Open()
             ' PreparaStr turns a blank key into the literal NULL in this comparison.
@@ -463,7 +475,7 @@ Public Class frmMail_AltOtr
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
