@@ -248,7 +248,7 @@ Public Class frmMail_AltSoc
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -282,7 +282,7 @@ Public Class frmMail_AltSoc
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
