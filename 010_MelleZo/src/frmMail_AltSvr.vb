@@ -132,6 +132,7 @@ Public Class frmMail_AltSvr
     Private Sub Leer_Svr()
         Try
             bolExisteSvr = False
+            bolError = False
             ' The connection is disposed at the end of every routine, so the string is set again
             ' before each Open.
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
@@ -149,11 +150,12 @@ Public Class frmMail_AltSvr
                 End If
             End If
         Catch expArchivo As Exception
+            bolError = True
             MessageBox.Show(expArchivo.Message.ToString)
         Finally
             cmdCdx.Dispose()
             dapCdx.Dispose()
-            darCdx.Close()
+            If darCdx IsNot Nothing Then darCdx.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -166,8 +168,12 @@ Public Class frmMail_AltSvr
         End If
         ' Verificamos que el servidor no exista
         Leer_Svr()
-        ' This stays False when the lookup raised an error, so the insert is still attempted in
-        ' that case.
+        If bolError Then
+            Proceso_cancelar()
+            Exit Sub
+        End If
+        ' A lookup that raised an error stops the save above, so the insert runs only after a
+        ' completed check.
         If bolExisteSvr = False Then
             Try
                 strCdx = "INSERT INTO OpeSvr VALUES (@Nom)"
