@@ -394,8 +394,12 @@ Public Class frmMail_ConAgr
                 End If
                 'Carga de data_view de CDXS
                 Leer_CdxIns()
-                ' If Leer_CdxIns failed, davCdxIns is still the view from the previous print, or
-                ' an empty view with no table the first time, and the report receives that.
+                ' If Leer_CdxIns failed, the print is abandoned so the report never receives an
+                ' old view or one with no table.
+                If bolError Then
+                    Cursor.Current = Cursors.Default
+                    Exit Select
+                End If
                 modDataView = davCdxIns
                 modRep = 5
                 frmImp.ShowDialog()
@@ -509,6 +513,7 @@ Public Class frmMail_ConAgr
     'Carga el data_view de Presentaciones por Insumo
     Private Sub Leer_CdxIns()
 
+        bolError = False
         Try
             'Indicamos la dirección de la base de datos
             cnnBDOpeCdxIns.ConnectionString = modstrcnnBDOpe
@@ -531,6 +536,7 @@ Public Class frmMail_ConAgr
         Catch ex As Exception
             'Desplegamos el mensaje de error de lectura.
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolError = True
         Finally
             'Liberamos memoria y cerramos la conexión
             dapCdxIns.Dispose()
@@ -858,7 +864,7 @@ Public Class frmMail_ConAgr
             ' a prefix match, for example typing ven gives (aDes LIKE 'ven*'). The search text is
             ' trimmed, so text made only of spaces gives '*' and matches every description that is
             ' not null.
-            strFilNombre = "(aDes LIKE " + PreparaStr(txtNombre.Text + "*") + ")"
+            strFilNombre = "(aDes LIKE " + PreparaStr(EscapaLike(txtNombre.Text) + "*") + ")"
             strFiltro = strFilNombre
         End If
         'Ejecutamos el filtro
