@@ -401,7 +401,7 @@ Public Class frmMail_ConCli
     Private Sub Ejecuta_Proceso()
 
         ' Filtra por nombre
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text + "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(EscapaLike(txtNombre.Text) + "*") & ")"
 
         ' Filtra por grupo
         strFilGpo = "(aGpo = " & PreparaStr(txtGpo.Text) & ")"
