@@ -67,6 +67,7 @@ Public Class frmMail_ConGpo
                     modDataView = davGpo
                     frmImp.ShowDialog()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
@@ -107,7 +108,7 @@ Public Class frmMail_ConGpo
     Private Sub Ejecuta_Proceso()
         ' The appended "*" makes this a prefix match and doubled quotes keep the RowFilter valid,
         ' so "Ven" becomes (aDes LIKE 'Ven*').
-        strFilNombre = "(aDes LIKE " & PreparaStr(Me.txtNombre.Text & "*") & ")"
+        strFilNombre = "(aDes LIKE " & PreparaStr(EscapaLike(Me.txtNombre.Text) & "*") & ")"
         strFiltro = ""
         ' An empty box clears the filter and shows every group.
         If txtNombre.Text <> "" Then
