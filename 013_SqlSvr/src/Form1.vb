@@ -50,6 +50,7 @@ Public Class Form1
             Kill(strSqlServer)
         Catch ex As Exception
         End Try
+        Directory.CreateDirectory(Path.GetDirectoryName(strSqlServer))
         FileOpen(1, strSqlServer, OpenMode.Output)
         Try
             strLinea = txtSqlSvr.Text.Trim
@@ -77,7 +78,7 @@ Public Class Form1
         If File.Exists(strSqlServer) Then
             FileOpen(1, strSqlServer, OpenMode.Input)
             ' Only the first line of the file is used.
-            strLinea = LineInput(1)
+            If EOF(1) Then strLinea = "" Else strLinea = LineInput(1)
             Try
                 strSqlSvr = strLinea.Trim
             Catch ex As Exception
