@@ -155,10 +155,10 @@ Partial Public Class Form1
             Case 1 : strFiltro = "(aTipComp IN ('E','egreso'))"
             Case Else : strFiltro = "(aTipComp IN ('I','ingreso'))"
         End Select
-        If txtSer.Text <> "" Then strFiltro += " AND (aSer LIKE " & PreparaStr(txtSer.Text & "*") & ")"
-        If txtFol.Text <> "" Then strFiltro += " AND (aFol LIKE " & PreparaStr(txtFol.Text & "*") & ")"
-        If txtRfc.Text <> "" Then strFiltro += " AND (aRfc LIKE " & PreparaStr(txtRfc.Text & "*") & ")"
-        If txtNom.Text <> "" Then strFiltro += " AND (aNom LIKE " & PreparaStr(txtNom.Text & "*") & ")"
+        If txtSer.Text <> "" Then strFiltro += " AND (aSer LIKE " & PreparaStr(EscapaLike(txtSer.Text) & "*") & ")"
+        If txtFol.Text <> "" Then strFiltro += " AND (aFol LIKE " & PreparaStr(EscapaLike(txtFol.Text) & "*") & ")"
+        If txtRfc.Text <> "" Then strFiltro += " AND (aRfc LIKE " & PreparaStr(EscapaLike(txtRfc.Text) & "*") & ")"
+        If txtNom.Text <> "" Then strFiltro += " AND (aNom LIKE " & PreparaStr(EscapaLike(txtNom.Text) & "*") & ")"
         ' Unbound while the filter changes: under Mono a grid bound to a view that a filter emptied
         ' keeps row 0 as current when later filters bring rows back.
         grdCdx.DataSource = Nothing

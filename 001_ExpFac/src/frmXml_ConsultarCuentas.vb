@@ -77,7 +77,7 @@ Public Class frmXml_ConsultarCuentas
 
     Private Sub Ejecuta_Proceso()
 
-        strFilNombre = "(aDes LIKE " & PreparaStr(Me.txtNombre.Text & "*") & ")"
+        strFilNombre = "(aDes LIKE " & PreparaStr(EscapaLike(Me.txtNombre.Text) & "*") & ")"
         strFiltro = ""
 
         If Me.txtNombre.Text <> "" Then strFiltro = strFilNombre

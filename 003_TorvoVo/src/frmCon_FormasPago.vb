@@ -137,7 +137,7 @@ Public Class frmCon_FormasPago
         ' Unbound while the filter changes: under Mono a grid bound to a view that a filter emptied
         ' keeps row 0 as current when later filters bring rows back.
         grdCon.DataSource = Nothing
-        davCon.RowFilter = "aDes LIKE '%" & Replace(txtNombre.Text, "'", "''") & "%'"
+        davCon.RowFilter = "aDes LIKE '%" & Replace(EscapaLike(txtNombre.Text), "'", "''") & "%'"
         grdCon.DataSource = davCon
     End Sub
 

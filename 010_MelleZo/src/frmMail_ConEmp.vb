@@ -298,7 +298,7 @@ Partial Public Class frmMail_ConEmp
 
         ' The trailing asterisk makes this a prefix match, so "Ana" becomes (aNom LIKE 'Ana*').
         ' PreparaStr doubles single quotes, so a name with an apostrophe stays inside the literal.
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         strFilGpo = "(aGpo = " & PreparaStr(txtGpo.Text) & ")"
 
         strFiltro = ""

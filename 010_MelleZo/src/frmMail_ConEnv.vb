@@ -248,7 +248,7 @@ Partial Public Class frmMail_ConEnv
 
     Private Sub Ejecuta_Proceso()
         ' The trailing * makes this a prefix match: "Ana" gives (aNom LIKE 'Ana*').
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         strFiltro = ""
         ' An empty box would give LIKE NULL, so the filter is left empty and every row is shown.
         If Not txtNombre.Text = "" Then

@@ -263,7 +263,7 @@ Public Class frmMail_ConSoc
     Private Sub Ejecuta_Proceso()
         ' The name filter is a prefix match, for example "Gar" gives (aNom LIKE 'Gar*'). It is
         ' added to strFiltro only when the box is not empty.
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         ' The group filter is an exact match, for example (aGpo = '007').
         strFilGpo = "(aGpo = " & PreparaStr(txtGpo.Text) & ")"
         strFiltro = ""
