@@ -60,14 +60,18 @@ Public Class CreVerTests
         Directory.CreateDirectory(carpeta)
         Dim exe = Path.Combine(carpeta, "SiePosN.Exe")
         File.Copy(GetType(Xunit.FactAttribute).Assembly.Location, exe)
+        File.SetLastWriteTime(exe, New Date(2024, 3, 5))
         Dim version = FileVersionInfo.GetVersionInfo(exe).FileVersion
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US") ' fecha corta de 8: 3/5/2024
         Dim fecha = File.GetLastWriteTime(exe).ToShortDateString
         Dim frm = Abrir()
 
         Ui.Click(frm, "btnPOS")
+        Threading.Thread.CurrentThread.CurrentCulture = cultura
         Assert.Equal(fecha.PadRight(10) & version.PadRight(20), Leer(Path.Combine(carpeta, "vSft.dat")))
         Dim vector = Leer(Path.Combine(pf, "Sistemas ORION", "Administrador Orion", "vvSft.dat"))
-        Assert.Equal("01" & fecha & version.PadLeft(20), vector.Substring(0, 32))
+        Assert.Equal("01" & fecha.PadRight(10) & version.PadLeft(20), vector.Substring(0, 32))
         Assert.Equal(New Object() {version, File.GetLastWriteTime(exe).ToString("yyyyMMdd")},
                      Consulta("SELECT AutSis_Ver, AutSis_Fec FROM AutSis WHERE AutSis_Sis = '25'"))
         Dim clave = Consulta("SELECT AutLic2_Key FROM AutLic2 WHERE AutLic2_Cve = 'vvsft00000000'")(0)

@@ -284,6 +284,7 @@ Public Class ExpFacTests
                 Assert.Equal("CLIENTE NUEVO", Texto(frm, "txtDes").Text)
                 ' el selector tras un nombre que no halla nada y borrado
                 Dim sel = Ui.Open(New ExpFac.frmXml_ConsultarCreditos())
+                Texto(sel, "txtNombre").Text = "[Z*" ' comodines de LIKE, tomados como texto
                 Texto(sel, "txtNombre").Text = "ZZZ"
                 Texto(sel, "txtNombre").Text = ""
                 Ui.Click(sel, "grdCta")
@@ -311,6 +312,7 @@ Public Class ExpFacTests
                 Boton(frm, "tbaPrincipal", 2)
                 Assert.Equal("4100 0088", CStr(amb.Valor("SELECT XmlCta_Cta FROM XmlCta WHERE XmlCta_Ser = 'NCR' AND XmlCta_Cve = '08'")).Trim)
                 Assert.Equal(0.45D, CDec(amb.Valor("SELECT XmlCta_FacIeps FROM XmlCta WHERE XmlCta_Ser = 'NCR' AND XmlCta_Cve = '08'")))
+                Assert.True(Texto(frm, "txtSer").Enabled) ' la siguiente cuenta empieza por su serie
                 Texto(frm, "txtSer").Text = "NCR"
                 Using Elige(Of ExpFac.frmXml_ConsultarCuentas)("aCve", "08")
                     Ui.Click(frm, "ConsultarCuentasToolStripMenuItem")

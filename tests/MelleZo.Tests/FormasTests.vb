@@ -90,6 +90,7 @@ Public Class FormasTests
                 Ui.Click(frm, "mnuAltAgr")
             End Using
             Using AlAbrir("frmMail_ConAgr", Sub(f)
+                                                Pon(f, "txtNombre", "[Z*")
                                                 Pon(f, "txtNombre", "Zzz")
                                                 Ui.Call(f, "grdGpo_DoubleClick", f, EventArgs.Empty)
                                                 Pon(f, "txtNombre", "Agregados")
@@ -116,6 +117,7 @@ Public Class FormasTests
         Try
             ' tras un nombre que no halla nada
             Using AlAbrir(forma, Sub(f)
+                                     Pon(f, "txtNombre", "[Z*") ' LIKE wildcards, taken as text
                                      Pon(f, "txtNombre", "Zzz")
                                      Ui.Click(f, "grdCli") ' the emptied grid: a click and a double click do nothing
                                      Ui.Call(f, "grdCli_DoubleClick", f, EventArgs.Empty)
@@ -133,6 +135,26 @@ Public Class FormasTests
     End Sub
 
     <Fact>
+    Public Sub LaClaveLibreDeOtrosLlegaSinLosDatosDelRegistroLeido()
+        Dim frm = AbrirChkUno()
+        Dim leido As String = Nothing
+        Try
+            Using AlAbrir("frmMail_AltOtr", Sub(f)
+                                                Pon(f, "txtCve", "00001")
+                                                Ui.Click(f, "cmaAsiCli")
+                                                leido = Texto(f, "txtCve") & " " & Texto(f, "txtEma")
+                                                f.Close()
+                                            End Sub)
+                Ui.Click(frm, "mnuAltOtr")
+            End Using
+            Assert.Empty(Fallas)
+            Assert.Equal("00002 ", leido)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LaConsultaDeZonasDaLaClaveALaAltaDeOtros()
         Dim frm = AbrirChkUno()
         Dim zona As String = Nothing
@@ -140,6 +162,7 @@ Public Class FormasTests
             Using AlAbrir("frmMail_AltOtr", Sub(f)
                                                 Pon(f, "txtCve", "00007")
                                                 Using AlAbrir("frmMail_ConZon", Sub(z)
+                                                                                    Pon(z, "txtNombre", "[Z*")
                                                                                     Pon(z, "txtNombre", "Zzz")
                                                                                     Ui.Click(z, "grdGpo")
                                                                                     Pon(z, "txtNombre", "Zona")

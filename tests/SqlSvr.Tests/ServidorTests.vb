@@ -20,6 +20,7 @@ Public Class ServidorTests
                 Dim frm = Ui.Open(New SqlSvr.Form1())
                 Dim txt = DirectCast(Ui.Field(frm, "txtSqlSvr"), TextBox)
                 Assert.Equal(sql.Server, txt.Text)
+                Directory.Delete(docs, True) ' Grabar vuelve a crear la carpeta
 
                 Ui.Messages.Clear()
                 Ui.Click(frm, "btnGrabar")
