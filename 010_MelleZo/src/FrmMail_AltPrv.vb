@@ -165,12 +165,7 @@ Public Class frmMail_AltPrv
     Private Sub Grabar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Grabar.Click
         ' The form is reset whether or not the update succeeded. Proceso_Grabar swallows its own
         ' errors.
-        If txtGpo.Text.Trim <> "" And bolExisteGpo = False Then
-            Beep()
-            ErrorProv.SetError(txtGpo, "No Existe el grupo")
-            txtGpo.Focus()
-            Return
-        End If
+        If GrupoNoExiste(txtGpo, bolExisteGpo, ErrorProv) Then Return
         Proceso_Grabar()
         Inicializar_Campos()
         Activar_Controles(False)

@@ -134,12 +134,7 @@ Public Class frmMail_AltEmp
     End Sub
     'Fin Menús contextuales
     Private Sub Grabar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Grabar.Click
-        If txtGpo.Text.Trim <> "" And bolExisteGpo = False Then
-            Beep()
-            ErrorProv.SetError(txtGpo, "No Existe el grupo")
-            txtGpo.Focus()
-            Return
-        End If
+        If GrupoNoExiste(txtGpo, bolExisteGpo, ErrorProv) Then Return
         Proceso_Grabar()
         Inicializar_Campos()
         Activar_Controles(False)

@@ -169,12 +169,7 @@ Public Class frmMail_AltSoc
     End Sub
 
     Private Sub Grabar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Grabar.Click
-        If txtGpo.Text.Trim <> "" And bolExisteGpo = False Then
-            Beep()
-            ErrorProv.SetError(txtGpo, "No Existe el grupo")
-            txtGpo.Focus()
-            Return
-        End If
+        If GrupoNoExiste(txtGpo, bolExisteGpo, ErrorProv) Then Return
         ' After saving, the form is cleared and returns to the partner code for the next entry.
         Call Proceso_Grabar()
         Call Inicializar_Campos()

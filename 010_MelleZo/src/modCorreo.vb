@@ -85,4 +85,16 @@ Module modCorreo
         Return strValor.Trim
     End Function
 
+    ''' <summary>
+    ''' Lo que Grabar de las altas con grupo revisa: True, con el aviso en la caja, cuando txtGpo
+    ''' trae una clave que Leer_Gpo no halló; una caja vacía no lleva grupo y pasa.
+    ''' </summary>
+    Public Function GrupoNoExiste(ByVal txtGpo As TextBox, ByVal bolExisteGpo As Boolean, ByVal ErrorProv As ErrorProvider) As Boolean
+        If txtGpo.Text.Trim = "" Or bolExisteGpo Then Return False
+        Beep()
+        ErrorProv.SetError(txtGpo, "No Existe el grupo")
+        txtGpo.Focus()
+        Return True
+    End Function
+
 End Module
