@@ -136,11 +136,11 @@ Partial Public Class chkUno
                     strGpoX = dr4("aGpo")
                     strTipX = dr4("aTip").ToString
                     strCveX = dr4("aCve")
-                    strNomX = dr4("aNom")
-                    strEmaX = dr4("aEma")
+                    strNomX = dr4("aNom").ToString
+                    strEmaX = dr4("aEma").ToString
 
-                    ' Unlike btnAgr_Click, no empty or '@' check is made here, and fields are read
-                    ' without Try.
+                    ' Unlike btnAgr_Click, no empty or '@' check is made here. A null name or
+                    ' address is read as "".
                     If Valida_ExisteEnGrid() Then Continue For
                     Registra_EnGrid()
                 Next
