@@ -503,7 +503,7 @@ Public Class frmMail_ConAgr
             'Cerramos la conexión y el datareader
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -677,7 +677,7 @@ Public Class frmMail_ConAgr
                 davCdx = dasCdx.Tables("tblCdx").DefaultView
                 davCdx.AllowNew = False
                 grdCdx.DataSource = davCdx
-                If Not grdCdx.CurrentRowIndex = -1 Then
+                If Not grdCdx.CurrentRowIndex = -1 AndAlso davCdx.Count > 0 Then
                     grdCdx.CurrentRowIndex = 0
                     grdCdx.Select(0)
                 End If

@@ -326,7 +326,7 @@ Public Class frmMail_ConSoc
                 davCli.AllowNew = False
                 ''Llenado del grid
                 grdCli.DataSource = davCli
-                If grdCli.CurrentRowIndex <> -1 Then
+                If grdCli.CurrentRowIndex <> -1 AndAlso davCli.Count > 0 Then
                     grdCli.Select(0)
                 End If
             End If
@@ -398,7 +398,7 @@ Sale:
             ''liberación de recursos
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
