@@ -115,7 +115,7 @@ Public Class frmMail_AltSvr
             strSvrX = davCdx.Item(grdCdx.CurrentRowIndex).Item("OpeSvr_Nom").ToString.Trim
             Proceso_borrar()
             ' After a reload that leaves the table empty, there is no row to reselect.
-            If grdCdx.CurrentRowIndex <> -1 Then
+            If grdCdx.CurrentRowIndex <> -1 AndAlso davCdx.Count > 0 Then
                 grdCdx.Select(grdCdx.CurrentRowIndex)
             End If
             txtDesc.Focus()
@@ -208,9 +208,9 @@ Public Class frmMail_AltSvr
                 ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
                 davCdx.AllowNew = False
                 grdCdx.DataSource = davCdx
-                ' CurrentRowIndex is -1 when the table is empty, so the first row is selected only
-                ' when rows exist.
-                If grdCdx.CurrentRowIndex <> -1 Then
+                ' CurrentRowIndex is -1 when the table is empty (0 under Mono: the count tells), so
+                ' the first row is selected only when rows exist.
+                If grdCdx.CurrentRowIndex <> -1 AndAlso davCdx.Count > 0 Then
                     grdCdx.CurrentRowIndex = 0
                     grdCdx.Select(0)
                 End If

@@ -481,7 +481,7 @@ Public Class frmMail_ConCli
                 grdCli.DataSource = davCli
 
                 ' selecciona el registro actual
-                If grdCli.CurrentRowIndex <> -1 Then
+                If grdCli.CurrentRowIndex <> -1 AndAlso davCli.Count > 0 Then
                     ' Highlights the first row after loading.
                     grdCli.Select(0)
                 End If

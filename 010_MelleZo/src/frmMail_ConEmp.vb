@@ -353,7 +353,7 @@ Partial Public Class frmMail_ConEmp
                 davCli.AllowNew = False
                 grdCli.DataSource = davCli
 
-                If grdCli.CurrentRowIndex <> -1 Then
+                If grdCli.CurrentRowIndex <> -1 AndAlso davCli.Count > 0 Then
                     grdCli.CurrentRowIndex = 0
                     grdCli.Select(0)
                 End If

@@ -276,7 +276,7 @@ Partial Public Class frmMail_ConEnv
                 ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
                 davPrv.AllowNew = False
                 grdPrv.DataSource = davPrv
-                If grdPrv.CurrentRowIndex <> -1 Then
+                If grdPrv.CurrentRowIndex <> -1 AndAlso davPrv.Count > 0 Then
                     grdPrv.Select(0)
                 End If
             End If

@@ -151,7 +151,7 @@ Public Class frmMail_ConGpo
                 ' Read-only grid: no new row, else Mono's DataGrid edits row 0 of an empty view and throws.
                 davGpo.AllowNew = False
                 grdGpo.DataSource = davGpo
-                If grdGpo.CurrentRowIndex <> -1 Then
+                If grdGpo.CurrentRowIndex <> -1 AndAlso davGpo.Count > 0 Then
                     grdGpo.Select(0)
                 End If
             End If
