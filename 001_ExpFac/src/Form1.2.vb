@@ -24,8 +24,8 @@ Partial Public Class Form1
             decConc(intI) = 0
         Next
         Try
-            ' File number 1 stays in use until FileClose at 448. If opening fails, the method
-            ' exits before the database connection is opened.
+            ' File number 1 stays in use until the FileClose at the end. If opening fails, the
+            ' method exits before the database connection is opened.
             FileOpen(1, strArch, OpenMode.Output)
         Catch ex As Exception
             Beep()
@@ -67,7 +67,14 @@ Partial Public Class Form1
         ' The connection stays open for the whole document loop, during which Leer_Cre is called
         ' for each row, and is closed right after it.
         cnnBDCre.ConnectionString = mstrcnnBDXml
-        cnnBDCre.Open()
+        Try
+            cnnBDCre.Open()
+        Catch ex As Exception
+            ' File number 1 is released, so the next export can open it again.
+            FileClose(1)
+            MessageBox.Show(ex.Message.ToString)
+            Exit Sub
+        End Try
 
         For intI = 1 To 12
             intDocs(intI) = 0
