@@ -170,7 +170,7 @@ Public Class Form1
                     ' the first due date.
                     datTem = dtpVen.Value.Date.AddMonths(1)
                 Else
-                    datTem = dtpVen.Value.Date.AddDays(cmbNum.SelectedItem)
+                    datTem = dtpVen.Value.Date.AddDays(intDias)
                 End If
                 Respuesta = MessageBox.Show(("Esta solicitando imprimir: " & Chr(13) & cmbNum.SelectedItem & " pagarés de " & txtImp.Text.Trim & Chr(13) & _
                                              "Iniciando el " & datTem.ToShortDateString & Chr(13) & "Confirmar..."), "Parte de enfrente del pagaré...", MessageBoxButtons.YesNo, _
@@ -223,7 +223,7 @@ Public Class Form1
                                 ' example, a base of Jan 31 gives Feb 28 or 29 for note 1.
                                 modFecVen1 = dtpVen.Value.Date.AddMonths(intI)
                             Else
-                                modFecVen1 = dtpVen.Value.Date.AddDays(intI * cmbNum.SelectedItem)
+                                modFecVen1 = dtpVen.Value.Date.AddDays(intI * intDias)
                             End If
                             ModDoc1 = intI.ToString & " / " & modDocs
                             intI = intI + 1
@@ -231,7 +231,7 @@ Public Class Form1
                                 If rad1.Checked Then
                                     modFecVen2 = dtpVen.Value.Date.AddMonths(intI)
                                 Else
-                                    modFecVen2 = dtpVen.Value.Date.AddDays(intI * cmbNum.SelectedItem)
+                                    modFecVen2 = dtpVen.Value.Date.AddDays(intI * intDias)
                                 End If
                                 modDoc2 = intI.ToString & " / " & modDocs
                                 intI = intI + 1
@@ -239,7 +239,7 @@ Public Class Form1
                                     If rad1.Checked Then
                                         modFecVen3 = dtpVen.Value.Date.AddMonths(intI)
                                     Else
-                                        modFecVen3 = dtpVen.Value.Date.AddDays(intI * cmbNum.SelectedItem)
+                                        modFecVen3 = dtpVen.Value.Date.AddDays(intI * intDias)
                                     End If
                                     modDoc3 = intI.ToString & " / " & modDocs
                                     frmReporte.ShowDialog()
@@ -429,7 +429,7 @@ Public Class Form1
             dtpVen.Value = CDate(dtpFec.Value.ToShortDateString)
         End If
         Try
-            intDias = DateDiff(DateInterval.Day, dtpFec.Value, dtpVen.Value)
+            intDias = DateDiff(DateInterval.Day, dtpFec.Value.Date, dtpVen.Value.Date)
         Catch myerror As Exception
             intDias = 0
         End Try
@@ -438,7 +438,7 @@ Public Class Form1
     End Sub
     Private Sub dtpVen_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpVen.ValueChanged
         Try
-            intDias = DateDiff(DateInterval.Day, dtpFec.Value, dtpVen.Value)
+            intDias = DateDiff(DateInterval.Day, dtpFec.Value.Date, dtpVen.Value.Date)
         Catch myerror As Exception
             intDias = 0
         End Try
