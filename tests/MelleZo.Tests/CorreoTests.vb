@@ -21,7 +21,7 @@ Public Class CorreoTests
     End Function
 
     ''' <summary>El grupo del grid de ConAgr cuyo nombre empieza así, con doble clic.</summary>
-    Private Shared Function EligeGrupo(nombre As String) As Timer
+    Friend Shared Function EligeGrupo(nombre As String) As Timer
         Return AlAbrir("frmMail_ConAgr", Sub(f)
                                              Pon(f, "txtNombre", nombre)
                                              DirectCast(Ui.Field(f, "grdGpo"), DataGrid).CurrentRowIndex = 0

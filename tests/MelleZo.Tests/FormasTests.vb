@@ -101,6 +101,13 @@ Public Class FormasTests
             End Using
             Assert.Empty(Fallas)
             Assert.Equal({"ana@correo.example"}, Destinatarios(frm))
+            ' El menú del grid inserta el grupo también con un miembro sin nombre ni correo.
+            bd.Ejecuta("BDOpe", "INSERT INTO OpePrv (OpePrv_Cve, OpePrv_Gpo) VALUES ('00003', '009')")
+            Using CorreoTests.EligeGrupo("Agregados")
+                Ui.Click(frm, "cmsInsAgr")
+            End Using
+            Assert.Empty(Fallas)
+            Assert.Equal({"ana@correo.example", ""}, Destinatarios(frm))
         Finally
             frm.Dispose()
         End Try
@@ -210,11 +217,17 @@ Public Class FormasTests
 
     <Fact>
     Public Sub BorrarCorreosEnviadosVaciaElRegistroYDejaSuMarca()
-        bd.Ejecuta("BDOpe", "INSERT INTO OpeEnv VALUES ('20260101', '0', '00000', 'Correo masivo - MelleZo', 'Enviados 3 correos, y 0 adjuntos', 'A', 'B')",
-                   "INSERT INTO OpeEnv VALUES ('20260102', '0', '00000', 'Correo masivo - MelleZo', 'Enviados 4 correos, y 0 adjuntos', 'C', 'D')")
         Dim frm = AbrirChkUno()
         Dim renglones As Integer = -1
         Try
+            ' Con el registro vacío la consulta abre sin mensaje de error.
+            bd.Ejecuta("BDOpe", "DELETE FROM OpeEnv")
+            Using AlAbrir("frmMail_ConEnv", Sub(f) f.Close())
+                Ui.Click(frm, "mnuRepCorEnv")
+            End Using
+            Assert.Empty(Ui.Messages)
+            bd.Ejecuta("BDOpe", "INSERT INTO OpeEnv VALUES ('20260101', '0', '00000', 'Correo masivo - MelleZo', 'Enviados 3 correos, y 0 adjuntos', 'A', 'B')",
+                       "INSERT INTO OpeEnv VALUES ('20260102', '0', '00000', 'Correo masivo - MelleZo', 'Enviados 4 correos, y 0 adjuntos', 'C', 'D')")
             Using AlAbrir("frmMail_ConEnv", Sub(f)
                                                 Pon(f, "txtNombre", "Zzz")
                                                 Ui.Click(f, "grdPrv")

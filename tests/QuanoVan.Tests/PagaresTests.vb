@@ -170,6 +170,15 @@ Public Class PagaresTests
         Dim q = cuatro(1)
         Assert.Equal({"4 / 4", "", ""}, {q("NumDoc1"), q("NumDoc2"), q("NumDoc3")})
         Assert.Equal({"2026-05-31", "0001-01-01", "0001-01-01"}, {q("FecVen1"), q("FecVen2"), q("FecVen3")})
+
+        ' Días de crédito: one note every 16 days (Jan 15 to Jan 31) after the due date, also with
+        ' the time of day that a picker keeps.
+        DirectCast(Ui.Field(frm, "dtpFec"), DateTimePicker).Value = #1/15/2026 9:30:00 AM#
+        Assert.Equal("16", DirectCast(Ui.Field(frm, "txtDias"), TextBox).Text)
+        DirectCast(Ui.Field(frm, "rad2"), RadioButton).Checked = True
+        cmbNum.SelectedIndex = 3
+        Dim d = Reportes(frm, 2)(0)
+        Assert.Equal({"2026-02-16", "2026-03-04", "2026-03-20"}, {d("FecVen1"), d("FecVen2"), d("FecVen3")})
         frm.Close()
     End Sub
 
