@@ -143,52 +143,53 @@ Public Class FormasTests
 
     <Fact>
     Public Sub LaClaveLibreDeOtrosLlegaSinLosDatosDelRegistroLeido()
-        Dim frm = AbrirChkUno()
-        Dim leido As String = Nothing
-        Try
-            Using AlAbrir("frmMail_AltOtr", Sub(f)
-                                                Pon(f, "txtCve", "00001")
-                                                Ui.Click(f, "cmaAsiCli")
-                                                leido = Texto(f, "txtCve") & " " & Texto(f, "txtEma")
-                                                f.Close()
-                                            End Sub)
-                Ui.Click(frm, "mnuAltOtr")
-            End Using
-            Assert.Empty(Fallas)
-            Assert.Equal("00002 ", leido)
-        Finally
-            frm.Dispose()
-        End Try
+        Dim leido = EnAltaDeOtros(Function(f)
+                                      Pon(f, "txtCve", "00001")
+                                      Ui.Click(f, "cmaAsiCli")
+                                      Return Texto(f, "txtCve") & " " & Texto(f, "txtEma")
+                                  End Function)
+        Assert.Equal("00002 ", leido)
     End Sub
 
     <Fact>
     Public Sub LaConsultaDeZonasDaLaClaveALaAltaDeOtros()
+        Dim zona = EnAltaDeOtros(Function(f)
+                                     Pon(f, "txtCve", "00007")
+                                     Using AlAbrir("frmMail_ConZon", Sub(z)
+                                                                         Pon(z, "txtNombre", "[Z*")
+                                                                         Pon(z, "txtNombre", "Zzz")
+                                                                         Ui.Click(z, "grdGpo")
+                                                                         Pon(z, "txtNombre", "Zona")
+                                                                         DirectCast(Ui.Field(z, "grdGpo"), DataGrid).CurrentRowIndex = 0
+                                                                         Ui.Call(z, "grdGpo_DoubleClick", z, EventArgs.Empty)
+                                                                     End Sub)
+                                         Ui.Click(f, "smiConZon")
+                                     End Using
+                                     Return Texto(f, "txtZon") & " " & Texto(f, "lblZon")
+                                 End Function)
+        Assert.Equal("010 Zona Centro", zona)
+    End Sub
+
+    ''' <summary>
+    ''' Abre Altas > Otros desde chkUno, hace lo que pide <paramref name="accion"/> y da lo que
+    ''' ésta lee antes de cerrar la forma; ninguna falla en el camino.
+    ''' </summary>
+    Private Function EnAltaDeOtros(accion As Func(Of Form, String)) As String
         Dim frm = AbrirChkUno()
-        Dim zona As String = Nothing
+        Dim leido As String = Nothing
         Try
             Using AlAbrir("frmMail_AltOtr", Sub(f)
-                                                Pon(f, "txtCve", "00007")
-                                                Using AlAbrir("frmMail_ConZon", Sub(z)
-                                                                                    Pon(z, "txtNombre", "[Z*")
-                                                                                    Pon(z, "txtNombre", "Zzz")
-                                                                                    Ui.Click(z, "grdGpo")
-                                                                                    Pon(z, "txtNombre", "Zona")
-                                                                                    DirectCast(Ui.Field(z, "grdGpo"), DataGrid).CurrentRowIndex = 0
-                                                                                    Ui.Call(z, "grdGpo_DoubleClick", z, EventArgs.Empty)
-                                                                                End Sub)
-                                                    Ui.Click(f, "smiConZon")
-                                                End Using
-                                                zona = Texto(f, "txtZon") & " " & Texto(f, "lblZon")
+                                                leido = accion(f)
                                                 f.Close()
                                             End Sub)
                 Ui.Click(frm, "mnuAltOtr")
             End Using
             Assert.Empty(Fallas)
-            Assert.Equal("010 Zona Centro", zona)
         Finally
             frm.Dispose()
         End Try
-    End Sub
+        Return leido
+    End Function
 
     <Fact>
     Public Sub ElReporteDeClientesMuestraSusRenglones()
